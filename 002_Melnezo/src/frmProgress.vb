@@ -1,0 +1,6 @@
+''' <summary>
+''' Holds only the designer label; no behaviour of its own.
+''' </summary>
+Public Class frmProgress
+
+End Class
