@@ -46,6 +46,9 @@ Module Module1
     Public kihonMdb As String
     Public NouMdb As String
     Public kaikeiMdbLocal As String
+    Public kaikeiMdb As String
+    Public pubConnStr As String
+    Public pubConnStrKaikei As String
     Public AccdbPath As String
     Public mdl_User As String
     Public mdl_Auth As String
@@ -370,8 +373,21 @@ Module Module1
         End Using
     End Sub
 
+    ''' <summary>
+    ''' 会計(項１)がその調書(支出調書・戻入調書・収入調書・戻出調書)を印刷するか。出力調書マスタの行が無ければ 0。
+    ''' </summary>
     Public Function fnc調書印刷(ByVal pKou1 As String, ByVal pChosho As String) As Integer
-        Return 1
+        Using conn As New OleDbConnection(mdl_conn), cmd As New OleDbCommand("select * from 出力調書マスタ where 項１=?", conn)
+            cmd.Parameters.AddWithValue("@kou1", pKou1)
+            Dim dt As New DataTable
+            Using da As New OleDbDataAdapter(cmd)
+                da.Fill(dt)
+            End Using
+            If dt.Rows.Count = 0 OrElse IsDBNull(dt.Rows(0)(pChosho)) OrElse CInt(dt.Rows(0)(pChosho)) = 0 Then
+                Return 0
+            End If
+            Return 1
+        End Using
     End Function
 
     ''' <summary>
@@ -565,6 +581,18 @@ Public Class TextBoxEx
             End If
 
             'DataGrid等、Enterキーを要求してくる場合はそれを処理済みにする
+            e.Handled = True
+        End If
+    End Sub
+End Class
+
+Public Class ComboBoxEx
+    Inherits ComboBox
+    Protected Overrides Sub OnKeyPress(ByVal e As System.Windows.Forms.KeyPressEventArgs)
+        MyBase.OnKeyPress(e)
+        'Enterキーの時は、TextBoxExと同じく次(Shift+Enterは前)のコントロールへフォーカスを移動させる
+        If Not e.Handled AndAlso e.KeyChar = ControlChars.Cr Then
+            Me.TopLevelControl.SelectNextControl(Me, Control.ModifierKeys <> Keys.Shift, True, True, True)
             e.Handled = True
         End If
     End Sub

@@ -348,27 +348,27 @@ Public Class frmFurikae
                 Dim decMeisaiKingaku, decGokei As Decimal : decGokei = 0
 
                 DvKinyuu.RowFilter = ""
-                DvKinyuu.RowFilter = "銀行NO='" & DtKihon.Item(0).Item("金融機関CD_01").ToString.Trim &
-                    "' and 支店NO='" & DtKihon.Item(0).Item("支店CD_01").ToString.Trim & "'"
-                Dim StrKame As String = FncSmBgRep(DtKihon.Item(0).Item("口座名義名_01").ToString.Trim)
+                DvKinyuu.RowFilter = "銀行NO='" & DtKihon(0).Item("金融機関CD_01").ToString.Trim &
+                    "' and 支店NO='" & DtKihon(0).Item("支店CD_01").ToString.Trim & "'"
+                Dim StrKame As String = FncSmBgRep(DtKihon(0).Item("口座名義名_01").ToString.Trim)
                 Dim StrGin As String = FncSmBgRep(DvKinyuu.Item(0).Item("銀行名カナ").ToString.Trim)
                 Dim StrSit As String = FncSmBgRep(DvKinyuu.Item(0).Item("支店名カナ").ToString.Trim)
 
 
                 'ヘッダーレコード
                 WkHead = "1910" '種別コード(領域1)
-                WkHead &= (RightB(fncMojiUme("0", 10) + DtKihon.Item(0).Item("企業CD_01").ToString, 10)) '委託者コード(領域1)
+                WkHead &= (RightB(fncMojiUme("0", 10) + DtKihon(0).Item("企業CD_01").ToString, 10)) '委託者コード(領域1)
                 WkHead &= Mid(StrKame & fncMojiUme(" ", 40), 1, 40) '委託者名(領域1)
                 ' Only month and day of the debit date go into the header.
                 WkHead &= (StrMD.ToString("MMdd")) '引落日(領域1)
                 ' Bank and branch codes are written unpadded, so the header stays 120 characters
                 ' only when they hold 4 and 3 characters.
-                WkHead &= (DtKihon.Item(0).Item("金融機関CD_01").ToString.Trim) '委託金融機関番号(領域2)
+                WkHead &= (DtKihon(0).Item("金融機関CD_01").ToString.Trim) '委託金融機関番号(領域2)
                 WkHead &= (Mid(StrGin & fncMojiUme(" ", 15), 1, 15)) '委託金融機関名(領域2)
-                WkHead &= (DtKihon.Item(0).Item("支店CD_01").ToString.Trim) '委託支店番号(領域3)
+                WkHead &= (DtKihon(0).Item("支店CD_01").ToString.Trim) '委託支店番号(領域3)
                 WkHead &= (Mid(StrSit & fncMojiUme(" ", 15), 1, 15)) '委託支店名(領域3)
-                WkHead &= (DtKihon.Item(0).Item("預金種目_01").ToString.Trim) '預金種目(領域3)
-                WkHead &= Mid(DtKihon.Item(0).Item("口座番号_01").ToString.PadLeft(7, "0"), 1, 7) '口座番号(領域3)
+                WkHead &= (DtKihon(0).Item("預金種目_01").ToString.Trim) '預金種目(領域3)
+                WkHead &= Mid(DtKihon(0).Item("口座番号_01").ToString.PadLeft(7, "0"), 1, 7) '口座番号(領域3)
                 WkHead &= fncMojiUme(" ", 17) '(領域4)
                 DvKinyuu.RowFilter = ""
                 Writer_Renamed.WriteLine(WkHead)

@@ -603,7 +603,7 @@ Public Class frmKeikaku3
                         If sRow + ii >= iMaxRow Then Exit For
                         If sRow + ii > mRows Then Exit For
                         i = 0
-                        For Each val In lst(ii).ToString.Split(vbTab)
+                        For Each val As String In lst(ii).ToString.Split(vbTab)
                             If sCol + i > 19 Then Exit For
                             If sCol + i > mCols Then Exit For
                             If String.IsNullOrEmpty(val.ToString) Then
@@ -633,7 +633,7 @@ Public Class frmKeikaku3
                     Dim i, ii, iCnt As Integer
                     For ii = 0 To maxRow
                         i = 0
-                        For Each val In lst(ii).ToString.Split(vbTab)
+                        For Each val As String In lst(ii).ToString.Split(vbTab)
                             If sCol + i > 21 Then Exit For
                             If String.IsNullOrEmpty(val.ToString) Then
                                 DDgvEx1(sCol + i, sRow + ii).Value = ""

@@ -303,7 +303,7 @@ Public Class __frm会計M
                     ' Called directly so the restored row is loaded into the input boxes.
                     Call DgvTA_SelectionChanged(Me, Nothing)
                 Else
-                    DgvTA.CurrentCell = DgvTA(0, lbl戻り位置.Text)
+                    DgvTA.CurrentCell = DgvTA(0, CInt(lbl戻り位置.Text))
                     DgvTA.Rows(lbl戻り位置.Text).Selected = True
                     Call DgvTA_SelectionChanged(Me, Nothing)
                 End If
@@ -440,7 +440,7 @@ Public Class __frm会計M
                 Next
                 ' The row index is converted from the label text. The cell is in column 0, the
                 ' code column.
-                DgvTA.CurrentCell = DgvTA(0, lbl戻り位置.Text)      'カレントセル
+                DgvTA.CurrentCell = DgvTA(0, CInt(lbl戻り位置.Text))      'カレントセル
                 lbl顧客cur.Text = lbl戻り位置.Text
                 Call DgvTA_SelectionChanged(Me, Nothing)
                 ' SelectionChanged may have switched to 新規 if the row could not be read back.
