@@ -212,7 +212,7 @@ Public Class frmShusiInput1
         If Me.DgvEx1.Rows.Count = 0 Then
             Exit Sub
         End If
-        If Me.DgvEx1.CurrentCell Is Nothing Then
+        If Me.DgvEx1.CurrentCell Is Nothing OrElse Me.DgvEx1.CurrentCell.ColumnIndex = 0 Then
             Exit Sub
         End If
         '最初の列に強制的に移動

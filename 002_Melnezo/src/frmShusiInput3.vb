@@ -167,6 +167,7 @@ Public Class frmShusiInput3
         End If
 
         ' The form closes whether or not the print screen was shown.
+        Button1.Select()
         Me.Close()
     End Sub
 

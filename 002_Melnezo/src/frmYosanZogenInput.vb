@@ -157,6 +157,7 @@ Public Class frmYosanZogenInput
     End Sub
 
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Button1.Select()
         Me.Close()
     End Sub
     ''' <summary>
