@@ -61,14 +61,8 @@ Public Class frmMinouChk
                 DtMenjo = Cdb.pTable.Copy
                 Dim DvMenjo As New DataView(DtMenjo)
                 For i As Integer = 0 To DtSeito.Rows.Count - 1
-                    ' When IntKozaShukei is 1, rows are matched on 長子SSEQ, otherwise on SSEQ.
-                    ' S_SSEQ holds whichever key the main query selected.
-                    If IntKozaShukei = 1 Then
-                        strWhere = "長子SSEQ=" & DtSeito.Rows(i).Item("S_SSEQ").ToString
-                    Else
-                        strWhere = "SSEQ=" & DtSeito.Rows(i).Item("S_SSEQ").ToString
-                    End If
-                    DvMenjo.RowFilter = strWhere
+                    ' DtMenjo comes from the same select as DtSeito, so both are keyed on S_SSEQ.
+                    DvMenjo.RowFilter = "S_SSEQ=" & DtSeito.Rows(i).Item("S_SSEQ").ToString
 
                     If IsDBNull(DtSeito.Rows(i).Item("徴収額")) Then
                         DtSeito.Rows(i).Item("徴収額") = 0
@@ -276,7 +270,7 @@ Public Class frmMinouChk
 
         strWhere = ""
         If IntKozaShukei = 1 Then
-            Strsql = "select S.長子SSEQ as S_SSEQ ,1 as 対象,S.学年,S.クラス,S.番号,S.児童名,S.保護者名,S.地区CD,N.徴収額,0 as 入金額,0 as 未納額"
+            Strsql = "select S.長子SSEQ as S_SSEQ ,1 as 対象,S.学年,S.クラス,S.番号,S.児童名,S.保護者名,S.地区CD,N.徴収額,0 as 入金額,0 as 未納額,0 as 今回入金額"
 
             Strsql += " from 生徒台帳 S"
             If Not Chk免除.Checked Then
@@ -298,7 +292,7 @@ Public Class frmMinouChk
                 strWhere = "S.年度=" & TxtNendo.Text.Trim & " and S.長子区分=1"
             End If
         Else
-            Strsql = "select S.SSEQ as S_SSEQ ,1 as 対象,S.学年,S.クラス,S.番号,S.児童名,S.保護者名,S.地区CD,N.徴収額,0 as 入金額,0 as 未納額"
+            Strsql = "select S.SSEQ as S_SSEQ ,1 as 対象,S.学年,S.クラス,S.番号,S.児童名,S.保護者名,S.地区CD,N.徴収額,0 as 入金額,0 as 未納額,0 as 今回入金額"
 
             Strsql += " from 生徒台帳 S"
             If Not Chk免除.Checked Then
@@ -391,10 +385,9 @@ Public Class frmMinouChk
             Strsql = Strsql & " order by " & strWhere
         End If
 
-        ' Strsql2 starts as a copy of the extract query. The replace only changes the exact text "
-        ' 区分=1 " with a space on each side, and the query is read only when Chk免除 is checked.
+        ' Strsql2 is the extract query on the 区分=2 plan; it is read only when Chk免除 is checked.
         Strsql2 = Strsql
-        Strsql2 = Strsql2.Replace(" 区分=1 ", " 区分=2 ")
+        Strsql2 = Strsql2.Replace("T1.区分=1 ", "T1.区分=2 ")
 
         Try
             sub納入金Ｄパス(Strsql)
@@ -546,8 +539,8 @@ Public Class frmMinouChk
                 Dim dcDSEQ1 As Decimal = dcDSEQ + 1
                 For i As Integer = 0 To DtSeito.Rows.Count - 1
                     If DtSeito.Rows(i).Item("対象").ToString = "1" AndAlso DtSeito.Rows(i).Item("今回入金額") > 0 Then
-                        DvStest.RowFilter = "長子SSEQ=" & DtSeito.Rows(i).Item("長子SSEQ").ToString
-                        DvMenjo.RowFilter = "長子SSEQ=" & DtSeito.Rows(i).Item("長子SSEQ").ToString
+                        DvStest.RowFilter = If(IntKozaShukei = 1, "長子SSEQ=", "SSEQ=") & DtSeito.Rows(i).Item("S_SSEQ").ToString
+                        DvMenjo.RowFilter = DvStest.RowFilter
 
                         For cnt As Integer = 0 To DvStest.Count - 1
                             dcallNKSEQ = dcallNKSEQ + 1

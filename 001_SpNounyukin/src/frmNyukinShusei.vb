@@ -149,7 +149,7 @@ Public Class frmNyukinShusei
             LblMenjo.Text = "0"
         End If
 
-        Strsql = "select 1 as 対象,N.DSEQ,N.入金日,S.学年,S.クラス,S.番号,S.児童名,S.地区CD,N.費目CD,'' as 費目名,N.金額,N.NKSEQ,N.徴収区分"
+        Strsql = "select 1 as 対象,N.DSEQ,N.入金日,S.学年,S.クラス,S.番号,S.児童名,S.地区CD,N.費目CD,'' as 費目名,N.金額,N.NKSEQ,N.徴収区分,N.SSEQ,N.長子SSEQ,0 as 今回入金額"
         Strsql += " from 入金 N"
         Strsql += " left outer join 生徒台帳 S on S.SSEQ=N.SSEQ"
         Dim Wstr As String = "" '検索条件
