@@ -24,4 +24,24 @@ Public Class DgvEx
         End If
     End Function
 
+    ' An EndEdit called from a CellValidating handler must not raise CellValidating again, as in
+    ' .NET (Mono's DataGridView raises it again and overflows the stack).
+    Private mValidating As Boolean
+    Protected Overrides Sub OnCellValidating(ByVal e As DataGridViewCellValidatingEventArgs)
+        If mValidating Then Exit Sub
+        mValidating = True
+        Try
+            MyBase.OnCellValidating(e)
+        Finally
+            mValidating = False
+        End Try
+    End Sub
+
+    ' Setting CurrentCell to Nothing leaves the row, which in .NET commits the row's edit to the
+    ' bound table (Mono's DataGridView leaves it pending, and a save right after loses it).
+    Protected Overrides Sub OnCurrentCellChanged(ByVal e As EventArgs)
+        If CurrentCell Is Nothing AndAlso DataSource IsNot Nothing AndAlso BindingContext IsNot Nothing Then BindingContext(DataSource, DataMember).EndCurrentEdit()
+        MyBase.OnCurrentCellChanged(e)
+    End Sub
+
 End Class

@@ -9,6 +9,7 @@ Public Class frmSeitoMenjo
     Private arKaihiName As New ArrayList() '会費マスタの費目名を格納（複数行）
     Private StrMsgPross As String = vbCrLf & "　　データを更新中です。" & vbCrLf & vbCrLf '進捗状況
     Private StrMsgPross2 As String = "" '進捗状況
+    Private StrConnMoto As String = mdl_conn '閉じるときに戻す接続
 
     Private Sub frmSeito_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -324,6 +325,10 @@ Public Class frmSeitoMenjo
         TxtChikuCd.Text = F3.PPKakka
         LblChikuMei.Text = F3.PPKakkaName
 
+    End Sub
+
+    Private Sub frmSeitoMenjo_FormClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed, Me.Disposed
+        mdl_conn = StrConnMoto
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click

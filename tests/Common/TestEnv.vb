@@ -103,13 +103,15 @@ Public Module TestEnv
     End Function
 
     Private Sub mTimer_Tick(sender As Object, e As EventArgs) Handles mTimer.Tick
+
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+
             If Not f.Modal OrElse mSeen.Contains(f) Then Continue For
             If f.GetType().Name = "MessageBoxForm" Then
                 mSeen.Add(f)
                 Messages.Add(FormText(f))
                 Dim r As DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
-                If r = DialogResult.OK AndAlso f.Controls.OfType(Of Button).Any(Function(b) b.DialogResult = DialogResult.Yes) Then r = DialogResult.Yes
+                If r = DialogResult.OK AndAlso f.Controls.OfType(Of Button).Any(Function(b) b.DialogResult = DialogResult.Yes OrElse b.Text = "Yes") Then r = DialogResult.Yes
                 f.DialogResult = r
             ElseIf OnDialog IsNot Nothing Then
                 mSeen.Add(f)

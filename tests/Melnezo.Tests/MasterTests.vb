@@ -1,0 +1,119 @@
+Imports System.IO
+Imports Melnezo
+
+' 002's master screens behind the login: 会計科目, 会計名, 摘要, 支払先, 決裁者, 出力調書.
+Public Class MasterTests
+
+    ''' <summary>The login's globals (MenuTests.Login), then the menu's start-up settings of the year.</summary>
+    Friend Shared Function Start(Optional ByVal pStartMonth As Integer = 4) As String
+        Dim mdb As String = MenuTests.Login(pStartMonth)
+        Using m As New frmMainMenu
+            m.Show()
+        End Using
+        Return mdb
+    End Function
+
+    ''' <summary>
+    ''' A row entered in the grid's new row. Mono's grid adds two rows when its new row is entered, so
+    ''' the row is added to the bound table as .NET does on the first keystroke there (pKey/pVal keep
+    ''' it inside a filtered view, as .NET shows a row being added); returns its index.
+    ''' </summary>
+    Friend Shared Function NewRow(ByVal g As DataGridView, Optional ByVal pKey As String = Nothing, Optional ByVal pVal As Object = Nothing) As Integer
+        Dim t As DataTable = If(TypeOf g.DataSource Is DataView, DirectCast(g.DataSource, DataView).Table, DirectCast(g.DataSource, DataTable))
+        g.CurrentCell = Nothing
+        Dim r As DataRow = t.NewRow()
+        If pKey IsNot Nothing Then r(pKey) = pVal
+        t.Rows.Add(r)
+        Pump(50)
+        Return g.Rows.Cast(Of DataGridViewRow).First(Function(x) TypeOf x.DataBoundItem Is DataRowView AndAlso DirectCast(x.DataBoundItem, DataRowView).Row Is r).Index
+    End Function
+
+    ''' <summary>Types v into cell (c, r) as a user would; the cell is left by the next Type or click.</summary>
+    Friend Shared Sub Type(ByVal g As DataGridView, ByVal r As Integer, ByVal c As Integer, ByVal v As Object)
+        g.Select()
+        g.CurrentCell = g(c, r)
+        g.BeginEdit(True)
+        If TypeOf g.EditingControl Is ComboBox Then
+            DirectCast(g.EditingControl, ComboBox).SelectedItem = v
+        ElseIf g.EditingControl Is Nothing Then
+            g.CurrentCell.Value = v
+        Else
+            g.EditingControl.Text = CStr(v)
+        End If
+        g.NotifyCurrentCellDirty(True)
+        Pump(50)
+    End Sub
+
+    ''' <summary>Clicks b after the grid commits its row, as .NET's grid does when it loses the focus (Mono's does not).</summary>
+    Friend Shared Sub Click(ByVal g As DataGridView, ByVal b As Button)
+        b.Select()
+        g.EndEdit()
+        If g.DataSource IsNot Nothing Then g.BindingContext(g.DataSource).EndCurrentEdit()
+        b.PerformClick()
+    End Sub
+
+    ''' <summary>Answers a FolderBrowserDialog with the folder pPath.</summary>
+    Friend Shared Sub ChooseFolder(ByVal f As Form, ByVal pPath As String)
+        Dim dlg As Object = f.GetType().GetField("owner", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f)
+        GetType(FolderBrowserDialog).GetField("selectedPath", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(dlg, pPath)
+        f.DialogResult = DialogResult.OK
+    End Sub
+
+    Private Shared Function Rows(ByVal t As DataTable) As String
+        Return String.Join("|", t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
+    End Function
+
+    <Fact>
+    Public Sub KaikeiMeiM_RenamesAccountIntoItsCodes()
+        Dim mdb As String = Start()
+        Dim y As Integer = mdl_nendo + mdl_西暦開始年
+        Exec(mdb, "insert into 同一通帳管理 values('01','一般会計','しない',?)", y)
+        Exec(mdb, "insert into 会計科目マスタ(開始月,会計名コード,会計名,項,目,節,収支,項1,年度,KCD,CODE) values(4,'010001','一般会計','一般会計','入学金','','収入','01',?,1,'0001')", y)
+        Using k As New frmKaikeiMeiM
+            k.Show()
+            Type(k.DgvEx1, 0, 1, "普通会計")
+            Type(k.DgvEx1, 0, 2, "同一通帳１")
+            Click(k.DgvEx1, k.Button12)
+        End Using
+        Assert.Equal("01 普通会計 同一通帳１ " & y, Rows(Query(mdb, "select * from 同一通帳管理")))
+        Assert.Equal("普通会計 普通会計", Rows(Query(mdb, "select 項,会計名 from 会計科目マスタ")))
+    End Sub
+
+    <Fact(Skip:="Mono's grid adds blank rows when its new row becomes current; their 4-digit check then keeps the focus from F12 (open)")>
+    Public Sub KaikeiM_SavesCodesRenamesLedgerDeletesAndExports()
+        Dim mdb As String = Start()
+        Dim y As Integer = mdl_nendo + mdl_西暦開始年
+        Dim dir As String = NewFolder()
+        Exec(mdb, "insert into 同一通帳管理 values('01','一般会計','しない',?)", y)
+        For Each c In {"0001 入学金 収入", "0002 旅費 支出"}
+            Dim v() As String = c.Split(" "c)
+            Exec(mdb, "insert into 会計科目マスタ(開始月,会計名コード,会計名,項,目,節,収支,項1,年度,KCD,CODE) values(4,?,'一般会計','一般会計',?,'',?,'01',?,1,?)", "01" & v(0), v(1), v(2), y, v(0))
+        Next
+        Exec(mdb, "insert into 会計管理(SEQ,会計名コード,項,目,節,西暦年度) values(1,'010002','一般会計','旅費','',?)", y)
+        Dim opened As String = ""
+        WatchDialogs(Sub(f)
+                         If TypeOf f Is frmKaikeiMeiM Then opened &= f.Name : f.Close() Else ChooseFolder(f, dir)
+                     End Sub)
+        Using f As New frmKaikeiM
+            f.Show()
+            f.CmbKaikei.SelectedIndex = 0
+            Assert.Equal(2, f.DgvEx1.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+            Type(f.DgvEx1, 1, 2, "交通費")
+            Type(f.DgvEx1, 0, 12, True)
+            f.Button9.PerformClick()
+            Click(f.DgvEx1, f.Button12)
+        End Using
+        Assert.Equal("010002 一般会計 交通費 支出 01 " & y & " 1 0002", Rows(Query(mdb, "select 会計名コード,項,目,収支,項1,年度,KCD,CODE from 会計科目マスタ")))
+        Assert.Equal("交通費", Scalar(mdb, "select 目 from 会計管理"))
+        Using f As New frmKaikeiM
+            f.Show()
+            f.CmbKaikei.SelectedIndex = 0
+            f.Button7.PerformClick()
+            f.Button13.PerformClick()
+        End Using
+        Assert.Equal("frmKaikeiMeiM", opened)
+        Assert.Equal({"会計コード,会計名(項),科目名(目),費目名(節),収支区分", "010002,一般会計,交通費,,支出"},
+                     File.ReadAllLines(Path.Combine(dir, "会計マスタデータ.csv"), Text.Encoding.GetEncoding("shift_jis")))
+    End Sub
+
+End Class
