@@ -495,6 +495,16 @@ Module Module1
 
 
     ''' <summary>
+    ''' Mono では Dispose で閉じたモーダル画面の呼出元が使用不可のまま残るため、アイドル時に
+    ''' 最前のモーダル画面（無ければ最後の画面）を使用可に戻す。メニューの Load で登録する。
+    ''' </summary>
+    Public Sub subモーダル画面復帰(ByVal sender As Object, ByVal e As EventArgs)
+        Dim forms = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso Not f.IsDisposed).ToList()
+        Dim top As Form = If(forms.LastOrDefault(Function(f) f.Modal), forms.LastOrDefault())
+        If top IsNot Nothing AndAlso Not top.Enabled Then top.Enabled = True
+    End Sub
+
+    ''' <summary>
     ''' Adds the TEXT columns Txt納入方法 and Txt未納内容 to メッセージ when they are missing, so it can be run
     ''' repeatedly with no effect once both exist.
     ''' </summary>

@@ -1,6 +1,8 @@
 Public Class frmMainMenu
 
     Private Sub frmMainMenu_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        RemoveHandler Application.Idle, AddressOf subモーダル画面復帰
+        AddHandler Application.Idle, AddressOf subモーダル画面復帰
         sub年度表示()
     End Sub
 
@@ -49,8 +51,6 @@ Public Class frmMainMenu
         f.ShowDialog()
         ' ShowDialog で閉じた画面は破棄する（Mono は残った Form を GC で破棄するときに落ちる）。
         f.Dispose()
-        ' Mono は Dispose で閉じた画面の後、メニューを使用不可のまま残すため戻す。
-        Me.Enabled = True
         Me.Visible = True
         sub年度表示()
     End Sub

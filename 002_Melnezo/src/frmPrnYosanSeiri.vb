@@ -219,9 +219,9 @@ Public Class frmPrnYosanSeiri
                         For Count = 0 To .Rows.Count - 1
                             str会計名Code = .Rows(Count)("会計名コード")
                             sqlstr = "select max(SEQ) from wk予算整理簿 where MONTH(年月日)="
-                            sqlstr += CType(.Rows(Count)("年月日"), Date).Month
+                            sqlstr &= CType(.Rows(Count)("年月日"), Date).Month
                             sqlstr += " and YEAR(年月日)="
-                            sqlstr += CType(.Rows(Count)("年月日"), Date).Year
+                            sqlstr &= CType(.Rows(Count)("年月日"), Date).Year
                             sqlstr += " and 会計名コード='" & str会計名Code.Replace("'", "''") & "'"
                             wdb = New clsDB(sqlstr)
                             wdb.pConn = accConnLocal
