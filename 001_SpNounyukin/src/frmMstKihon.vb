@@ -269,6 +269,8 @@ Public Class frmMstKihon
 
                 ' The changed or added row is written while the same connection is still open.
                 Cdb.update()
+                ' A later save on this screen updates the row now there instead of adding it again.
+                DtKihon = Cdb.pTable.Copy
             End Using
             MessageBox.Show("データ更新が終了しました。")
 

@@ -131,6 +131,8 @@ Public Class frmMstTokusoku
                 End If
 
                 Cdb.update()
+                ' A later save on this screen updates the rows now there instead of adding them again.
+                DtKihon = Cdb.pTable.Copy
 
             End Using      ' cn1の破棄
             ' The completion message appears only after the connection is closed; any failure goes

@@ -427,9 +427,8 @@ Public Class frmSeitoHg
                 ' gives 3 parts, so lngRow becomes 2.
                 If Strings.Right(stPaste, Len(vbNewLine)) = vbNewLine Then lngRow = lngRow - 1
                 Dim listcolumn As New List(Of String)
-                ' Rows split on vbCr alone, so every row after the first starts with the vbLf left
-                ' over from the line break.
-                For Each rowText As String In System.Windows.Forms.Clipboard.GetText().Split(CChar(vbCr))
+                ' Rows split on the whole line break, so no row keeps a vbLf at its start.
+                For Each rowText As String In w
 
                     listcolumn.Add(rowText.ToString)
                 Next

@@ -809,7 +809,7 @@ Public Class frmSeitoHg2
 
                 Dim a_lstr As New List(Of String)
 
-                Dim clip_str As String() = Clipboard.GetText().Split(vbCr)
+                Dim clip_str As String() = strRow
 
                 For Each str_outer In clip_str
                     a_lstr.Add(str_outer.ToString)

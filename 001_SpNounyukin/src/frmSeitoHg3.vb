@@ -498,12 +498,14 @@ Public Class frmSeitoHg3
         Dt印刷.Columns.Add("長子クラス", GetType(String))
         Dt印刷.Columns.Add("クラス", GetType(String))
         Dt印刷.Columns.Add("氏名", GetType(String))
+        Dt印刷.Columns.Add("SSEQ", GetType(String))
         Dt印刷.Columns.Add("人数", GetType(String))
 
         Dt印刷.Columns.Add("No2", GetType(Decimal))
         Dt印刷.Columns.Add("長子クラス2", GetType(String))
         Dt印刷.Columns.Add("クラス2", GetType(String))
         Dt印刷.Columns.Add("氏名2", GetType(String))
+        Dt印刷.Columns.Add("SSEQ2", GetType(String))
         Dt印刷.Columns.Add("人数2", GetType(String))
         'データセット
         Dim hh1 As Integer = 0
@@ -521,6 +523,7 @@ Public Class frmSeitoHg3
                 dr("長子クラス") = Dv(j)("c年").ToString & "-" & Dv(j)("cク").ToString & "-" & Dv(j)("c番").ToString
                 dr("クラス") = Dv(j)("学年").ToString & "-" & Dv(j)("クラス").ToString & "-" & Dv(j)("番号").ToString
                 dr("氏名") = Dv(j)("児童名").ToString
+                dr("SSEQ") = Dv(j)("SSEQ").ToString
                 ' 人数 is 0 on every row except a household's last child, so it prints blank there.
                 If Dv(j)("人数").ToString <> "0" Then
                     dr("人数") = Dv(j)("人数").ToString & "名"
@@ -533,6 +536,7 @@ Public Class frmSeitoHg3
                 Dt印刷.Rows(hh1 - 40 * RowCNT)("長子クラス2") = Dv(j)("c年").ToString & "-" & Dv(j)("cク").ToString & "-" & Dv(j)("c番").ToString
                 Dt印刷.Rows(hh1 - 40 * RowCNT)("クラス2") = Dv(j)("学年").ToString & "-" & Dv(j)("クラス").ToString & "-" & Dv(j)("番号").ToString
                 Dt印刷.Rows(hh1 - 40 * RowCNT)("氏名2") = Dv(j)("児童名").ToString
+                Dt印刷.Rows(hh1 - 40 * RowCNT)("SSEQ2") = Dv(j)("SSEQ").ToString
 
                 If Dv(j)("人数").ToString <> "0" Then
                     Dt印刷.Rows(hh1 - 40 * RowCNT)("人数2") = Dv(j)("人数").ToString & "名"
