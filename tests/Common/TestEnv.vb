@@ -129,6 +129,7 @@ Public Module TestEnv
         Dim t As Date = Now.AddMilliseconds(pMs)
         Do While Now < t
             Application.DoEvents()
+            Application.RaiseIdle(EventArgs.Empty)
             Threading.Thread.Sleep(10)
         Loop
     End Sub

@@ -167,6 +167,7 @@ Public Class StartTests
         Using m As New frmMainMenu
             m.Show()
             m.Button4.PerformClick()
+            Pump(200)
             m.Button26.PerformClick()
         End Using
         Assert.Equal("1 地区", listed)
