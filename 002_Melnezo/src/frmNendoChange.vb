@@ -50,8 +50,9 @@ Public Class frmNendoChange
             wNENDO = mdl_startMonth - 1
         End If
         ' wNENDO is the fiscal year's last month (start month 4 gives 3). Up to that month, the
-        ' current fiscal year began last calendar year, so March 2024 gives 2023.
-        If Today.Month <= wNENDO Then
+        ' current fiscal year began last calendar year, so March 2024 gives 2023; a year that
+        ' starts in January is the calendar year.
+        If mdl_startMonth <> 1 AndAlso Today.Month <= wNENDO Then
             wSYS_MON = Today.Year - 1
         Else
             wSYS_MON = Today.Year

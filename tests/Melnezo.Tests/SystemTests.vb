@@ -63,4 +63,16 @@ Public Class SystemTests
         Assert.Equal(1L, Scalar(mdb, "select count(*) from 同一通帳管理 where 項1='01' and 年度=?", y + 1))
     End Sub
 
+    <Fact>
+    Public Sub NendoChange_YearStartingInJanuaryMayMoveOneAhead()
+        MasterTests.Start(1)
+        WatchDialogs()
+        Using n As New frmNendoChange
+            n.Show()
+            n.txt年度.Text = CStr(mdl_nendo + 1)
+            n.Button1.PerformClick()
+        End Using
+        Assert.Equal(Today.Year + 1, mdl_nendo + mdl_西暦開始年)
+    End Sub
+
 End Class
