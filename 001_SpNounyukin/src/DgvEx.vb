@@ -44,4 +44,28 @@ Public Class DgvEx
         MyBase.OnCurrentCellChanged(e)
     End Sub
 
+    ' Typing into the new row of a bound grid adds one row to the bound table, as in .NET (Mono's
+    ' DataGridView adds a row on entering the new row, cancels it and adds another, leaving an empty
+    ' row in the table and the typed values in a grid row only).
+    Private Shared ReadOnly OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+    Protected Overrides Sub OnUserAddedRow(ByVal e As DataGridViewRowEventArgs)
+        If Not OnMono OrElse DataSource Is Nothing Then
+            MyBase.OnUserAddedRow(e)
+        ElseIf CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex <> e.Row.Index Then
+            ' Mono has moved the current cell to the last bound row; put it back on the new row.
+            CurrentCell = Me(CurrentCell.ColumnIndex, e.Row.Index)
+        End If
+    End Sub
+    Protected Overrides Sub OnCellBeginEdit(ByVal e As DataGridViewCellCancelEventArgs)
+        Dim v As DataView = If(OnMono AndAlso DataSource IsNot Nothing, TryCast(CType(BindingContext(DataSource, DataMember), CurrencyManager).List, DataView), Nothing)
+        If v IsNot Nothing AndAlso Rows(e.RowIndex).IsNewRow Then
+            e.Cancel = True
+            v.Table.Rows.Add()
+            CurrentCell = Me(e.ColumnIndex, e.RowIndex)
+            BeginEdit(True)
+        Else
+            MyBase.OnCellBeginEdit(e)
+        End If
+    End Sub
+
 End Class

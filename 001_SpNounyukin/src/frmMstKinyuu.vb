@@ -72,7 +72,7 @@ Public Class frmMstKinyuu
                 Dim newView As DataView = New DataView(DtKiyuu)
                 If newView.Count > 0 Then
                     newView.Sort = "GSEQ desc"
-                    DtKiyuu(i).Item("GSEQ") = CDec(newView(0).Item("GSEQ")) + 1
+                    DtKiyuu(i).Item("GSEQ") = fncNulRep0(newView(0).Item("GSEQ")) + 1
                 Else
                     DtKiyuu(i).Item("GSEQ") = 1
                 End If

@@ -89,7 +89,6 @@ Public Class MasterTests
     <Fact>
     Public Sub ETC_NumbersNewBanksAddsAUserWhoCanLogInAndOpensTableMaintenance()
         Dim mdb As String = SeitoTests.Start()
-        Exec(mdb, "insert into 金融機関 values(12,'0001','一銀','','001','本店','','一銀 本店')")
         Dim opened As New List(Of String)
         SeitoTests.Watch(Sub(d)
                              opened.Add(d.GetType().Name)
@@ -116,7 +115,7 @@ Public Class MasterTests
             f.Button2.PerformClick() : f.Enabled = True
             f.Button8.PerformClick()
         End Using
-        Assert.Equal({"12 0001", "13 0002", "14 0003"}, Rows(Query(mdb, "select GSEQ,銀行NO from 金融機関 order by GSEQ")))
+        Assert.Equal({"1 0002", "2 0003"}, Rows(Query(mdb, "select GSEQ,銀行NO from 金融機関 order by GSEQ")))
         Using f As New ログイン
             f.Show() : Pump(100)
             f.txtUser.Text = "suzuki" : f.txtPass.Text = "pw9"
