@@ -56,16 +56,44 @@ Public Class DgvEx
             CurrentCell = Me(CurrentCell.ColumnIndex, e.Row.Index)
         End If
     End Sub
+    ' RowEnter of that new row is raised once the row is bound, as .NET binds it before RowEnter (under
+    ' Mono a handler setting a cell's value there throws).
+    Protected Overrides Sub OnRowEnter(ByVal e As DataGridViewCellEventArgs)
+        If Not OnMono OrElse DataSource Is Nothing OrElse e.RowIndex < 0 OrElse Not Rows(e.RowIndex).IsNewRow Then MyBase.OnRowEnter(e)
+    End Sub
     Protected Overrides Sub OnCellBeginEdit(ByVal e As DataGridViewCellCancelEventArgs)
         Dim v As DataView = If(OnMono AndAlso DataSource IsNot Nothing, TryCast(CType(BindingContext(DataSource, DataMember), CurrencyManager).List, DataView), Nothing)
         If v IsNot Nothing AndAlso Rows(e.RowIndex).IsNewRow Then
             e.Cancel = True
             v.Table.Rows.Add()
+            MyBase.OnRowEnter(New DataGridViewCellEventArgs(e.ColumnIndex, e.RowIndex))
             CurrentCell = Me(e.ColumnIndex, e.RowIndex)
             BeginEdit(True)
         Else
             MyBase.OnCellBeginEdit(e)
         End If
     End Sub
+
+    ' Removing a row of a bound grid deletes its bound row, as in .NET (Mono's DataGridView drops the
+    ' grid row only and leaves the DataRow in the table).
+    Protected Overrides Function CreateRowsInstance() As DataGridViewRowCollection
+        Return If(OnMono, New BoundRows(Me), MyBase.CreateRowsInstance())
+    End Function
+    Private Class BoundRows
+        Inherits DataGridViewRowCollection
+        Sub New(ByVal g As DataGridView)
+            MyBase.New(g)
+        End Sub
+        ' RemoveAt comes here too. The current cell leaves first and then moves to the row taking its
+        ' place, as in .NET (Mono's grid otherwise writes the open edit into the next row).
+        Public Overrides Sub Remove(ByVal row As DataGridViewRow)
+            Dim v As DataRowView = TryCast(row.DataBoundItem, DataRowView)
+            If v Is Nothing Then MyBase.Remove(row) : Exit Sub
+            Dim c As Point = DataGridView.CurrentCellAddress, i As Integer = row.Index
+            DataGridView.CurrentCell = Nothing
+            v.Delete()
+            If c.Y >= 0 AndAlso Count > 0 Then DataGridView.CurrentCell = DataGridView(c.X, Math.Min(If(i < c.Y, c.Y - 1, c.Y), Count - 1))
+        End Sub
+    End Class
 
 End Class

@@ -495,11 +495,22 @@ Module Module1
 
 
     ''' <summary>
-    ''' Mono では Dispose で閉じたモーダル画面の呼出元が使用不可のまま残るため、アイドル時に
-    ''' 最前のモーダル画面（無ければ最後の画面）を使用可に戻す。メニューの Load で登録する。
+    ''' Mono の画面処理の違いへの対処。アイドル時に行う（メニューの Load で登録する）。
+    ''' ・Dispose で閉じたモーダル画面の呼出元が使用不可のまま残るため、最前のモーダル画面（無ければ最後の画面）を使用可に戻す。
+    ''' ・MessageBox は表示中の画面を Owner にし、閉じた後も残すため、両方が GC されると終了処理で落ちる。
+    '''   開いた画面を覚えておき、閉じた子画面の Owner を外す。
     ''' </summary>
-    Public Sub subモーダル画面復帰(ByVal sender As Object, ByVal e As EventArgs)
-        Dim forms = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso Not f.IsDisposed).ToList()
+    Private mdl_開いた画面 As New List(Of Form)
+    Public Sub subアイドル時画面処理(ByVal sender As Object, ByVal e As EventArgs)
+        Dim forms As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
+        mdl_開いた画面.AddRange(forms.Except(mdl_開いた画面).ToList())
+        For Each f As Form In mdl_開いた画面.ToList()
+            For Each o As Form In f.OwnedForms
+                If Not o.Visible Then o.Owner = Nothing
+            Next
+            If Not forms.Contains(f) Then mdl_開いた画面.Remove(f)
+        Next
+        forms = forms.Where(Function(f) f.Visible AndAlso Not f.IsDisposed).ToList()
         Dim top As Form = If(forms.LastOrDefault(Function(f) f.Modal), forms.LastOrDefault())
         If top IsNot Nothing AndAlso Not top.Enabled Then top.Enabled = True
     End Sub

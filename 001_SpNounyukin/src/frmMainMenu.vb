@@ -1,8 +1,8 @@
 Public Class frmMainMenu
 
     Private Sub frmMainMenu_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        RemoveHandler Application.Idle, AddressOf subモーダル画面復帰
-        AddHandler Application.Idle, AddressOf subモーダル画面復帰
+        RemoveHandler Application.Idle, AddressOf subアイドル時画面処理
+        AddHandler Application.Idle, AddressOf subアイドル時画面処理
         sub年度表示()
     End Sub
 

@@ -248,7 +248,7 @@ Partial Public Class TLfrmMasterCsvInput
             ' The year key must equal the 年度 that the INSERT below writes. Keep this conversion
             ' and the one in Case 0 in step, or a rerun leaves the previous import's rows for that
             ' year in place.
-            s_sql &= " where 年度=" & CDec(txt取込年度.Text) + mdl_西暦開始年
+            s_sql &= " where 年度=" & CDec(txt取込年度.Text) + 1988
             Dim cmd As New OleDb.OleDbCommand(s_sql, rs1)
             Dim reccount As Integer = cmd.ExecuteNonQuery()
 

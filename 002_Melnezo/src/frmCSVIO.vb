@@ -376,7 +376,7 @@ Public Class frmCSVIO
                     Dim newRow As DataRow = pDt.NewRow
                     For i As Integer = 0 To splitStr.Length - 1
                         If i <> 16 Then
-                            newRow(i) = splitStr(i).Replace("@@cmm@@", ",")
+                            If splitStr(i) <> "" OrElse pDt.Columns(i).DataType Is GetType(String) Then newRow(i) = splitStr(i).Replace("@@cmm@@", ",")
                         Else
                             ' Seqn stays 0 here and rowCounter is raised after use, so new rows
                             ' get 0, 1, 2 in this column.

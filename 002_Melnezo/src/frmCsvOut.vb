@@ -60,9 +60,9 @@ Public Class frmCsvOut
                                 heads1 = ""
                                 For loop2 As Integer = 0 To cDb.pTable.Columns.Count - 1
                                     If heads1 = "" Then
-                                        heads1 = CStr(cDb.pTable.Rows(loop1).Item(loop2))
+                                        heads1 = cDb.pTable.Rows(loop1).Item(loop2) & ""
                                     Else
-                                        heads1 &= "," & fncMojiRep(CStr(cDb.pTable.Rows(loop1).Item(loop2)), ",", ".")
+                                        heads1 &= "," & fncMojiRep(cDb.pTable.Rows(loop1).Item(loop2) & "", ",", ".")
                                     End If
                                 Next
                                 sr.WriteLine(heads1)

@@ -206,9 +206,8 @@ Public Class frmDbBackUp2
                     Else
 
                         ' The live database is moved into the bk folder under the startup path
-                        ' before the chosen file is copied over it. If that folder is missing,
-                        ' Move throws, the catch reports failure, and the live file stays in
-                        ' place.
+                        ' (made when missing) before the chosen file is copied over it.
+                        System.IO.Directory.CreateDirectory(Application.StartupPath + "\bk")
                         System.IO.File.Move(msg3, Application.StartupPath + "\bk\" + Now.ToString("yyyyMMddHHmmss") + "_Kaikei.mdb")
 
                         System.IO.File.Copy(lbl保存先fo.Text, msg3, True)

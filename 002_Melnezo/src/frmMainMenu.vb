@@ -6,8 +6,8 @@ Imports System.Data.OleDb
 Public Class frmMainMenu
 
     Private Sub frmMainMenu_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        RemoveHandler Application.Idle, AddressOf subモーダル画面復帰
-        AddHandler Application.Idle, AddressOf subモーダル画面復帰
+        RemoveHandler Application.Idle, AddressOf subアイドル時画面処理
+        AddHandler Application.Idle, AddressOf subアイドル時画面処理
         Try
             '作業用ローカルDB（印刷・確認画面のワークテーブル）
             kaikeiMdbLocal = Application.StartupPath & "\Data\KaikeiLocal.mdb"

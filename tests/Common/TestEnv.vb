@@ -11,7 +11,7 @@ Public Module TestEnv
     ''' <summary>The checkout's root (the folder holding stubs/).</summary>
     Public ReadOnly Property RepoRoot As String
         Get
-            Dim d As String = Path.GetDirectoryName(GetType(TestEnv).Assembly.Location)
+            Dim d As String = Path.GetDirectoryName(New Uri(GetType(TestEnv).Assembly.CodeBase).LocalPath)
             Do Until Directory.Exists(Path.Combine(d, "stubs"))
                 d = Path.GetDirectoryName(d)
             Loop
@@ -86,7 +86,12 @@ Public Module TestEnv
         Answers.Clear()
         mSeen.Clear()
         OnDialog = pOnDialog
-        If mTimer Is Nothing Then mTimer = New Timer With {.Interval = 100}
+        ' as the menus do: Mono's idle-time clean-up after closed dialogs
+        RemoveHandler Application.Idle, AddressOf Module1.subアイドル時画面処理
+        AddHandler Application.Idle, AddressOf Module1.subアイドル時画面処理
+        ' a WinForms timer ticks only on the thread that made it, and xunit may run each test on another
+        If mTimer IsNot Nothing Then mTimer.Dispose()
+        mTimer = New Timer With {.Interval = 100}
         mTimer.Start()
     End Sub
 

@@ -13,7 +13,7 @@ Public Class ChoboTests
         Exec(mdb, "insert into 同一通帳管理 values('02','特別会計','同一通帳１',?)", y)
         Exec(mdb, "insert into 同一通帳管理 values('03','旅行会計','しない',?)", y)
         Dim m As New frmMainMenu
-        m.Show()
+        m.Show() : Pump(100)
         Return m
     End Function
 

@@ -19,7 +19,7 @@ Public Class ChoshoTests
         Exec(mdb, "insert into 書式決裁者マスタ values(2,'校長','教頭','事務長','','','','')")
         Exec(mdb, "insert into 出力調書マスタ values('01','一般会計',?,?,?,?)", p支出, p戻入, p収入, p戻出)
         Dim m As New frmMainMenu
-        m.Show()
+        m.Show() : Pump(100)
         Return m
     End Function
 
@@ -94,7 +94,7 @@ Public Class ChoshoTests
             AddRow(4, "010002", "収入", -300, 1)
             Watch(Nothing)
             Using p As New frmPrnChosho
-                p.Show()
+                p.Show() : Pump(100)
                 p.Button1.PerformClick()
                 kinds = String.Join(" ", CType(GetType(frmPrnChosho).GetField("DtPrn", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(p), DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("調書") & r("金額")))
             End Using

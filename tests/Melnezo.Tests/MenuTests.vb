@@ -31,7 +31,7 @@ Public Class MenuTests
         For Each sm In {4, Today.Month Mod 12 + 1}
             Login(sm)
             Using m As New frmMainMenu
-                m.Show()
+                m.Show() : Pump(100)
                 Dim y As Integer = FiscalYear(sm)
                 Assert.Equal(sm, mdl_startMonth)
                 Assert.Equal("令和", mdl_gengo)
@@ -70,7 +70,7 @@ Public Class MenuTests
                      End Sub)
         Dim kihon As String = MenuTests.Kihon()
         Using m As New frmMainMenu
-            m.Show()
+            m.Show() : Pump(100)
             Dim expected As New Dictionary(Of Integer, String) From {
                 {1, "frmShusiInput3"}, {2, "frmShusiInput1 frmYosanInput frmYosanInput"}, {3, "frmYosanZogenInput"},
                 {4, "frmShusi修正検索"}, {5, "frmSelect処理"}, {6, "frmKamokuShukei"}, {7, "frmPrnNikkei"},
@@ -105,7 +105,7 @@ Public Class MenuTests
                                                   d.Button12.PerformClick()
                                               End Sub))
             Using f As New __frm会計名
-                f.Show()
+                f.Show() : Pump(100)
                 f.Button1.PerformClick()
                 Assert.Equal("一般会計", CType(f.DgvEx1.DataSource, DataTable).Rows(0)(1))
                 name = "特別会計"

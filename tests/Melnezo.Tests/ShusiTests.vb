@@ -11,7 +11,7 @@ Public Class ShusiTests
     Friend Shared Function Start() As String
         Dim mdb As String = MenuTests.Login()
         Using m As New frmMainMenu
-            m.Show()
+            m.Show() : Pump(100)
         End Using
         Y = MenuTests.FiscalYear(4)
         For Each r In {({"010001", "一般会計", "会費", "PTA会費", "収入", "01", 3, 0}), ({"010002", "一般会計", "会議費", "茶菓代", "支出", "01", 0, 0}),
@@ -48,7 +48,7 @@ Public Class ShusiTests
                        d.Close()
                    End Sub
         Using f As New frmShusiInput3
-            f.Show()
+            f.Show() : Pump(100)
             Enter(f, 5, "010001", "5月分会費", 3000)
             Enter(f, 5, "010002", "会議茶菓", 800)
             Enter(f, 6, "010002", "研修茶菓", 1200)
@@ -63,7 +63,7 @@ Public Class ShusiTests
 
         ' correct: the row is shown, saved, and the screen finishes through the voucher print
         Using f As New frmShusiInput3 With {.prSeq = 2}
-            f.Show()
+            f.Show() : Pump(100)
             Assert.Equal("会議茶菓", f.txt摘要.Text)
             Assert.Equal("会議費", f.lbl目.Text)
             Type(f.txt支出額, 900)
@@ -76,7 +76,7 @@ Public Class ShusiTests
 
         ' delete, after the confirmation (No keeps the row)
         Using f As New frmShusiInput3 With {.prSeq = 1}
-            f.Show()
+            f.Show() : Pump(100)
             Answers.Enqueue(DialogResult.No)
             f.Button3.PerformClick()
             Assert.Equal(1L, Scalar(mdb, "select count(*) from 会計管理 where SEQ=1"))
@@ -98,7 +98,7 @@ Public Class ShusiTests
                        s.Button1.PerformClick()
                    End Sub
         Using f As New frmShusiInput3 With {.prKaikeiKbn = "01"}
-            f.Show()
+            f.Show() : Pump(100)
             For Each box In {f.txtコード, f.txt摘要, f.txt支払先}
                 box.Select()
                 f.Button5.PerformClick()
@@ -112,7 +112,7 @@ Public Class ShusiTests
     Public Sub ShusiInput3_RefusesDateOutsideYearUnknownCodeAndMissingAmount()
         Dim mdb As String = Start()
         Using f As New frmShusiInput3
-            f.Show()
+            f.Show() : Pump(100)
             Type(f.txt年, Y - 2018, f.txt月, 5, f.txt日, 10, f.txtコード, "999999", f.txt摘要, "x")
             Assert.Contains(Messages, Function(m) m.Contains("コードが会計科目マスタに設定されていません"))
             Assert.Same(f.txtコード, f.ActiveControl)   ' the user stays in the code box
@@ -134,7 +134,7 @@ Public Class ShusiTests
         For Each auth In {"", "特別会計"}
             mdl_Auth = auth
             Using f As New frmShusiInput1 With {.prType = 1}
-                f.Show()
+                f.Show() : Pump(100)
                 Dim n As Integer = f.DgvEx1.Rows.Count
                 f.DgvEx1.CurrentCell = f.DgvEx1(1, n - 1)   ' a click on the last name
                 f.Button1.PerformClick()
@@ -143,7 +143,7 @@ Public Class ShusiTests
             End Using
         Next
         Using f As New frmShusiInput1 With {.prType = 1}
-            f.Show()
+            f.Show() : Pump(100)
             f.Button2.PerformClick()
             Assert.Equal("", f.prName)   ' cancelled
         End Using
@@ -153,7 +153,7 @@ Public Class ShusiTests
     Private Shared Function SearchData() As String
         Dim mdb As String = Start()
         Using f As New frmShusiInput3
-            f.Show()
+            f.Show() : Pump(100)
             Enter(f, 5, "010001", "5月分会費", 3000)
             Enter(f, 6, "010002", "会議茶菓", 800)
         End Using
@@ -171,7 +171,7 @@ Public Class ShusiTests
     Public Sub Search_FiltersAndTotals()
         SearchData()
         Using f As New frmShusi修正検索
-            f.Show()
+            f.Show() : Pump(100)
             Assert.Equal(4, f.DgvEx1.Rows.Count)   ' the year's rows only
             Dim count = Function(c As CheckBox, box As Control, text As String) As Integer
                             f.Button2.PerformClick()
@@ -208,7 +208,7 @@ Public Class ShusiTests
                        d.Close()
                    End Sub
         Using f As New frmShusi修正検索
-            f.Show()
+            f.Show() : Pump(100)
             For Each row In {0, 1, 2, 3}   ' SEQ 4 (initial budget), 3 (increase), 2, 1
                 f.DgvEx1.CurrentCell = f.DgvEx1(0, row)
                 f.Button7.PerformClick()
@@ -244,14 +244,14 @@ Public Class ShusiTests
     Public Sub KamokuShukei_RegistersOneDaysFeesAsReceipts()
         Dim mdb As String = Start()
         Using f As New frmShusiInput3
-            f.Show()
+            f.Show() : Pump(100)
             Enter(f, 5, "010001", "手入力", 100)
         End Using
         FeeData()
         Try
             For Each pass In {1, 2}   ' the second registration replaces the first
                 Using f As New frmKamokuShukei
-                    f.Show()
+                    f.Show() : Pump(100)
                     f.txt年.Text = CStr(Y - 2018) : f.txt月.Text = "5" : f.txt日.Text = "10"
                     f.Button5.PerformClick()
                     Assert.Equal(2, f.DgvEx1.Rows.Count)
@@ -275,7 +275,7 @@ Public Class ShusiTests
         FeeData()
         Try
             Using f As New frmKamokuShukei
-                f.Show()
+                f.Show() : Pump(100)
                 f.Button12.PerformClick()
                 Assert.Contains(Messages, Function(m) m.Contains("入金日を指定し、データ抽出をしてください"))
                 f.txt年.Text = CStr(Y - 2018) : f.txt月.Text = "13" : f.txt日.Text = "1"

@@ -14,7 +14,7 @@ Public Class SystemTests
         ' checked and nobody gets in, not even admin.
         WatchDialogs()
         Using f As New frmログイン
-            f.Show()
+            f.Show() : Pump(100)
             f.txtUser.Text = "admin"
             f.txtPass.Text = "pass"
             Assert.ThrowsAny(Of Exception)(Sub() f.Button1.PerformClick())
@@ -29,7 +29,7 @@ Public Class SystemTests
         Exec(mdb, "delete from 管理")
         WatchDialogs()
         Using f As New frmStartMonth
-            f.Show()
+            f.Show() : Pump(100)
             Assert.Equal("4", f.txt年.Text)
             f.txt年.Text = "13"
             f.Button1.PerformClick()
@@ -50,7 +50,7 @@ Public Class SystemTests
         Exec(mdb, "insert into 会計科目マスタ values(4,'010001','一般会計','一般会計','入学金','','収入','','','01',?,1,'0001',0,0)", y)
         WatchDialogs()
         Using n As New frmNendoChange
-            n.Show()
+            n.Show() : Pump(100)
             For Each t In {"x", CStr(mdl_nendo + 2), CStr(mdl_nendo + 1)}
                 n.txt年度.Text = t
                 n.Button1.PerformClick()
@@ -68,11 +68,76 @@ Public Class SystemTests
         MasterTests.Start(1)
         WatchDialogs()
         Using n As New frmNendoChange
-            n.Show()
+            n.Show() : Pump(100)
             n.txt年度.Text = CStr(mdl_nendo + 1)
             n.Button1.PerformClick()
         End Using
         Assert.Equal(Today.Year + 1, mdl_nendo + mdl_西暦開始年)
+    End Sub
+
+    <Fact>
+    Public Sub DbBackUp_BacksUpToAFolderAndRestoresKeepingTheLiveFileUnderBk()
+        Dim mdb As String = MasterTests.Start()
+        ' the settings file names the folder holding DataSP2015\Kaikei.mdb, as the login reads it
+        mdl_AccSettei = Path.Combine(NewFolder(), "acc.dat")
+        File.WriteAllText(mdl_AccSettei, Path.GetDirectoryName(Path.GetDirectoryName(mdb)), SJis)
+        Exec(mdb, "insert into 摘要マスタ values(1,'会議費')")
+        Dim dir As String = NewFolder()
+        WatchDialogs(Sub(f) MasterTests.ChooseFolder(f, dir))
+        Using f As New frmDbBackUp2
+            f.Show() : Pump(100)
+            f.Button12.PerformClick()
+            f.btnFoLder.PerformClick()
+            f.Button12.PerformClick()
+        End Using
+        Dim bak As String = Directory.GetFiles(dir).Single()
+        Assert.Matches("\d{14}_Kaikei\.mdb$", bak)
+        Assert.Contains("フォルダを指定してください", Messages(0))
+        Assert.Contains("バックアップが終了しました", Messages(1))
+        Exec(mdb, "delete from 摘要マスタ")
+        Dim kept As New List(Of String)
+        Dim bk As String = Path.Combine(Application.StartupPath, "bk")
+        Dim before As String() = If(Directory.Exists(bk), Directory.GetFiles(bk), {})
+        Try
+            Answers.Enqueue(DialogResult.No)
+            Using f As New frmDbBackUp2
+                f.Show() : Pump(100)
+                f.RadioButton2.Checked = True
+                f.lbl保存先fo.Text = bak
+                f.Button12.PerformClick()
+                Assert.Equal(0L, Scalar(mdb, "select count(*) from 摘要マスタ"))
+                f.Button12.PerformClick()
+            End Using
+            kept.AddRange(Directory.GetFiles(bk).Except(before))
+            Assert.Contains("リストアが終了しました", Messages.Last())
+            Assert.Equal(1L, Scalar(mdb, "select count(*) from 摘要マスタ"))
+            Assert.Equal(0L, Scalar(kept.Single(), "select count(*) from 摘要マスタ"))
+        Finally
+            kept.ForEach(Sub(x) File.Delete(x))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 会計名_GoesOnToTheMainMenuAndBack()
+        MasterTests.Start()
+        Dim kihon As String = MenuTests.Kihon()
+        Try
+            Exec(kihon, "insert into 会計名 values('01','一般会計')")
+            Dim shown As Boolean = True
+            WatchDialogs(Sub(f) f.BeginInvoke(Sub()
+                                                  shown = Application.OpenForms.OfType(Of __frm会計名).Single().Visible
+                                                  DirectCast(f, frmMainMenu).Button26.PerformClick()
+                                              End Sub))
+            Using f As New __frm会計名
+                f.Show() : Pump(100)
+                f.Button3.PerformClick()
+                Assert.False(shown)
+                Assert.True(f.Visible)
+            End Using
+            Assert.Equal(0, Messages.Count)
+        Finally
+            File.Delete(kihon)
+        End Try
     End Sub
 
 End Class

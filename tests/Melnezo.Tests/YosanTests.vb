@@ -27,7 +27,7 @@ Public Class YosanTests
                        f.Button12.PerformClick()
                    End Sub
         Using m As New frmMainMenu
-            m.Show()
+            m.Show() : Pump(100)
             m.Button2.PerformClick()
             m.Button2.PerformClick()   ' again: the rows are shown and updated, not added
         End Using
@@ -49,13 +49,13 @@ Public Class YosanTests
     Public Sub YosanZogen_EntersCorrectsAndDeletesAnIncrease()
         Dim mdb As String = ShusiTests.Start()
         Using f As New frmYosanZogenInput
-            f.Show()
+            f.Show() : Pump(100)
             Enter(f, 9, "010002", "補正", "-2000")
         End Using
         Dim t As DataTable = Query(mdb, "select SEQ,収支,予算額,予算取込フラグ,伝番,支出調書,項,節,摘要 from 会計管理")
         Assert.Equal("1 支出予算 -2000 0 0 0 一般会計 茶菓代 補正", String.Join(" ", t.Rows(0).ItemArray))
         Using f As New frmYosanZogenInput With {.prSeq = 1}
-            f.Show()
+            f.Show() : Pump(100)
             Assert.Equal("-2,000", f.txt予算額.Text)
             ShusiTests.Type(f.txt予算額, -2500)
             f.Button12.PerformClick()
@@ -64,7 +64,7 @@ Public Class YosanTests
         Assert.Equal(-2500L, Scalar(mdb, "select 予算額 from 会計管理 where SEQ=1"))
         Assert.Equal(2L, Scalar(mdb, "select count(*) from 処理履歴 where 処理='予算増減入力'"))
         Using f As New frmYosanZogenInput With {.prSeq = 1}
-            f.Show()
+            f.Show() : Pump(100)
             f.Button3.PerformClick()
         End Using
         Assert.Equal(0L, Scalar(mdb, "select count(*) from 会計管理"))
@@ -80,7 +80,7 @@ Public Class YosanTests
                        s.Button1.PerformClick()
                    End Sub
         Using f As New frmYosanZogenInput With {.prKaikeiKbn = "02"}
-            f.Show()
+            f.Show() : Pump(100)
             For Each box In {f.txtコード, f.txt摘要}
                 box.Select()
                 f.Button5.PerformClick()
@@ -93,7 +93,7 @@ Public Class YosanTests
     Public Sub YosanZogen_RefusesDateOutsideYearUnknownCodeAndNoAmount()
         Dim mdb As String = ShusiTests.Start()
         Using f As New frmYosanZogenInput
-            f.Show()
+            f.Show() : Pump(100)
             ShusiTests.Type(f.txt年, ShusiTests.Y - 2018, f.txt月, 5, f.txt日, 15, f.txtコード, "123456", f.txt摘要, "x")
             Assert.Contains(Messages, Function(m) m.Contains("コードが会計科目マスタに設定されていません"))
             Assert.Same(f.txtコード, f.ActiveControl)

@@ -48,7 +48,7 @@ Friend Module NyukinData
     ''' <summary>Shows a screen and lets it load.</summary>
     Public Function Open(Of T As {Form, New})() As T
         Dim f As New T
-        f.Show()
+        f.Show() : Pump(100)
         TestEnv.Pump(100)
         Return f
     End Function

@@ -61,7 +61,7 @@ Public Class StartTests
                               End Sub)
         Exec(db, "insert into ユーザー values ('tanaka', 'pw1')")
         Using f As New ログイン
-            f.Show()
+            f.Show() : Pump(100)
             f.txtUser.Text = "tanaka"
             f.txtPass.Text = "pw2"
             f.Button1.PerformClick()
@@ -98,7 +98,7 @@ Public Class StartTests
                             End Sub))
         Module1.mdl_西暦年度 = 2019
         Using m As New frmMainMenu
-            m.Show()
+            m.Show() : Pump(100)
             Assert.Contains("2019年度", m.Text)
             For i As Integer = 1 To 30
                 CType(m.Controls("Button" & i), Button).PerformClick()
@@ -119,7 +119,7 @@ Public Class StartTests
         Dim db As String = 起動()
         Exec(db, "insert into 地区 (地区CD, 地区名) values (1, '東')")
         Using f As New frmDataMainte
-            f.Show()
+            f.Show() : Pump(100)
             f.CmbTable.SelectedItem = "地区"
             f.Button1.PerformClick()
             f.DDgvEx1.CurrentCell = f.DDgvEx1.Rows(0).Cells("地区名")
@@ -135,7 +135,7 @@ Public Class StartTests
     Public Sub LeavingTheMenu_BacksUpThenCompacts_OrReportsAFailedBackup()
         Dim db As String = 起動()
         Using m As New frmMainMenu
-            m.Show()
+            m.Show() : Pump(100)
             m.Button31.PerformClick()
         End Using
         Assert.Single(Directory.GetFiles(mBk, CInt(Today.DayOfWeek) & "_納入金管理DATA2.mdb", SearchOption.AllDirectories))
@@ -146,7 +146,7 @@ Public Class StartTests
         ' no database to copy: the backup fails, is reported, and nothing is compacted
         Module1.AccdbPath = NewFolder()
         Using m As New frmMainMenu
-            m.Show()
+            m.Show() : Pump(100)
             m.Close()
         End Using
         Assert.Contains("バックアップが異常終了しました", Messages.Single())
@@ -165,7 +165,7 @@ Public Class StartTests
                                            End Sub))
         Exec(db, "insert into 地区 (地区CD, 地区名) values (1, '東')")
         Using m As New frmMainMenu
-            m.Show()
+            m.Show() : Pump(100)
             m.Button4.PerformClick()
             Pump(200)
             m.Button26.PerformClick()
