@@ -65,7 +65,9 @@ Public Class DgvEx
         Dim v As DataView = If(OnMono AndAlso DataSource IsNot Nothing, TryCast(CType(BindingContext(DataSource, DataMember), CurrencyManager).List, DataView), Nothing)
         If v IsNot Nothing AndAlso Rows(e.RowIndex).IsNewRow Then
             e.Cancel = True
-            v.Table.Rows.Add()
+            Dim r As DataRow = v.Table.Rows.Add()
+            ' A row that the view's filter hides leaves the new row unbound: it is taken away again.
+            If Rows(e.RowIndex).IsNewRow Then r.Delete() : Exit Sub
             MyBase.OnRowEnter(New DataGridViewCellEventArgs(e.ColumnIndex, e.RowIndex))
             CurrentCell = Me(e.ColumnIndex, e.RowIndex)
             BeginEdit(True)
@@ -73,6 +75,37 @@ Public Class DgvEx
             MyBase.OnCellBeginEdit(e)
         End If
     End Sub
+
+    ' When its window is made or it takes a binding context the grid does not make its new row current,
+    ' as in .NET (Mono's DataGridView does, raising the new row's events before any row is bound).
+    Private mBinding As Boolean
+    Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
+        Dim b As Boolean = mBinding
+        mBinding = OnMono
+        Try
+            MyBase.OnHandleCreated(e)
+        Finally
+            mBinding = b
+        End Try
+    End Sub
+    Protected Overrides Sub OnBindingContextChanged(ByVal e As EventArgs)
+        Dim b As Boolean = mBinding
+        mBinding = OnMono
+        Try
+            MyBase.OnBindingContextChanged(e)
+        Finally
+            mBinding = b
+        End Try
+    End Sub
+    Protected Overrides Function SetCurrentCellAddressCore(ByVal columnIndex As Integer, ByVal rowIndex As Integer, ByVal setAnchorCellAddress As Boolean, ByVal validateCurrentCell As Boolean, ByVal throughMouseClick As Boolean) As Boolean
+        If mBinding AndAlso rowIndex >= 0 AndAlso rowIndex = NewRowIndex Then Return False
+        Return MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
+    End Function
+    ' EndEdit leaves the focus where it is, as in .NET (Mono's DataGridView takes it back, so a button
+    ' whose click checks that it holds the focus does nothing after a handler ends the grid's edit).
+    Public Overloads Function EndEdit() As Boolean
+        Return MyBase.EndEdit(If(OnMono AndAlso Not ContainsFocus, DataGridViewDataErrorContexts.LeaveControl, DataGridViewDataErrorContexts.Commit))
+    End Function
 
     ' Removing a row of a bound grid deletes its bound row, as in .NET (Mono's DataGridView drops the
     ' grid row only and leaves the DataRow in the table).

@@ -50,7 +50,7 @@ Public Class MasterTests
     ''' <summary>Clicks b after the grid commits its row, as .NET's grid does when it loses the focus (Mono's does not).</summary>
     Friend Shared Sub Click(ByVal g As DataGridView, ByVal b As Button)
         b.Select()
-        g.EndEdit()
+        g.EndEdit(DataGridViewDataErrorContexts.LeaveControl)
         If g.DataSource IsNot Nothing Then g.BindingContext(g.DataSource).EndCurrentEdit()
         b.PerformClick()
     End Sub
@@ -82,7 +82,7 @@ Public Class MasterTests
         Assert.Equal("普通会計 普通会計", Rows(Query(mdb, "select 項,会計名 from 会計科目マスタ")))
     End Sub
 
-    <Fact(Skip:="Mono's grid gives its new row no bound row until typing, so this screen's CellEnter/CellValidated read Nothing there and its 4-digit check keeps the focus from F12 (open)")>
+    <Fact>
     Public Sub KaikeiM_SavesCodesRenamesLedgerDeletesAndExports()
         Dim mdb As String = Start()
         Dim y As Integer = mdl_nendo + mdl_西暦開始年
