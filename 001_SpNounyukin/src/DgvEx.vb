@@ -24,11 +24,25 @@ Public Class DgvEx
         End If
     End Function
 
+    ' A key typed into a cell being edited reaches the form's KeyPreview first, as in .NET (Mono's grid keeps
+    ' the keys that its text box takes from the form, so F12 in a cell does not save).
+    Protected Overrides Function ProcessKeyPreview(ByRef m As Message) As Boolean
+        Dim c As IDataGridViewEditingControl = TryCast(EditingControl, IDataGridViewEditingControl)
+        If OnMono AndAlso m.Msg = &H100 AndAlso Parent IsNot Nothing AndAlso c IsNot Nothing AndAlso c.EditingControlWantsInputKey(CType(m.WParam.ToInt32(), Keys) Or ModifierKeys, False) Then
+            Dim a() As Object = {m}
+            If CBool(GetType(Control).GetMethod("ProcessKeyPreview", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Parent, a)) Then Return True
+        End If
+        Return MyBase.ProcessKeyPreview(m)
+    End Function
+
     ' An EndEdit called from a CellValidating handler must not raise CellValidating again, as in
     ' .NET (Mono's DataGridView raises it again and overflows the stack).
     Private mValidating As Boolean
     Protected Overrides Sub OnCellValidating(ByVal e As DataGridViewCellValidatingEventArgs)
         If mValidating Then Exit Sub
+        ' An added row (below) with nothing typed into it is still the new row, whose cells .NET's handlers do
+        ' not check (IsNewRow).
+        If mAdded IsNot Nothing AndAlso e.RowIndex = mAddedIndex AndAlso Not Typed(mAdded) AndAlso "".Equals(If(e.FormattedValue, "").ToString()) Then Exit Sub
         mValidating = True
         Try
             MyBase.OnCellValidating(e)
@@ -40,7 +54,7 @@ Public Class DgvEx
     ' Setting CurrentCell to Nothing leaves the row, which in .NET commits the row's edit to the
     ' bound table (Mono's DataGridView leaves it pending, and a save right after loses it).
     Protected Overrides Sub OnCurrentCellChanged(ByVal e As EventArgs)
-        If CurrentCell Is Nothing AndAlso DataSource IsNot Nothing AndAlso BindingContext IsNot Nothing Then BindingContext(DataSource, DataMember).EndCurrentEdit()
+        If CurrentCell Is Nothing AndAlso mAdded Is Nothing AndAlso DataSource IsNot Nothing AndAlso BindingContext IsNot Nothing Then BindingContext(DataSource, DataMember).EndCurrentEdit()
         MyBase.OnCurrentCellChanged(e)
     End Sub
 
@@ -65,10 +79,14 @@ Public Class DgvEx
         Dim v As DataView = If(OnMono AndAlso DataSource IsNot Nothing, TryCast(CType(BindingContext(DataSource, DataMember), CurrencyManager).List, DataView), Nothing)
         If v IsNot Nothing AndAlso Rows(e.RowIndex).IsNewRow Then
             e.Cancel = True
-            Dim r As DataRow = v.Table.Rows.Add()
-            ' A row that the view's filter hides leaves the new row unbound: it is taken away again.
-            If Rows(e.RowIndex).IsNewRow Then r.Delete() : Exit Sub
-            MyBase.OnRowEnter(New DataGridViewCellEventArgs(e.ColumnIndex, e.RowIndex))
+            If v.RowFilter = "" Then
+                v.Table.Rows.Add()
+                MyBase.OnRowEnter(New DataGridViewCellEventArgs(e.ColumnIndex, e.RowIndex))
+            Else
+                ' The filter would hide a row added to the table: the new row is entered again instead, which
+                ' adds a row to the view (SetCurrentCellAddressCore).
+                CurrentCell = Nothing
+            End If
             CurrentCell = Me(e.ColumnIndex, e.RowIndex)
             BeginEdit(True)
         Else
@@ -78,7 +96,7 @@ Public Class DgvEx
 
     ' When its window is made or it takes a binding context the grid does not make its new row current,
     ' as in .NET (Mono's DataGridView does, raising the new row's events before any row is bound).
-    Private mBinding As Boolean
+    Private mBinding As Boolean, mRemoving As Boolean
     Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
         Dim b As Boolean = mBinding
         mBinding = OnMono
@@ -98,14 +116,98 @@ Public Class DgvEx
         End Try
     End Sub
     Protected Overrides Function SetCurrentCellAddressCore(ByVal columnIndex As Integer, ByVal rowIndex As Integer, ByVal setAnchorCellAddress As Boolean, ByVal validateCurrentCell As Boolean, ByVal throughMouseClick As Boolean) As Boolean
-        If mBinding AndAlso rowIndex >= 0 AndAlso rowIndex = NewRowIndex Then Return False
-        Return MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
+        If mBinding AndAlso rowIndex >= 0 AndAlso rowIndex = NewRowIndex OrElse (mRemoving OrElse mAdding) AndAlso rowIndex >= 0 Then Return False
+        If mAdded IsNot Nothing AndAlso rowIndex <> mAddedIndex Then
+            ' The added row (below) is left: it goes into the table when something was typed into it, else it is
+            ' taken away again; untouched, it stands for the new row.
+            If IsCurrentCellInEditMode AndAlso Not EndEdit() Then Return False
+            Dim toNew As Boolean = rowIndex >= 0 AndAlso rowIndex = NewRowIndex
+            If toNew AndAlso Not Typed(mAdded) OrElse Not LeaveAdded() Then Return False
+            If toNew Then rowIndex = NewRowIndex
+        End If
+        Dim cm As CurrencyManager = If(OnMono AndAlso DataSource IsNot Nothing AndAlso rowIndex >= 0 AndAlso rowIndex = NewRowIndex, CType(BindingContext(DataSource, DataMember), CurrencyManager), Nothing)
+        Dim v As DataView = If(cm Is Nothing, Nothing, TryCast(cm.List, DataView))
+        If v Is Nothing OrElse v.RowFilter = "" OrElse rowIndex = CurrentCellAddress.Y Then Return MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
+        ' Entering the new row of a filtered view adds a row to the view first, as .NET does (a row added to the
+        ' table, as above, would be hidden by the filter). The row goes into the table when it is left.
+        If IsCurrentCellInEditMode AndAlso Not EndEdit() Then Return False
+        RemoveHandler cm.ListChanged, AddressOf OnAddedListChanged
+        AddHandler cm.ListChanged, AddressOf OnAddedListChanged
+        ' The view's position moves to the added row meanwhile, which the grid follows from here.
+        mAdding = True
+        Try
+            mAdded = v.AddNew()
+        Finally
+            mAdding = False
+        End Try
+        mAddedIndex = rowIndex
+        If MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick) Then Return True
+        mAdded.CancelEdit()
+        mAdded = Nothing
+        Return False
     End Function
+    Private mAdded As DataRowView, mAddedIndex As Integer, mAdding As Boolean
+    Private Shared Function Typed(ByVal v As DataRowView) As Boolean
+        Return Array.Exists(v.Row.ItemArray, Function(o) Not IsDBNull(o) AndAlso Not "".Equals(o))
+    End Function
+    ' Leaves the added row: into the table when something was typed into it, else taken away once the current
+    ' cell has left it.
+    Private Function LeaveAdded() As Boolean
+        If Not Typed(mAdded) AndAlso Not MyBase.SetCurrentCellAddressCore(-1, -1, False, False, False) Then Return False
+        EndAdded()
+        Return True
+    End Function
+    Private Sub EndAdded()
+        Dim a As DataRowView = mAdded
+        mAdded = Nothing
+        ' The grid does not move its current cell while the row goes (Mono's grid would move it onto the new row).
+        mRemoving = True
+        Try
+            If Typed(a) Then a.EndEdit() Else a.CancelEdit()
+        Finally
+            mRemoving = False
+        End Try
+    End Sub
+    ' Mono's DataView raises ItemAdded again when it takes in an added row, and its grid adds a second row
+    ' for it; that grid row goes.
+    Private Sub OnAddedListChanged(ByVal sender As Object, ByVal e As ComponentModel.ListChangedEventArgs)
+        Dim n As Integer = CType(sender, CurrencyManager).Count
+        If mAdded IsNot Nothing AndAlso Not mAdded.IsNew Then mAdded = Nothing
+        If e.ListChangedType = ComponentModel.ListChangedType.ItemAdded AndAlso Rows.Count - If(AllowUserToAddRows, 1, 0) > n Then DirectCast(Rows, BoundRows).Drop(n)
+    End Sub
+    ' Leaving the grid leaves the added row too, as .NET does.
+    Private mLeaving As Boolean
+    Protected Overrides Sub OnLeave(ByVal e As EventArgs)
+        mLeaving = OnMono
+        Try
+            If mAdded IsNot Nothing AndAlso (Not IsCurrentCellInEditMode OrElse EndEdit()) Then LeaveAdded()
+            MyBase.OnLeave(e)
+        Finally
+            mLeaving = False
+        End Try
+    End Sub
     ' EndEdit leaves the focus where it is, as in .NET (Mono's DataGridView takes it back, so a button
-    ' whose click checks that it holds the focus does nothing after a handler ends the grid's edit).
+    ' whose click checks that it holds the focus does nothing after a handler ends the grid's edit; Mono
+    ' leaves the grid while its edit still holds the focus).
     Public Overloads Function EndEdit() As Boolean
-        Return MyBase.EndEdit(If(OnMono AndAlso Not ContainsFocus, DataGridViewDataErrorContexts.LeaveControl, DataGridViewDataErrorContexts.Commit))
+        Return MyBase.EndEdit(If(OnMono AndAlso (mLeaving OrElse Not ContainsFocus), DataGridViewDataErrorContexts.LeaveControl, DataGridViewDataErrorContexts.Commit))
     End Function
+
+    ' Columns that binding made stay when AutoGenerateColumns is turned off, and a later DataSource binds
+    ' them again by DataPropertyName, as in .NET (Mono's DataGridView drops them at the next binding).
+    Public Shadows Property AutoGenerateColumns() As Boolean
+        Get
+            Return MyBase.AutoGenerateColumns
+        End Get
+        Set(ByVal value As Boolean)
+            If OnMono AndAlso Not value Then
+                For Each c As DataGridViewColumn In Columns
+                    GetType(DataGridViewColumn).GetProperty("AutoGenerated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(c, False, Nothing)
+                Next
+            End If
+            MyBase.AutoGenerateColumns = value
+        End Set
+    End Property
 
     ' Removing a row of a bound grid deletes its bound row, as in .NET (Mono's DataGridView drops the
     ' grid row only and leaves the DataRow in the table).
@@ -117,6 +219,9 @@ Public Class DgvEx
         Sub New(ByVal g As DataGridView)
             MyBase.New(g)
         End Sub
+        Friend Sub Drop(ByVal i As Integer)
+            MyBase.Remove(Me(i))
+        End Sub
         ' RemoveAt comes here too. The current cell leaves first and then moves to the row taking its
         ' place, as in .NET (Mono's grid otherwise writes the open edit into the next row).
         Public Overrides Sub Remove(ByVal row As DataGridViewRow)
@@ -124,7 +229,15 @@ Public Class DgvEx
             If v Is Nothing Then MyBase.Remove(row) : Exit Sub
             Dim c As Point = DataGridView.CurrentCellAddress, i As Integer = row.Index
             DataGridView.CurrentCell = Nothing
-            v.Delete()
+            ' Meanwhile the current cell stays empty (Mono's grid moves it as the row goes and opens an edit
+            ' of the row at the index that the view has already freed).
+            Dim g As DgvEx = DirectCast(DataGridView, DgvEx)
+            g.mRemoving = True
+            Try
+                If v.Row.RowState <> DataRowState.Detached Then v.Delete()
+            Finally
+                g.mRemoving = False
+            End Try
             If c.Y >= 0 AndAlso Count > 0 Then DataGridView.CurrentCell = DataGridView(c.X, Math.Min(If(i < c.Y, c.Y - 1, c.Y), Count - 1))
         End Sub
     End Class

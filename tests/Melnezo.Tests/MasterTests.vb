@@ -13,21 +13,6 @@ Public Class MasterTests
         Return mdb
     End Function
 
-    ''' <summary>
-    ''' A row entered in the grid's new row. Mono's grid adds two rows when its new row is entered, so
-    ''' the row is added to the bound table as .NET does on the first keystroke there (pKey/pVal keep
-    ''' it inside a filtered view, as .NET shows a row being added); returns its index.
-    ''' </summary>
-    Friend Shared Function NewRow(ByVal g As DataGridView, Optional ByVal pKey As String = Nothing, Optional ByVal pVal As Object = Nothing) As Integer
-        Dim t As DataTable = If(TypeOf g.DataSource Is DataView, DirectCast(g.DataSource, DataView).Table, DirectCast(g.DataSource, DataTable))
-        g.CurrentCell = Nothing
-        Dim r As DataRow = t.NewRow()
-        If pKey IsNot Nothing Then r(pKey) = pVal
-        t.Rows.Add(r)
-        Pump(50)
-        Return g.Rows.Cast(Of DataGridViewRow).First(Function(x) TypeOf x.DataBoundItem Is DataRowView AndAlso DirectCast(x.DataBoundItem, DataRowView).Row Is r).Index
-    End Function
-
     ''' <summary>Types v into cell (c, r) as a user would; the cell is left by the next Type or click.</summary>
     Friend Shared Sub Type(ByVal g As DataGridView, ByVal r As Integer, ByVal c As Integer, ByVal v As Object)
         g.Select()
@@ -103,10 +88,13 @@ Public Class MasterTests
             Assert.Equal(2, f.DgvEx1.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
             Type(f.DgvEx1, 1, 2, "交通費")
             Type(f.DgvEx1, 0, 12, True)
+            Type(f.DgvEx1, 2, 0, "0003")
+            Type(f.DgvEx1, 2, 2, "印刷費")
+            f.DgvEx1.CurrentCell = f.DgvEx1(0, 3) ' a new row left untouched adds nothing
             Click(f.DgvEx1, f.Button9)
             Click(f.DgvEx1, f.Button12)
         End Using
-        Assert.Equal("010002 一般会計 交通費 支出 01 " & y & " 1 0002", Rows(Query(mdb, "select 会計名コード,項,目,収支,項1,年度,KCD,CODE from 会計科目マスタ")))
+        Assert.Equal("010002 一般会計 交通費 支出 01 " & y & " 1 0002|010003 一般会計 印刷費  01 " & y & " 1 0003", Rows(Query(mdb, "select 会計名コード,項,目,収支,項1,年度,KCD,CODE from 会計科目マスタ")))
         Assert.Equal("交通費", Scalar(mdb, "select 目 from 会計管理"))
         Using f As New frmKaikeiM
             f.Show() : Pump(100)
@@ -115,7 +103,7 @@ Public Class MasterTests
             f.Button13.PerformClick()
         End Using
         Assert.Equal("frmKaikeiMeiM", opened)
-        Assert.Equal({"会計コード,会計名(項),科目名(目),費目名(節),収支区分", "010002,一般会計,交通費,,支出"},
+        Assert.Equal({"会計コード,会計名(項),科目名(目),費目名(節),収支区分", "010002,一般会計,交通費,,支出", "010003,一般会計,印刷費,,"},
                      File.ReadAllLines(Path.Combine(dir, "会計マスタデータ.csv"), Text.Encoding.GetEncoding("shift_jis")))
     End Sub
 
