@@ -24,6 +24,32 @@ Public Class SystemTests
     End Sub
 
     <Fact>
+    Public Sub Login_BehindTheLicenceCheck_GivesTheUsersAuthAndRefusesWrongPasswordOrName()
+        Dim mdb As String = MenuTests.Login()
+        Exec(mdb, "insert into ユーザー values('suzuki','pw1','1')")
+        Dim got As String = ""
+        WatchDialogs(Sub(d)
+                         If TypeOf d Is frmMainMenu Then got &= "menu " : d.Close()
+                     End Sub)
+        For Each up In {"suzuki pw1", "suzuki pw2", "sato pw1"}
+            mdl_User = "-" : mdl_Auth = "-"
+            Using f As New frmログイン
+                f.Show() : Pump(100)
+                ' Load stops at the missing licence file; the test begins behind it, where Load sets the connection.
+                mdl_conn = Jet(mdb)
+                f.txtUser.Text = up.Split(" "c)(0)
+                f.txtPass.Text = up.Split(" "c)(1)
+                f.Button1.PerformClick()
+            End Using
+            got &= mdl_User & "/" & mdl_Auth & " "
+        Next
+        Assert.Equal("menu suzuki/1 /xaxa /- ", got)
+        Assert.Equal(2, Messages.Count)
+        Assert.Contains("パスワードが間違っています", Messages(0))
+        Assert.Contains("ユーザー名が間違っています", Messages(1))
+    End Sub
+
+    <Fact>
     Public Sub StartMonth_SavesMonthAndRefusesOutOfRange()
         Dim mdb As String = MasterTests.Start()
         Exec(mdb, "delete from 管理")
