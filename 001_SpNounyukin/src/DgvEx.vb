@@ -96,7 +96,7 @@ Public Class DgvEx
 
     ' When its window is made or it takes a binding context the grid does not make its new row current,
     ' as in .NET (Mono's DataGridView does, raising the new row's events before any row is bound).
-    Private mBinding As Boolean, mRemoving As Boolean
+    Private mBinding As Boolean
     Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
         Dim b As Boolean = mBinding
         mBinding = OnMono
@@ -116,7 +116,7 @@ Public Class DgvEx
         End Try
     End Sub
     Protected Overrides Function SetCurrentCellAddressCore(ByVal columnIndex As Integer, ByVal rowIndex As Integer, ByVal setAnchorCellAddress As Boolean, ByVal validateCurrentCell As Boolean, ByVal throughMouseClick As Boolean) As Boolean
-        If mBinding AndAlso rowIndex >= 0 AndAlso rowIndex = NewRowIndex OrElse (mRemoving OrElse mAdding) AndAlso rowIndex >= 0 Then Return False
+        If mBinding AndAlso rowIndex >= 0 AndAlso rowIndex = NewRowIndex OrElse mListChanging AndAlso rowIndex >= 0 Then Return False
         If mAdded IsNot Nothing AndAlso rowIndex <> mAddedIndex Then
             ' The added row (below) is left: it goes into the table when something was typed into it, else it is
             ' taken away again; untouched, it stands for the new row.
@@ -134,11 +134,11 @@ Public Class DgvEx
         RemoveHandler cm.ListChanged, AddressOf OnAddedListChanged
         AddHandler cm.ListChanged, AddressOf OnAddedListChanged
         ' The view's position moves to the added row meanwhile, which the grid follows from here.
-        mAdding = True
+        mListChanging = True
         Try
             mAdded = v.AddNew()
         Finally
-            mAdding = False
+            mListChanging = False
         End Try
         mAddedIndex = rowIndex
         If MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick) Then Return True
@@ -146,7 +146,9 @@ Public Class DgvEx
         mAdded = Nothing
         Return False
     End Function
-    Private mAdded As DataRowView, mAddedIndex As Integer, mAdding As Boolean
+    Private mAdded As DataRowView, mAddedIndex As Integer
+    ' While a row comes or goes under the grid, its current cell does not move (the grid is moved after).
+    Private mListChanging As Boolean
     Private Shared Function Typed(ByVal v As DataRowView) As Boolean
         Return Array.Exists(v.Row.ItemArray, Function(o) Not IsDBNull(o) AndAlso Not "".Equals(o))
     End Function
@@ -154,20 +156,17 @@ Public Class DgvEx
     ' cell has left it.
     Private Function LeaveAdded() As Boolean
         If Not Typed(mAdded) AndAlso Not MyBase.SetCurrentCellAddressCore(-1, -1, False, False, False) Then Return False
-        EndAdded()
-        Return True
-    End Function
-    Private Sub EndAdded()
         Dim a As DataRowView = mAdded
         mAdded = Nothing
         ' The grid does not move its current cell while the row goes (Mono's grid would move it onto the new row).
-        mRemoving = True
+        mListChanging = True
         Try
             If Typed(a) Then a.EndEdit() Else a.CancelEdit()
         Finally
-            mRemoving = False
+            mListChanging = False
         End Try
-    End Sub
+        Return True
+    End Function
     ' Mono's DataView raises ItemAdded again when it takes in an added row, and its grid adds a second row
     ' for it; that grid row goes.
     Private Sub OnAddedListChanged(ByVal sender As Object, ByVal e As ComponentModel.ListChangedEventArgs)
@@ -232,11 +231,11 @@ Public Class DgvEx
             ' Meanwhile the current cell stays empty (Mono's grid moves it as the row goes and opens an edit
             ' of the row at the index that the view has already freed).
             Dim g As DgvEx = DirectCast(DataGridView, DgvEx)
-            g.mRemoving = True
+            g.mListChanging = True
             Try
                 If v.Row.RowState <> DataRowState.Detached Then v.Delete()
             Finally
-                g.mRemoving = False
+                g.mListChanging = False
             End Try
             If c.Y >= 0 AndAlso Count > 0 Then DataGridView.CurrentCell = DataGridView(c.X, Math.Min(If(i < c.Y, c.Y - 1, c.Y), Count - 1))
         End Sub
