@@ -229,7 +229,9 @@ Namespace Global.System.Data.OleDb
             adapter.PrepareSelect()
             mBuilder = New SqliteCommandBuilder(adapter.Inner)
             ' Added after the builder's own handler, so it sees the final values: dates go in the stored form.
+            ' A row marked modified with no value changed gets no command from the builder and is skipped.
             AddHandler adapter.Inner.RowUpdating, Sub(s, e)
+                                                      If e.Command Is Nothing Then Exit Sub
                                                       For Each p As SqliteParameter In e.Command.Parameters
                                                           If TypeOf p.Value Is Date OrElse TypeOf p.Value Is String Then p.DbType = DbType.String : p.Value = JetSql.ToDb(p.Value)
                                                       Next

@@ -108,6 +108,25 @@ Public Class MasterTests
     End Sub
 
     <Fact>
+    Public Sub KaikeiM_SavesWhenARowWasOnlyPassedThrough()
+        Dim mdb As String = Start()
+        Dim y As Integer = mdl_nendo + mdl_西暦開始年
+        Exec(mdb, "insert into 同一通帳管理 values('01','一般会計','しない',?)", y)
+        Exec(mdb, "insert into 会計科目マスタ(開始月,会計名コード,会計名,項,目,節,収支,項1,年度,KCD,CODE) values(4,'010001','一般会計','一般会計','入学金','','収入','01',?,1,'0001')", y)
+        WatchDialogs()
+        Using f As New frmKaikeiM
+            f.Show() : Pump(100)
+            f.CmbKaikei.SelectedIndex = 0
+            f.DgvEx1.CurrentCell = f.DgvEx1(3, 0)
+            f.DgvEx1.CurrentCell = f.DgvEx1(2, 0)
+            Click(f.DgvEx1, f.Button12)
+            Assert.False(f.Visible)
+        End Using
+        Assert.Empty(Messages)
+        Assert.Equal("010001 入学金", Rows(Query(mdb, "select 会計名コード,目 from 会計科目マスタ")))
+    End Sub
+
+    <Fact>
     Public Sub TekiyoAndSiharaisaki_SaveNamesWithCodesRenumbered()
         Dim mdb As String = Start()
         WatchDialogs()
