@@ -76,6 +76,9 @@ Public Class DgvEx
         If Not OnMono OrElse DataSource Is Nothing OrElse e.RowIndex < 0 OrElse Not Rows(e.RowIndex).IsNewRow Then MyBase.OnRowEnter(e)
     End Sub
     Protected Overrides Sub OnCellBeginEdit(ByVal e As DataGridViewCellCancelEventArgs)
+        ' A key pressed with Ctrl begins no edit, as in .NET (Mono's grid begins one on the Ctrl key itself, and
+        ' its text box then takes Ctrl+V, so a screen's own paste on KeyDown never runs).
+        If OnMono AndAlso (ModifierKeys And Keys.Control) = Keys.Control Then e.Cancel = True : Exit Sub
         Dim v As DataView = If(OnMono AndAlso DataSource IsNot Nothing, TryCast(CType(BindingContext(DataSource, DataMember), CurrencyManager).List, DataView), Nothing)
         If v IsNot Nothing AndAlso Rows(e.RowIndex).IsNewRow Then
             e.Cancel = True
@@ -207,6 +210,43 @@ Public Class DgvEx
             MyBase.AutoGenerateColumns = value
         End Set
     End Property
+
+    ' A check box bound to a whole number is drawn ticked for 1, and a click or Space toggles it between 1
+    ' and 0, as in .NET (Mono's check box cell takes only True as ticked, so 1 showed unticked and stayed 1).
+    Protected Overrides Sub OnColumnAdded(ByVal e As DataGridViewColumnEventArgs)
+        If OnMono AndAlso e.Column.CellTemplate IsNot Nothing AndAlso e.Column.CellTemplate.GetType() Is GetType(DataGridViewCheckBoxCell) Then e.Column.CellTemplate = New NumberCheckBoxCell
+        MyBase.OnColumnAdded(e)
+    End Sub
+    Private Class NumberCheckBoxCell
+        Inherits DataGridViewCheckBoxCell
+        ' While the cell draws or toggles itself, a number reads as True or False.
+        Private mAsBoolean As Boolean
+        Protected Overrides Function GetValue(ByVal rowIndex As Integer) As Object
+            Dim v As Object = MyBase.GetValue(rowIndex)
+            Return If(mAsBoolean AndAlso Not TypeOf v Is Boolean AndAlso IsNumeric(v), CDbl(v) <> 0, v)
+        End Function
+        Protected Overrides Sub Paint(ByVal graphics As Graphics, ByVal clipBounds As Rectangle, ByVal cellBounds As Rectangle, ByVal rowIndex As Integer, ByVal elementState As DataGridViewElementStates, ByVal value As Object, ByVal formattedValue As Object, ByVal errorText As String, ByVal cellStyle As DataGridViewCellStyle, ByVal advancedBorderStyle As DataGridViewAdvancedBorderStyle, ByVal paintParts As DataGridViewPaintParts)
+            AsBoolean(Sub() MyBase.Paint(graphics, clipBounds, cellBounds, rowIndex, elementState, value, formattedValue, errorText, cellStyle, advancedBorderStyle, paintParts))
+        End Sub
+        Protected Overrides Sub OnContentClick(ByVal e As DataGridViewCellEventArgs)
+            AsBoolean(Sub() MyBase.OnContentClick(e))
+        End Sub
+        Protected Overrides Sub OnKeyUp(ByVal e As KeyEventArgs, ByVal rowIndex As Integer)
+            AsBoolean(Sub() MyBase.OnKeyUp(e, rowIndex))
+        End Sub
+        Public Overrides Sub PrepareEditingCellForEdit(ByVal selectAll As Boolean)
+            AsBoolean(Sub() MyBase.PrepareEditingCellForEdit(selectAll))
+        End Sub
+        Private Sub AsBoolean(ByVal pAction As Action)
+            Dim b As Boolean = mAsBoolean
+            mAsBoolean = True
+            Try
+                pAction()
+            Finally
+                mAsBoolean = b
+            End Try
+        End Sub
+    End Class
 
     ' Removing a row of a bound grid deletes its bound row, as in .NET (Mono's DataGridView drops the
     ' grid row only and leaves the DataRow in the table).
