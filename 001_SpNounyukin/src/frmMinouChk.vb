@@ -170,7 +170,7 @@ Public Class frmMinouChk
 
             For index As Integer = 0 To DDgvEx1.ColumnCount - 1
                 DDgvEx1.Columns(index).SortMode = DataGridViewColumnSortMode.NotSortable
-                If index = 1 Then
+                If DDgvEx1.Columns(index).DataPropertyName = "対象" Then
                     DDgvEx1.Columns(index).ReadOnly = False
                 Else
                     DDgvEx1.Columns(index).ReadOnly = True

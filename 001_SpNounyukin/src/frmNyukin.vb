@@ -136,7 +136,7 @@ Public Class frmNyukin
             For i As Integer = 0 To DDgvEx1.ColumnCount - 1
                 DDgvEx1.Columns(i).SortMode = DataGridViewColumnSortMode.NotSortable
                 ' Only the 対象 checkbox column stays editable. Every other column is read-only.
-                If i = 1 Then     '更新列
+                If DDgvEx1.Columns(i).DataPropertyName = "対象" Then     '更新列
                     DDgvEx1.Columns(i).ReadOnly = False
                 Else
                     DDgvEx1.Columns(i).ReadOnly = True

@@ -151,8 +151,8 @@ Public Class frmNyukinHimoku
 
             DDgvEx1.DataSource = DtSeito
 
-            ' These indices follow the select list in Button1_Click, with SSEQ at 0. 1 is 対象, 9 to
-            ' 12 are the amount columns, and 12 is 今回入金額, the only editable column besides 対象.
+            ' These indices count the designer's columns (対象 first), then those that binding adds.
+            ' 今回入金額 is the only editable column besides 対象.
             DDgvEx1.Columns(1).Frozen = True
             Lbl人数.Text = DtSeito.Rows.Count.ToString & " 名"
             '---フォントサイズ指定
@@ -170,7 +170,7 @@ Public Class frmNyukinHimoku
             DDgvEx1.Columns(12).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             For col As Integer = 0 To DDgvEx1.ColumnCount - 1
                 DDgvEx1.Columns(col).SortMode = DataGridViewColumnSortMode.NotSortable
-                If col = 1 Or col = 12 Then
+                If DDgvEx1.Columns(col).DataPropertyName = "対象" Or DDgvEx1.Columns(col).DataPropertyName = "今回入金額" Then
                     DDgvEx1.Columns(col).ReadOnly = False
                 Else
                     DDgvEx1.Columns(col).ReadOnly = True

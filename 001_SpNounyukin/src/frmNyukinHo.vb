@@ -135,8 +135,7 @@ Public Class frmNyukinHo
                 Next
                 Me.DDgvEx1.Columns("長子SSEQ").Visible = False
 
-                ' These indexes follow the select list in Button1_Click: 0 is 長子SSEQ, 1 is 対象, 7
-                ' to 10 are the amounts, and 10 is 今回入金額. Changing the select order shifts them.
+                ' These indexes count the designer's columns (対象 first), then 長子SSEQ that binding adds.
                 Me.DDgvEx1.Columns(2).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 Me.DDgvEx1.Columns(3).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 Me.DDgvEx1.Columns(4).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
@@ -149,8 +148,8 @@ Public Class frmNyukinHo
 
                 For cnt As Integer = 0 To Me.DDgvEx1.ColumnCount - 1
                     Me.DDgvEx1.Columns(cnt).SortMode = DataGridViewColumnSortMode.NotSortable
-                    ' Only column 1, the 対象 check box, is editable.
-                    If cnt = 1 Then
+                    ' Only the 対象 check box is editable.
+                    If Me.DDgvEx1.Columns(cnt).DataPropertyName = "対象" Then
                         Me.DDgvEx1.Columns(cnt).ReadOnly = False
                     Else
                         Me.DDgvEx1.Columns(cnt).ReadOnly = True

@@ -593,7 +593,7 @@ Public Class frmSeitoHg3
                     rowNN = rowNN - 1   ''文字列右端が改行なら１行少なくなるようにする
                 End If
                 Dim myDatas As New List(Of String)
-                For Each data As String In Clipboard.GetText.Split(vbCrLf)
+                For Each data As String In myRows
                     myDatas.Add(data.ToString)
                 Next
                 Dim selStartX As Integer         'クリックした時点の貼付範囲の左上の位置

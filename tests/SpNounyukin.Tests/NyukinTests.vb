@@ -53,11 +53,32 @@ Friend Module NyukinData
         Return f
     End Function
 
-    ''' <summary>Clicks a button and lets the dialogs it opens be answered.</summary>
+    ''' <summary>Clicks a button (it takes the focus, so a grid commits its edit) and lets the dialogs it opens be answered.</summary>
     Public Sub Click(ByVal b As Button)
+        b.Select()
         b.PerformClick()
         TestEnv.Pump(200)
     End Sub
+
+    ''' <summary>Clicks with the mouse the check box of row pRow in the column bound to pField.</summary>
+    Public Sub Tick(ByVal g As DataGridView, ByVal pRow As Integer, Optional ByVal pField As String = "対象")
+        Dim r = g.GetCellDisplayRectangle(g.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.DataPropertyName = pField).Index, pRow, False)
+        Dim a As New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)
+        g.Select()
+        For Each m In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+            GetType(DataGridView).GetMethod(m, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(g, {a})
+        Next
+        TestEnv.Pump(50)
+    End Sub
+
+    ''' <summary>Whether the grid draws a tick in the middle of the check box of row pRow.</summary>
+    Public Function Drawn(ByVal g As DataGridView, ByVal pRow As Integer) As Boolean
+        Dim r = g.GetCellDisplayRectangle(g.Columns("c対象").Index, pRow, False)
+        Using b As New Drawing.Bitmap(g.Width, g.Height)
+            g.DrawToBitmap(b, New Drawing.Rectangle(0, 0, g.Width, g.Height))
+            Return Enumerable.Range(-3, 7).Any(Function(x) Enumerable.Range(-3, 7).Any(Function(y) b.GetPixel(r.X + r.Width \ 2 + x, r.Y + r.Height \ 2 + y).GetBrightness() < 0.5))
+        End Using
+    End Function
 
     ''' <summary>The printed pages' texts, joined.</summary>
     Public Function Printed() As String
@@ -110,16 +131,20 @@ Public Class NyukinTests
         Dim r As DataRowView = f.DDgvEx1.Rows(0).DataBoundItem
         Assert.Equal("山田花子", r("児童名"))
         Assert.Equal(1300, CInt(r("徴収額")))
+        ' 山田花子 left out: her 対象 unticked with the mouse
+        NyukinData.Tick(f.DDgvEx1, 0)
         NyukinData.Click(f.Button6)
         NyukinData.Click(f.Button5)
         Dim p = NyukinData.Payments()
-        Assert.Equal(4, p.Rows.Count)
+        Assert.Equal(2, p.Rows.Count)
+        Assert.All(p.Rows.Cast(Of DataRow), Sub(x) Assert.Equal(1L, x("SSEQ")))
         Assert.All(p.Rows.Cast(Of DataRow), Sub(x) Assert.Equal(0L, x("徴収区分")))
-        Assert.Equal(2600L, p.Rows.Cast(Of DataRow).Sum(Function(x) CLng(x("金額"))))
+        Assert.Equal(1300L, p.Rows.Cast(Of DataRow).Sum(Function(x) CLng(x("金額"))))
         Assert.Equal(1L, p.Rows(0)("DSEQ"))
         Assert.Equal(5L, p.Rows(0)("月分"))
-        r = f.DDgvEx1.Rows(0).DataBoundItem
-        Assert.Equal(0, CInt(r("未納額")))
+        Dim due = f.DDgvEx1.Rows.Cast(Of DataGridViewRow).ToDictionary(Function(x) CStr(x.Cells("c児童名").Value), Function(x) CInt(x.Cells("c未納額").Value))
+        Assert.Equal(0, due("山田一郎"))
+        Assert.Equal(1300, due("山田花子"))
         f.Close()
     End Sub
 
@@ -132,6 +157,14 @@ Public Class NyukinTests
         Assert.Equal(1, f.DDgvEx1.Rows.Count)
         Dim r As DataRowView = f.DDgvEx1.Rows(0).DataBoundItem
         Assert.Equal(2600, CInt(r("徴収額")))
+        ' the family's box, ticked (1) as listed, is drawn ticked; unticked with the mouse, nothing is booked
+        Assert.True(NyukinData.Drawn(f.DDgvEx1, 0))
+        NyukinData.Tick(f.DDgvEx1, 0)
+        Assert.False(NyukinData.Drawn(f.DDgvEx1, 0))
+        NyukinData.Click(f.Button6)
+        NyukinData.Click(f.Button5)
+        Assert.Equal(0, NyukinData.Payments().Rows.Count)
+        ' listed again, ticked, the whole family is booked
         NyukinData.Click(f.Button6)
         NyukinData.Click(f.Button5)
         Dim p = NyukinData.Payments()
@@ -153,9 +186,15 @@ Public Class NyukinTests
         Dim kyozai = rows.Single(Function(x) x("費目名").ToString = "教材費")
         Assert.Equal({1000, 400, 600}, {CInt(kyozai("徴収額")), CInt(kyozai("入金額")), CInt(kyozai("未納額"))})
         NyukinData.Click(f.Button6)
+        ' 200 of the 600 typed into 今回入金額
+        Dim g = f.DDgvEx1
+        g.Select()
+        g.CurrentCell = g.Rows(rows.IndexOf(kyozai)).Cells("今回入金額")
+        g.BeginEdit(True)
+        g.EditingControl.Text = "200"
         NyukinData.Click(f.Button5)
         Dim p = NyukinData.Payments("NKSEQ>1")
-        Assert.Equal({600L, 300L}, p.Rows.Cast(Of DataRow).Select(Function(x) CLng(x("金額"))))
+        Assert.Equal({200L, 300L}, p.Rows.Cast(Of DataRow).Select(Function(x) CLng(x("金額"))))
         Assert.All(p.Rows.Cast(Of DataRow), Sub(x) Assert.Equal(1L, x("徴収区分")))
         f.Close()
     End Sub
@@ -263,7 +302,7 @@ Public Class NyukinTests
         Assert.Equal({300, 1300}, rows.Select(Function(x) CInt(x("未納額"))))
         f.Button5.Visible = True : f.Button6.Visible = True ' 更新 and 今回入金に設定 are hidden in the designer
         ' book the sister only: her own plan rows, not her brother's
-        rows(1)("対象") = 0
+        NyukinData.Tick(f.DDgvEx1, 1)
         NyukinData.Click(f.Button6)
         NyukinData.Click(f.Button5)
         Assert.Equal({2L, 2L}, NyukinData.Payments("NKSEQ>1").Rows.Cast(Of DataRow).Select(Function(x) CLng(x("SSEQ"))))
@@ -307,9 +346,10 @@ Public Class NyukinTests
         NyukinData.Make()
         Dim f = NyukinData.Open(Of frmNonyuBag)()
         Dim st As DataTable = f.DDgvEx1.DataSource
-        st.Select("SSEQ=1")(0)("対象") = 1
+        NyukinData.Tick(f.DDgvEx1, st.Rows.IndexOf(st.Select("SSEQ=1")(0)))
         Dim hi As DataTable = f.DDgvEx2.DataSource
-        hi.Select("費目名='教材費'")(0)("対象") = 1
+        Dim kyozai As Integer = hi.Rows.IndexOf(hi.Select("費目名='教材費'")(0))
+        NyukinData.Tick(f.DDgvEx2, kyozai)
         TestEnv.OnDialog = NyukinData.Printer()
         NyukinData.Click(f.Btn印刷)
         Assert.Contains("06納入袋", NyukinData.Printed())
@@ -319,7 +359,7 @@ Public Class NyukinTests
         NyukinData.Click(f.Btn印刷)
         Assert.Contains("06納入袋Fu", NyukinData.Printed())
         ' nothing ticked: no print
-        hi.Select("費目名='教材費'")(0)("対象") = 0
+        NyukinData.Tick(f.DDgvEx2, kyozai)
         NyukinData.Click(f.Btn印刷)
         Assert.Contains(TestEnv.Messages, Function(m) m.Contains("費目が選択されていません"))
         f.Close()

@@ -226,9 +226,15 @@ Public Class SeitoTests
             f.Btn文字更新.PerformClick()
             f.TxtMoji.Text = "１"
             f.Btn文字更新.PerformClick()
+            ' two names pasted down 児童名
+            Clipboard.SetText("山田花江" & vbCrLf & "川上花代")
+            f.DDgvEx1.ClearSelection()
+            f.DDgvEx1.CurrentCell = f.DDgvEx1(4, 0)
+            Raise(f.DDgvEx1, "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.V))
             f.Button5.PerformClick()
             Pump(100)
         End Using
+        Assert.Equal({"山田花江", "川上花代"}, Query(mdb, "select 児童名 from 生徒台帳 order by 児童名").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
         Assert.Contains(Messages, Function(m) m.Contains("数値を入力してください"))
         Assert.Equal({"0 1 0", "0 1 0"}, Query(mdb, "select 免除01,免除02,免除20 from 生徒台帳 order by SSEQ").Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
     End Sub
