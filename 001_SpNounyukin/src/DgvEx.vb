@@ -51,6 +51,18 @@ Public Class DgvEx
         End Try
     End Sub
 
+    ' A CellValidated handler reads the typed value in the cell, and what it sets there stays, as in .NET (Mono's
+    ' DataGridView raises CellValidated before it stores the typed value, and then stores it over the handler's).
+    Private mKept As Boolean, mKeptValue As Object
+    Protected Overrides Sub OnCellValidated(ByVal e As DataGridViewCellEventArgs)
+        Dim c As DataGridViewCell = If(OnMono AndAlso IsCurrentCellInEditMode AndAlso CurrentCellAddress = New Point(e.ColumnIndex, e.RowIndex), CurrentCell, Nothing)
+        If c IsNot Nothing Then c.Value = c.ParseFormattedValue(c.EditedFormattedValue, c.InheritedStyle, Nothing, Nothing) : mKeptValue = c.Value
+        MyBase.OnCellValidated(e)
+        ' The value goes back when Mono stores the typed one (OnCellValueChanged).
+        mKept = c IsNot Nothing AndAlso Not Equals(c.Value, mKeptValue)
+        mKeptValue = If(mKept, c.Value, Nothing)
+    End Sub
+
     ' Setting CurrentCell to Nothing leaves the row, which in .NET commits the row's edit to the
     ' bound table (Mono's DataGridView leaves it pending, and a save right after loses it).
     Protected Overrides Sub OnCurrentCellChanged(ByVal e As EventArgs)
@@ -189,8 +201,21 @@ Public Class DgvEx
     ' whose click checks that it holds the focus does nothing after a handler ends the grid's edit; Mono
     ' leaves the grid while its edit still holds the focus).
     Public Overloads Function EndEdit() As Boolean
+        If mStoring Then Return True
         Return MyBase.EndEdit(If(OnMono AndAlso (mLeaving OrElse Not ContainsFocus), DataGridViewDataErrorContexts.LeaveControl, DataGridViewDataErrorContexts.Commit))
     End Function
+    ' An EndEdit called by a CellValueChanged handler while the edited value is stored does not commit it again, as
+    ' in .NET (Mono's DataGridView stores it while the cell is still edited, and that EndEdit overflows the stack).
+    Private mStoring As Boolean
+    Protected Overrides Sub OnCellValueChanged(ByVal e As DataGridViewCellEventArgs)
+        Dim b As Boolean = mStoring
+        mStoring = b OrElse OnMono AndAlso IsCurrentCellInEditMode AndAlso CurrentCellAddress = New Point(e.ColumnIndex, e.RowIndex)
+        Try
+            If mKept AndAlso mStoring Then mKept = False : CurrentCell.Value = mKeptValue Else MyBase.OnCellValueChanged(e)
+        Finally
+            mStoring = b
+        End Try
+    End Sub
 
     ' Columns that binding made stay when AutoGenerateColumns is turned off, and a later DataSource binds
     ' them again by DataPropertyName, as in .NET (Mono's DataGridView drops them at the next binding).

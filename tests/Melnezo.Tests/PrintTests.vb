@@ -155,15 +155,15 @@ Public Class PrintTests
                               End Sub,
                               Sub(f)
                                   Dim b = DirectCast(f, frmKessanBiko)
-                                  Dim t = DirectCast(b.DgvEx2.DataSource, DataTable)
-                                  t.Rows(0)("備考") = "備品を購入"
+                                  ' typed past its 32 bytes: cut to them
+                                  MasterTests.Type(b.DgvEx2, 0, 2, "備品を購入した代金の一部を支払った分")
                                   b.Button12.PerformClick()
 
                               End Sub)
             Assert.Equal({"pages:1 1,,目A,,100,000,0,100,000,100,000,0|1,目A,節A,,100,000,0,100,000,100,000,0|1,,合　計,,100,000,0,100,000,100,000,0|" &
-                          "1,,目A,,60,000,5,000,65,000,12,000,53,000|1,目A,節B,備品を購入,60,000,5,000,65,000,12,000,53,000|" &
+                          "1,,目A,,60,000,5,000,65,000,12,000,53,000|1,目A,節B,備品を購入した代金の一部を支払っ,60,000,5,000,65,000,12,000,53,000|" &
                           "1,,目B,,40,000,0,40,000,3,000,37,000|1,目B,節C,,40,000,0,40,000,3,000,37,000|1,,合　計,,100,000,5,000,105,000,15,000,90,000"}, shown)
-            Assert.Equal("備品を購入", Scalar(mdb, "select 備考 from wk決算書備考 where 会計名='節B'"))
+            Assert.Equal("備品を購入した代金の一部を支払っ", Scalar(mdb, "select 備考 from wk決算書備考 where 会計名='節B'"))
         End Using
     End Sub
 

@@ -22,8 +22,8 @@ Public Class YosanTests
                        Dim r As DataGridViewRow = f.DgvEx1.Rows(0)
                        seen.Add(f.DgvEx1.Rows.Count & " " & r.Cells("gCD").Value & " " & fncNulRep0(r.Cells("g予算額").Value) & " " &
                                 fncNulRep0(r.Cells("g前年度予算額").Value) & " " & f.lbl収入計予算.Text & " " & f.lbl収入計予算.Visible)
-                       r.Cells("g予算額").Value = amounts.Dequeue()
-                       r.Cells("g備考").Value = "見込"
+                       MasterTests.Type(f.DgvEx1, 0, f.DgvEx1.Columns("g備考").Index, "見込")
+                       MasterTests.Type(f.DgvEx1, 0, f.DgvEx1.Columns("g予算額").Index, amounts.Dequeue())
                        f.Button12.PerformClick()
                    End Sub
         Using m As New frmMainMenu
@@ -31,6 +31,7 @@ Public Class YosanTests
             m.Button2.PerformClick()
             m.Button2.PerformClick()   ' again: the rows are shown and updated, not added
         End Using
+        Assert.Empty(Messages)
         Assert.Equal({"1 010001 0 40000 0 False", "1 010002 0 0 50,000 True", "1 010001 50000 40000 0 False", "1 010002 30000 0 55,000 True"}, seen)
         Dim t As DataTable = Query(mdb, "select 会計名コード,収支,予算額,当初予算,前年度予算額,比較増減,摘要,支払先,項,目,節,年,月,日,元号 from 会計管理 where 西暦年度=? order by SEQ", Y)
         Assert.Equal(2, t.Rows.Count)

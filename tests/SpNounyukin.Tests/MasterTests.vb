@@ -96,7 +96,12 @@ Public Class MasterTests
                                  Dim k As frmMstKinyuu = d
                                  Dim t As DataTable = k.DDgvEx1.DataSource
                                  t.Rows.Add(Nothing, "0002", "二銀", "", "005", "駅前", "", "二銀 駅前")
-                                 t.Rows.Add(Nothing, "0003", "三銀", "", "007", "東", "", "三銀 東")
+                                 ' typed into the new row: 名称 follows 銀行名 and 支店名
+                                 For Each c In {"1 0003", "2 三銀", "4 007", "5 東"}
+                                     k.DDgvEx1.CurrentCell = k.DDgvEx1(CInt(c.Split(" "c)(0)), 1)
+                                     k.DDgvEx1.BeginEdit(True)
+                                     k.DDgvEx1.EditingControl.Text = c.Split(" "c)(1)
+                                 Next
                                  k.Button5.PerformClick()
                                  k.Button4.PerformClick()
                              ElseIf TypeOf d Is frmMstUser Then
@@ -115,7 +120,7 @@ Public Class MasterTests
             f.Button2.PerformClick() : f.Enabled = True
             f.Button8.PerformClick()
         End Using
-        Assert.Equal({"1 0002", "2 0003"}, Rows(Query(mdb, "select GSEQ,銀行NO from 金融機関 order by GSEQ")))
+        Assert.Equal({"1 0002 二銀 駅前", "2 0003 三銀 東"}, Rows(Query(mdb, "select GSEQ,銀行NO,名称 from 金融機関 order by GSEQ")))
         Using f As New ログイン
             f.Show() : Pump(100)
             f.txtUser.Text = "suzuki" : f.txtPass.Text = "pw9"

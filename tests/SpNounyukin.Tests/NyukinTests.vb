@@ -292,6 +292,13 @@ Public Class NyukinTests
         Dim r As DataRowView = f.DDgvEx1.Rows(0).DataBoundItem
         Assert.Equal({2000, -2000}, {CInt(r("納入済み")), CInt(r("精算額"))})
         f.Enabled = True ' under Mono the screen stays disabled after the picker disposes itself (see report)
+        ' 必要額 typed: 精算額 follows when the cell is left
+        f.DDgvEx1.CurrentCell = f.DDgvEx1(3, 0)
+        f.DDgvEx1.BeginEdit(True)
+        f.DDgvEx1.EditingControl.Text = "5000"
+        f.DDgvEx1.CurrentCell = f.DDgvEx1(3, 1)
+        Assert.Equal({5000, 3000}, {CInt(r("必要額")), CInt(r("精算額"))})
+        Assert.Equal("3,000", f.Lbl金額.Text)
         f.Txt03Renraku.Text = "担当：事務 花子"
         NyukinData.Click(f.Button5)
         Assert.Equal("担当：事務 花子", TestEnv.Scalar(NyukinData.Db, "select Txt連絡先 from メッセージ where MCD=11"))
@@ -299,6 +306,7 @@ Public Class NyukinTests
         NyukinData.Click(f.Button1)
         Assert.Contains("11精算のお願い", NyukinData.Printed())
         Assert.Contains("山田一郎", NyukinData.Printed())
+        Assert.Contains("3,000", NyukinData.Printed())
         f.Close()
     End Sub
 
