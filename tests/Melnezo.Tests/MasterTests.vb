@@ -88,12 +88,20 @@ Public Class MasterTests
             Assert.Equal(2, f.DgvEx1.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
             Type(f.DgvEx1, 1, 2, "交通費")
             Type(f.DgvEx1, 0, 12, True)
-            Type(f.DgvEx1, 2, 0, "0003")
+            ' codes refused (too short, taken) stay in the new row, which then takes a good one
+            For Each c In {"12", "0001", "0003"}
+                Type(f.DgvEx1, 2, 0, c)
+                GetType(DgvEx).GetMethod("ProcessDialogKey", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.DgvEx1, {Keys.Enter})
+                Pump(200)
+            Next
             Type(f.DgvEx1, 2, 2, "印刷費")
             f.DgvEx1.CurrentCell = f.DgvEx1(0, 3) ' a new row left untouched adds nothing
             Click(f.DgvEx1, f.Button9)
             Click(f.DgvEx1, f.Button12)
         End Using
+        Assert.Equal(3, Messages.Count)
+        Assert.Contains("４ケタ", Messages(0))
+        Assert.Contains("登録済", Messages(1))
         Assert.Equal("010002 一般会計 交通費 支出 01 " & y & " 1 0002|010003 一般会計 印刷費  01 " & y & " 1 0003", Rows(Query(mdb, "select 会計名コード,項,目,収支,項1,年度,KCD,CODE from 会計科目マスタ")))
         Assert.Equal("交通費", Scalar(mdb, "select 目 from 会計管理"))
         Using f As New frmKaikeiM
