@@ -498,21 +498,36 @@ Module Module1
     ''' Mono の画面処理の違いへの対処。アイドル時に行う（メニューの Load で登録する）。
     ''' ・Dispose で閉じたモーダル画面の呼出元が使用不可のまま残るため、最前のモーダル画面（無ければ最後の画面）を使用可に戻す。
     ''' ・MessageBox は表示中の画面を Owner にし、閉じた後も残すため、両方が GC されると終了処理で落ちる。
-    '''   開いた画面を覚えておき、閉じた子画面の Owner を外す。
+    '''   開いた画面を覚えておき、閉じた子画面の Owner を外す（ShowDialog の画面は OwnedForms に入らないため、閉じた画面自身の Owner も外す）。
+    ''' ・印刷は .NET と同じく、印刷ダイアログの OK の後もプレビューに描き、プレビューの印刷ボタンでプリンタに送る
+    '''   （Mono の PrintDialog は OK で PrintController をプリンタ行きに替え、プレビューはそれで印刷する。プレビューの印刷ボタンは何もしない）。
     ''' </summary>
     Private mdl_開いた画面 As New List(Of Form)
     Public Sub subアイドル時画面処理(ByVal sender As Object, ByVal e As EventArgs)
         Dim forms As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
-        mdl_開いた画面.AddRange(forms.Except(mdl_開いた画面).ToList())
+        For Each f As Form In forms.Except(mdl_開いた画面).ToList()
+            mdl_開いた画面.Add(f)
+            Dim dlg As PrintDialog = TryCast(f.GetType().GetField("owner", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)?.GetValue(f), PrintDialog)
+            If dlg IsNot Nothing Then AddHandler f.HandleDestroyed, Sub() If f.DialogResult = DialogResult.OK AndAlso dlg.Document IsNot Nothing Then dlg.Document.PrintController = New Printing.StandardPrintController
+            Dim tb As ToolBar = If(TypeOf f Is PrintPreviewDialog, f.Controls.OfType(Of ToolBar)().FirstOrDefault(), Nothing)
+            If tb IsNot Nothing Then RemoveHandler tb.ButtonClick, AddressOf subプレビュー印刷 : AddHandler tb.ButtonClick, AddressOf subプレビュー印刷
+        Next
         For Each f As Form In mdl_開いた画面.ToList()
             For Each o As Form In f.OwnedForms
                 If Not o.Visible Then o.Owner = Nothing
             Next
-            If Not forms.Contains(f) Then mdl_開いた画面.Remove(f)
+            If Not forms.Contains(f) Then mdl_開いた画面.Remove(f) : f.Owner = Nothing
         Next
         forms = forms.Where(Function(f) f.Visible AndAlso Not f.IsDisposed).ToList()
         Dim top As Form = If(forms.LastOrDefault(Function(f) f.Modal), forms.LastOrDefault())
         If top IsNot Nothing AndAlso Not top.Enabled Then top.Enabled = True
+    End Sub
+
+    Private Sub subプレビュー印刷(ByVal sender As Object, ByVal e As ToolBarButtonClickEventArgs)
+        If e.Button IsNot DirectCast(sender, ToolBar).Buttons(0) Then Exit Sub
+        Dim doc As Printing.PrintDocument = DirectCast(DirectCast(sender, ToolBar).FindForm(), PrintPreviewDialog).Document
+        doc.PrintController = New Printing.StandardPrintController
+        doc.Print()
     End Sub
 
     ''' <summary>
