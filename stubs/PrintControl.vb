@@ -38,18 +38,20 @@ Namespace Musashi.RprtNET
             Dim sb As New System.Text.StringBuilder
             sb.AppendLine(mLayout)
             Using f As New Font("IPAGothic", 7), fb As New Font("IPAGothic", 9, FontStyle.Bold)
+                ' lines and boxes as tall as the font in the Graphics' own unit
+                Dim h As Single = f.GetHeight(g)
                 Dim y As Single = 10
-                g.DrawString(mLayout, fb, Brushes.Black, 10, y)
-                y += 16
+                Text(g, mLayout, fb, 10, y)
+                y += fb.GetHeight(g)
                 For Each kv In mTexts
-                    g.DrawString(kv.Key & ": " & kv.Value, f, Brushes.Black, 10, y)
+                    Text(g, kv.Key & ": " & kv.Value, f, 10, y)
                     sb.AppendLine(kv.Key & "=" & kv.Value)
-                    y += g.MeasureString(kv.Key & ": " & kv.Value, f).Height
+                    y += h
                 Next
                 For Each t In mCells
                     y += 6
-                    g.DrawString(t.Key, fb, Brushes.Black, 10, y)
-                    y += 14
+                    Text(g, t.Key, fb, 10, y)
+                    y += fb.GetHeight(g)
                     Dim cols As New SortedSet(Of Integer)
                     For Each r In t.Value.Values
                         cols.UnionWith(r.Keys)
@@ -60,15 +62,23 @@ Namespace Musashi.RprtNET
                         For Each c In cols
                             Dim s As String = ""
                             If r.Value.TryGetValue(c, s) Then sb.AppendLine(t.Key & "[" & r.Key & "," & c & "]=" & s)
-                            g.DrawRectangle(Pens.Gray, x, y, w, 12)
-                            g.DrawString(s, f, Brushes.Black, New RectangleF(x + 1, y + 1, w - 2, 11))
+                            g.DrawRectangle(Pens.Gray, x, y, w, h)
+                            Text(g, s, f, x + 1, y, w - 2)
                             x += w
                         Next
-                        y += 12
+                        y += h
                     Next
                 Next
             End Using
             PrintedPages.Add(sb.ToString())
+        End Sub
+
+        ''' <summary>Draws s with its top left at (x, y), in a box w wide if given. libgdiplus takes DrawString's own
+        ''' coordinates in the surface's unit (points on a printer) whatever the PageUnit, so (x, y) goes through the transform.</summary>
+        Private Shared Sub Text(ByVal g As Graphics, ByVal s As String, ByVal f As Font, ByVal x As Single, ByVal y As Single, Optional ByVal w As Single = 0)
+            g.TranslateTransform(x, y)
+            If w > 0 Then g.DrawString(s, f, Brushes.Black, New RectangleF(0, 0, w, f.GetHeight(g))) Else g.DrawString(s, f, Brushes.Black, 0, 0)
+            g.TranslateTransform(-x, -y)
         End Sub
     End Class
 
