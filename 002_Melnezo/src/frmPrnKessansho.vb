@@ -902,7 +902,6 @@ Public Class frmPrnKessansho
             g.DrawString("=", f, brsh, w上マージン + 110, w左マージン + w行幅 * (i + 1) + 17)
             g.DrawString(RightB(Space(11) & (wTtlSh - wTtlSi).ToString("#,##0"), 11), f, brsh, w上マージン + 112, w左マージン + w行幅 * (i + 1) + 17)
         End If
-        g.Dispose()
 
     End Sub
 

@@ -487,7 +487,6 @@ Public Class frmPrnKinsenSito
             g.DrawLine(p0_2, iEnd, iGyo, iEnd, iGyo + iHeigth * (i + 1))
         End If
 
-        g.Dispose()
     End Sub
     Public Function fncNullSP(ByVal a As String) As String
         If IsDBNull(a) = True Then

@@ -945,7 +945,6 @@ Public Class frmPrnNikkei
             grpS.DrawLine(pn1, nX0 + 185, nHead, nX0 + 185, nHead + (nYH * (i + 1)))
         End If
 
-        grpS.Dispose()
     End Sub
     Public Function fncNullSP(ByVal a As String) As String
         If IsDBNull(a) = True Then

@@ -688,7 +688,6 @@ Public Class frmPrnTukibetuSishutu
         '右端
         gcs.DrawLine(pen_waku18, MarginLEFT, tateSta, MarginLEFT, tateSta + (gyoDot) * (inx1 + 1))
 
-        gcs.Dispose()
     End Sub
 
     Public Function fncNullSP(ByVal a As String) As String

@@ -556,7 +556,6 @@ Public Class frmPrnYosanSeiri
         g.DrawLine(pen1, rowsp + 152, rowCnt, rowsp + 152, rowCnt + splCnt * (i + 1))
         g.DrawLine(pen1, rowsp0, rowCnt, rowsp0, rowCnt + splCnt * (i + 1))
 
-        g.Dispose()
 
     End Sub
 

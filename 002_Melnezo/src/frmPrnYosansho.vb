@@ -564,7 +564,6 @@ Public Class frmPrnYosansho
         g.DrawLine(pen1, xPointLeft + 105, pageStartP, xPointLeft + 105, pageStartP + (xPointLine * (i2 + 1)))                  '項目行 縦軸
         g.DrawLine(pen1, xPointRightEnd, pageStartP, xPointRightEnd, pageStartP + (xPointLine * (i2 + 1)))          '項目行 縦軸
 
-        g.Dispose()
     End Sub
 
     '文字列項目＝ ""

@@ -200,7 +200,6 @@ Public Class frmPrnZandaka
         g.DrawLine(p, intXS + 140, intHeader, intXS + 140, intHeader + intRowH * (intDX + 1))   '　　　　縦線
         g.DrawLine(p, intXE, intHeader, intXE, intHeader + intRowH * (intDX + 1))               '右　縦線
         g.DrawLine(p, intXS, intHeader + intRowH * (intDX + 1), intXE, intHeader + intRowH * (intDX + 1))      '上段　横線
-        g.Dispose()
 
     End Sub
 
