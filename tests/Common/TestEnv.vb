@@ -77,6 +77,8 @@ Public Module TestEnv
     Public ReadOnly Answers As New Queue(Of DialogResult)
     ''' <summary>Called with each other modal form that opens (print previews, pickers); it may fill and close it.</summary>
     Public OnDialog As Action(Of Form)
+    ''' <summary>The pages each print preview closed so far had drawn (see PreviewPages).</summary>
+    Public ReadOnly Previews As New List(Of Integer)
     Private WithEvents mTimer As Timer
     Private ReadOnly mSeen As New HashSet(Of Form)
 
@@ -84,6 +86,7 @@ Public Module TestEnv
     Public Sub WatchDialogs(Optional ByVal pOnDialog As Action(Of Form) = Nothing)
         Messages.Clear()
         Answers.Clear()
+        Previews.Clear()
         mSeen.Clear()
         OnDialog = pOnDialog
         ' as the menus do: Mono's idle-time clean-up after closed dialogs
@@ -128,6 +131,14 @@ Public Module TestEnv
             End If
         Next
     End Sub
+
+    ''' <summary>The pages the preview has drawn (Mono's PrintPreviewControl keeps them in page_infos); noted in Previews.</summary>
+    Public Function PreviewPages(ByVal f As Form) As Integer
+        Dim c As PrintPreviewControl = DirectCast(f, PrintPreviewDialog).PrintPreviewControl
+        Dim p As Array = c.GetType().GetField("page_infos", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(c)
+        Previews.Add(If(p Is Nothing, 0, p.Length))
+        Return Previews.Last()
+    End Function
 
     ''' <summary>Lets the message loop run for the given time.</summary>
     Public Sub Pump(ByVal pMs As Integer)

@@ -7,19 +7,17 @@ Public Class PrintTests
 
     ''' <summary>
     ''' Clicks menu entry pButton; fill sets up the print screen and clicks its print button. For each
-    ''' preview shown, the result holds "pages:" and the rows of pSnap (a query of the local work db, or the
+    ''' preview shown, the result holds "pages:" (the pages it shows) and the rows of pSnap (a query of the local work db, or the
     ''' name of the screen's own table of what it prints).
     ''' </summary>
     Friend Shared Function Print(ByVal m As frmMainMenu, ByVal pButton As Integer, ByVal pSnap As String, ByVal fill As Action(Of Form),
                                  Optional ByVal other As Action(Of Form) = Nothing) As List(Of String)
         Dim shown As New List(Of String)
-        Dim pages As Integer = 0
         Dim screen As Form = Nothing
         Dim Snap = Sub(pv As Form)
                        Pump(500)
-                       shown.Add("pages:" & pages & " " & String.Join("|", If(pSnap.StartsWith("select"), Query(kaikeiMdbLocal, pSnap), DirectCast(screen.GetType().GetField(pSnap, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(screen), DataTable)).Rows.Cast(Of DataRow).Select(
+                       shown.Add("pages:" & PreviewPages(pv) & " " & String.Join("|", If(pSnap.StartsWith("select"), Query(kaikeiMdbLocal, pSnap), DirectCast(screen.GetType().GetField(pSnap, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(screen), DataTable)).Rows.Cast(Of DataRow).Select(
                                  Function(r) String.Join(",", r.ItemArray.Select(Function(v) CStr(If(IsDBNull(v), "", v)).Trim)))))
-                       pages = 0
                        pv.Close()
 
                    End Sub
@@ -27,8 +25,6 @@ Public Class PrintTests
         WatchDialogs(Sub(f)
                          If f.GetType().Name.StartsWith("frmPrn") Then
                              screen = f
-                             Dim doc As PrintDocument = f.GetType().GetProperty("PrintDocument1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f)
-                             AddHandler doc.PrintPage, Sub(s, e) pages += 1
                              ' the screen may show its one preview more than once
                              Dim pv As PrintPreviewDialog = f.GetType().GetProperty("PrintPreviewDialog1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f)
                              AddHandler pv.VisibleChanged, Sub()
@@ -42,7 +38,7 @@ Public Class PrintTests
                          ElseIf other IsNot Nothing Then
                              other(f)
                          Else
-                             f.DialogResult = DialogResult.OK ' the printer chosen
+                             f.AcceptButton.PerformClick() ' OK in the printer dialog
                          End If
                      End Sub)
         DirectCast(m.Controls("Button" & pButton), Button).PerformClick()

@@ -90,7 +90,7 @@ Friend Module NyukinData
                    ElseIf pSetup IsNot Nothing AndAlso Not f.GetType().Namespace.StartsWith("System") Then
                        pSetup(f)
                    Else
-                       f.DialogResult = DialogResult.OK
+                       f.AcceptButton.PerformClick() ' OK in the printer dialog
                    End If
                End Sub
     End Function
