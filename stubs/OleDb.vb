@@ -15,6 +15,7 @@ Namespace Global.System.Data.OleDb
         Implements IDisposable
         Friend Inner As SqliteConnection
         Friend FilePath As String
+        Friend Pending As OleDbTransaction
         Private mConnStr As String = ""
 
         Public Sub New()
@@ -49,8 +50,14 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         Public Sub Close()
+            Pending = Nothing
             If Inner IsNot Nothing Then Inner.Close()
         End Sub
+
+        Public Function BeginTransaction() As OleDbTransaction
+            Pending = New OleDbTransaction With {.Conn = Me, .Inner = Inner.BeginTransaction()}
+            Return Pending
+        End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose
             If Inner IsNot Nothing Then Inner.Dispose()
@@ -72,6 +79,27 @@ Namespace Global.System.Data.OleDb
             End Using
             Return t
         End Function
+    End Class
+
+    ''' <summary>While it is pending, as with OLE DB, a command on its connection must name it.</summary>
+    Public Class OleDbTransaction
+        Implements IDisposable
+        Friend Conn As OleDbConnection
+        Friend Inner As SqliteTransaction
+
+        Public Sub Commit()
+            Inner.Commit()
+            Conn.Pending = Nothing
+        End Sub
+
+        Public Sub Rollback()
+            Inner.Rollback()
+            Conn.Pending = Nothing
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            If Conn.Pending Is Me Then Rollback()
+        End Sub
     End Class
 
     Public NotInheritable Class OleDbSchemaGuid
@@ -96,6 +124,7 @@ Namespace Global.System.Data.OleDb
         Implements IDisposable
         Public Property CommandText As String
         Public Property Connection As OleDbConnection
+        Public Property Transaction As OleDbTransaction
         Public ReadOnly Property Parameters As New OleDbParameterCollection
 
         Public Sub New()
@@ -107,9 +136,16 @@ Namespace Global.System.Data.OleDb
             CommandText = cmdText
             Me.Connection = connection
         End Sub
+        Public Sub New(ByVal cmdText As String, ByVal connection As OleDbConnection, ByVal transaction As OleDbTransaction)
+            Me.New(cmdText, connection)
+            Me.Transaction = transaction
+        End Sub
 
         ''' <summary>The SQLite command: rewritten text, the ? parameters bound by position as @p1, @p2...</summary>
         Friend Function ToSqlite() As SqliteCommand
+            If Connection IsNot Nothing AndAlso Connection.Pending IsNot Transaction Then
+                Throw New InvalidOperationException("接続が保留中のトランザクションにあるときは、コマンドにトランザクションが必要です。")
+            End If
             Dim n As Integer
             Dim c As New SqliteCommand(JetSql.Rewrite(CommandText, n), If(Connection Is Nothing, Nothing, Connection.Inner))
             For i = 0 To n - 1
