@@ -15,10 +15,10 @@ Public Class DgvEx
         End If
     End Function
     Protected Overrides Function ProcessDataGridViewKey(ByVal e As System.Windows.Forms.KeyEventArgs) As Boolean
-        ' Only KeyCode is passed, so modifiers are dropped here.
+        ' KeyData is passed with its modifiers, so Shift+Enter moves back like Shift+Tab.
         If e.KeyCode = Keys.Enter Then
             'Enter キーのときタブキーの動作をする
-            Return ProcessTabKey(e.KeyCode)
+            Return ProcessTabKey(e.KeyData)
         Else
             Return MyBase.ProcessDataGridViewKey(e)
         End If
