@@ -82,7 +82,7 @@ Module Module1
         Dim lst As String = ""
         Dim ii1 As Integer
         Dim ii2 As Integer
-        ii1 = p文字列.Trim.Length
+        ii1 = p文字列.Length
         Dim e As System.Text.Encoding
         e = System.Text.Encoding.GetEncoding("Shift_JIS")
         ' A double-byte character is dropped once the text already holds pﾊﾞｲﾄ数 - 1 bytes, so it
@@ -147,7 +147,7 @@ Module Module1
         ' and the rest come back trimmed.
         Dim set1 As New clsSettings
         Dim csz As New System.Xml.Serialization.XmlSerializer(GetType(clsSettings))
-        Dim fs As New System.IO.FileStream(pFile, System.IO.FileMode.Open)
+        Using fs As New System.IO.FileStream(pFile, System.IO.FileMode.Open)
 
         set1 = DirectCast(csz.Deserialize(fs), clsSettings)
         pubServer = fncNulRep(set1.pServer)
@@ -163,7 +163,7 @@ Module Module1
         pubShameiS = fncNulRep(set1.pShameiS)
         pubShameiZ = fncNulRep(set1.pShameiZ)
         pubBikouZ = fncNulRep(set1.pBikouZ)
-        fs.Close()
+        End Using
     End Sub
 
     ''' <summary>
