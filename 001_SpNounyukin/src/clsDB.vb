@@ -69,15 +69,17 @@ Public Class clsDB
             da.UpdateCommand = cb.GetUpdateCommand()
             da.DeleteCommand = cb.GetDeleteCommand()
 
-            ' Only rows whose RowState changed are sent. Errors are shown in a dialog and not
-            ' rethrown, so the caller cannot tell that the update failed.
+            ' Only rows whose RowState changed are sent. Errors are shown in a dialog and then
+            ' rethrown, so the caller can tell that the update failed.
             da.Update(_table)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+            Throw
+        Finally
+            com.Dispose()
+            da.Dispose()
+            cb.Dispose()
         End Try
-        com.Dispose()
-        da.Dispose()
-        cb.Dispose()
     End Sub
     ''
     Public Sub newrow()
@@ -114,9 +116,11 @@ Public Class clsDB
             da.Update(_table)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+            Throw
+        Finally
+            com.Dispose()
+            da.Dispose()
+            cb.Dispose()
         End Try
-        com.Dispose()
-        da.Dispose()
-        cb.Dispose()
     End Sub
 End Class
