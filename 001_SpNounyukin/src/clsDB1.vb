@@ -68,12 +68,14 @@ Public Class clsDB1
 
             da.Update(_table)
         Catch ex As Exception
-            ' Failures only show a message box, so the caller carries on as if the save succeeded.
+            ' Failures show a message box and are then passed on to the caller.
             MessageBox.Show(ex.Message)
+            Throw
+        Finally
+            com.Dispose()
+            da.Dispose()
+            cb.Dispose()
         End Try
-        com.Dispose()
-        da.Dispose()
-        cb.Dispose()
     End Sub
     ''
     Public Sub newrow()
