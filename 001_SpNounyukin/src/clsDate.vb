@@ -10,14 +10,14 @@ Public Class clsDate
         dt = DateTime.Today
         '元号の省略ではなく元号そのものを返す
         '例）令和1年5月1日 なら、「令和」を返す
-        Return dt.ToString("gg")
+        Return dt.ToString("gg", GetCultureInfo())
     End Function
     '現在の和暦の元号名のアルファベット略称を取得
     Public Function GetTodayGengoShortName(ByVal SetDate As String) As String
         If DateTime.TryParse(SetDate, dt) = False Then
             SetDate = (Date.Today.ToShortDateString)
         End If
-        Dim d As Date = System.DateTime.ParseExact(SetDate, "yyyy/MM/dd", ci, System.Globalization.DateTimeStyles.AllowWhiteSpaces)
+        Dim d As Date = System.DateTime.Parse(SetDate)
         '和暦日付オブジェクトを作成(その１)
         Dim ci2 As Globalization.CultureInfo
         Dim dti As System.Globalization.DateTimeFormatInfo = New System.Globalization.DateTimeFormatInfo()
