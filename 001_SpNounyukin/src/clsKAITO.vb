@@ -5,31 +5,33 @@ Imports System.IO
 ''' </summary>
 Public Class clsKAITO
     '
-    Public Declare Function Unlha Lib "UNLHA32.DLL" (ByVal hWnd As Integer, ByRef szCmdLine As String, ByRef Lpstr As String, ByVal wsize As Long) As Integer
+    Public Declare Function Unlha Lib "UNLHA32.DLL" (ByVal hWnd As Integer, ByVal szCmdLine As String, ByVal Lpstr As String, ByVal wsize As Integer) As Integer
 
     Private filename As String
     Private Const headerLen As Integer = 128
     ''' <summary>
-    ''' This is never reset, so a second call on the same instance continues the numbering and
-    ''' returns the running total.
+    ''' This is reset at the start of each call, so every call numbers its records from 1 and
+    ''' returns its own count.
     ''' </summary>
     Dim fcnt As Integer
 
     '
     Public Function ReadBynary(ByVal inFile As String, pathPC As String) As Integer
+        fcnt = 0
         '開くファイルを開く
         Dim inStream As System.IO.FileStream = New System.IO.FileStream _
             (inFile, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
-        Dim headerFileStream As System.IO.FileStream = New System.IO.FileStream _
-            (pathPC & "\data\header1.txt", System.IO.FileMode.Create, System.IO.FileAccess.Write)
-
+        Dim headerFileStream As System.IO.FileStream = Nothing
         Dim bData As Integer
         Dim mCount As Integer
         Dim cSize As String = ""
         Dim detailSize As Integer
         Dim path As String = ""
         Dim hfile As String = ""
+        Try
+        headerFileStream = New System.IO.FileStream _
+            (pathPC & "\data\header1.txt", System.IO.FileMode.Create, System.IO.FileAccess.Write)
 
         '1ファイルの終わりを検査
         For r As Integer = 0 To CInt(inStream.Length) - 1
@@ -74,8 +76,10 @@ Public Class clsKAITO
             End If
         Next
 
-        inStream.Close()
-        headerFileStream.Close()
+        Finally
+            inStream.Close()
+            If headerFileStream IsNot Nothing Then headerFileStream.Close()
+        End Try
 
         For r As Integer = 1 To fcnt
             ' Str puts a leading space before positive numbers, hence the Trim.
@@ -86,8 +90,8 @@ Public Class clsKAITO
         For s As Integer = 1 To fcnt
             ' The trailing space separates the archive path from the destination folder in the
             ' command line.
-            path = pathPC & "\data\detail" & Str(s).Trim & ".lzh "
-            hfile = pathPC & "\data\wk\wk" & Str(s).Trim & "\"
+            path = """" & pathPC & "\data\detail" & Str(s).Trim & ".lzh"" "
+            hfile = """" & pathPC & "\data\wk\wk" & Str(s).Trim & "\"""
             Call Unlha(0, "e " & path & hfile, Nothing, Nothing)
         Next
 
