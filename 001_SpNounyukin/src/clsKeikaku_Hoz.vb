@@ -361,8 +361,9 @@ Public Class clsKeikaku_Hoz
                                 DR.Item(Ko) = DtKeikaku.Rows(Inx).Item(Ko)
                             End If
                         Next
-                        ' Each instalment sum is assigned to its payment month column. It replaces
-                        ' whatever that column held rather than adding to it.
+                        ' Each instalment sum is assigned to its payment month column. Apart from the
+                        ' fourth quarterly instalment, it replaces whatever that column held rather
+                        ' than adding to it.
                         Ti1 = subTIX(DvPturn(0).Item("納入月1"))
                         DR.Item(Ti1) = Kingaku(0)
                         DR.Item(20) = Kingaku(0)
@@ -457,7 +458,7 @@ Public Class clsKeikaku_Hoz
                         Ti1 = subTIX(DvPturn(0).Item("納入月3"))
                         DR.Item(Ti1) = Kingaku(2)
                         Ti1 = subTIX(DvPturn(0).Item("納入月4"))
-                        DR.Item(Ti1) = Kingaku(3)
+                        DR.Item(Ti1) = CDec(DR.Item(Ti1)) + Kingaku(3)
                         DR.Item(20) = Kingaku(0) + Kingaku(1) + Kingaku(2) + Kingaku(3)
                         DR.Item("備考") = DvPturn(0).Item("パターン名")
                     Case Else
