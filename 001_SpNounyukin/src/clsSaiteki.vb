@@ -17,9 +17,11 @@ Public Class clsSaiteki
             fromDbPath = AccdbPath & "\"
             If File.Exists(fromDbPath & pMdb) = False Then
                 MessageBox.Show("ファイルなし")
+                Return False
             End If
 
             '圧縮するDBを圧縮し直す
+            File.Delete(fromDbPath & "wkS.mdb")
             DbEng.CompactDatabase(fromDbPath & pMdb _
                                    , fromDbPath & "wkS.mdb")
 
