@@ -168,13 +168,6 @@ Public Class frmCsvInput
                     cn.Open()
                     Ocmd = cn.CreateCommand()
 
-                    '金融機関テーブル削除実行
-                    StrSql = "delete from 金融機関"
-
-                    Ocmd.CommandText = StrSql
-
-                    Ocmd.ExecuteNonQuery()
-
                     ''金融機関テーブル取得
                     StrSql = "select * from 金融機関"
 
@@ -188,6 +181,7 @@ Public Class frmCsvInput
                     Dim dSeq As Decimal
 
                     dt金融 = Cdb.pTable.Copy
+                    dt金融.Clear()
 
                     ' AcceptChanges leaves the copied table unchanged, so only the rows added
                     ' below carry the Added row state.
@@ -208,8 +202,8 @@ Public Class frmCsvInput
                         '名称がある行だけ登録
                         If stArray(0) <> "" Then
 
-                            ' GSEQ restarts at 1 on every import because the table was just
-                            ' emptied.
+                            ' GSEQ restarts at 1 on every import because the table is
+                            ' emptied before the new rows are stored.
                             dSeq += 1
                             dr金融 = dt金融.NewRow()
 
@@ -231,6 +225,13 @@ Public Class frmCsvInput
                         End If
 
                     Loop  'データなしでおしまい
+
+                    '金融機関テーブル削除実行
+                    StrSql = "delete from 金融機関"
+
+                    Ocmd.CommandText = StrSql
+
+                    Ocmd.ExecuteNonQuery()
 
                     Cdb.pTable = dt金融
                     Cdb.update()
