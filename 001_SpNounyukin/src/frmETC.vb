@@ -14,6 +14,7 @@ Public Class frmETC
         ' open.
         Me.Visible = False
         f.ShowDialog()
+        f.Dispose()
         Me.Visible = True
     End Sub
 
@@ -22,6 +23,7 @@ Public Class frmETC
 
         Me.Visible = False
         f.ShowDialog()
+        f.Dispose()
         Me.Visible = True
     End Sub
 
@@ -30,6 +32,7 @@ Public Class frmETC
 
         Me.Visible = False
         f.ShowDialog()
+        f.Dispose()
         Me.Visible = True
     End Sub
 End Class
