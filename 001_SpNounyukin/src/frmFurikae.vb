@@ -77,7 +77,7 @@ Public Class frmFurikae
                 DvKinyuu.RowFilter = "銀行NO='" & StrGin & "' and 支店NO='" & StrSiten & "'"
                 If DvKinyuu.Count = 0 Then
                     MessageBox.Show("基本情報に正しい振込口座情報を設定してください。(" & StrGin & "-" & StrSiten & ")無")
-                    BtnExec.Enabled = True
+                    BtnExec.Enabled = False
                 Else
                     StrFurikaeGinko = DvKinyuu.Item(0).Item("銀行名").ToString
                 End If
@@ -127,12 +127,12 @@ Public Class frmFurikae
                 Strsql += " where N.年度=" & TxtNendo.Text.Trim
                 Strsql += " and 金額" & (CDate(TxtYM.Text & "/01")).Month.ToString("00") & ">0" '年略
                 Strsql += " and S2.徴収区分=0"
-                ' N.区分 is part of the group key, so a payer with plans under more than one 区分 gets
-                ' one row for each.
-                StrGroup = "N.年度,S.学年,S.クラス,S.番号,N.区分,S.保護者名,N.長子SSEQ"
+                ' N.区分 is not part of the group key, so a payer with plans under more than one 区分
+                ' gets a single row.
+                StrGroup = "N.年度,S.学年,S.クラス,S.番号,S.保護者名,N.長子SSEQ"
                 Strsql += " group by " & StrGroup
                 ' Sorts by grade descending, then class and number.
-                StrGroup = "N.年度,S.学年 desc,S.クラス,S.番号,N.区分,S.保護者名"
+                StrGroup = "N.年度,S.学年 desc,S.クラス,S.番号,S.保護者名"
                 Strsql += " order by " & StrGroup
             Else
                 Strsql = "select S.学年,S.クラス,S.番号,S.保護者名"
@@ -144,9 +144,9 @@ Public Class frmFurikae
                 Strsql += " right outer join (select * from 生徒台帳 where 徴収区分=0 and 年度=" & TxtNendo.Text.Trim & ") S on S.SSEQ = N.SSEQ"
                 Strsql += " where N.年度=" & TxtNendo.Text.Trim
                 Strsql += " and 金額" & (CDate(TxtYM.Text & "/01")).Month.ToString("00") & ">0" '年略
-                StrGroup = "N.年度,S.学年,S.クラス,S.番号,N.区分,S.保護者名,N.SSEQ"
+                StrGroup = "N.年度,S.学年,S.クラス,S.番号,S.保護者名,N.SSEQ"
                 Strsql += " group by " & StrGroup
-                StrGroup = "N.年度,S.学年 desc,S.クラス,S.番号,N.区分,S.保護者名"
+                StrGroup = "N.年度,S.学年 desc,S.クラス,S.番号,S.保護者名"
                 Strsql += " order by " & StrGroup
             End If
             Cdb = New clsDB(Strsql)
