@@ -66,7 +66,7 @@ Public Class frmFurikaeKekka
                 ' month picks the column, so 2024/05 reads 金額05.
                 If IntKozaShukei = 1 Then
                     Strsql = "select P.長子SSEQ,sum(" & StrYM & ") as 金額 from 納入計画パ P"
-                    Strsql += " left outer join (select * from 生徒台帳 where 年度=" & TxtNendo.Text.Trim & ") S on S.SSEQ = P.SSEQ"
+                    Strsql += " left outer join (select * from 生徒台帳 where 年度=" & mdl_西暦年度.ToString & ") S on S.SSEQ = P.SSEQ"
                     Strsql += " where P.年度=" & mdl_西暦年度.ToString & " and S.徴収区分=0"
                     Strsql += " group by P.長子SSEQ"
                 Else
