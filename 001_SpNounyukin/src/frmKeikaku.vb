@@ -464,8 +464,9 @@ Public Class frmKeikaku
         Dim Sel As DataGridViewCell
         For Each Sel In DDgvEx1.SelectedCells
             ' A leading sign adds to each selected cell, so a cell of 1000 with "-300" becomes
-            ' 700, and results below zero become 0. Text without a sign overwrites the cell. Only
-            ' the current cell's column is checked, yet every selected cell gets the value.
+            ' 700, and results below zero become 0. Text without a sign overwrites the cell.
+            ' Selected cells outside the month columns are skipped.
+            If Sel.ColumnIndex < 8 OrElse Sel.ColumnIndex > 19 Then Continue For
             Select Case Strings.Left(TxtMoji.Text.Trim, 1)
                 Case "-", "+"
                     Sel.Value += TxtMoji.Text.Trim
