@@ -201,7 +201,7 @@ Public Class frmKeikaku4
             DtNou = Cdb.pTable.Copy
 
             '備考セット
-            For I As Integer = 0 To DtSeito.Rows.Count - 1
+            For I As Integer = 0 To DtNou.Rows.Count - 1
 
                 If DtNou.Rows(I)("区分").ToString.Trim = "2" Then
                     DtNou.Rows(I)("備考") = "保護者負担額"
