@@ -256,7 +256,7 @@ Public Class frmKeikaku4s
             DtNou = Cdb.pTable.Copy
             '' 保護者の負担を修正
             Dim I As Integer
-            For I = 0 To DtSeito.Rows.Count - 1
+            For I = 0 To DtNou.Rows.Count - 1
                 If DtNou.Rows(I)("区分").ToString.Trim = "2" Then ' 区分="2" 保護者負担
 
                     DtNou.Rows(I)("備考") = "保護者負担額"
