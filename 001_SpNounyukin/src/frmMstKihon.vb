@@ -158,7 +158,7 @@ Public Class frmMstKihon
                 Cdb.pConn = conn
                 Cdb.read()
                 'データが有るとき->更新
-                If DtKihon.Rows.Count > 0 Then
+                If Cdb.pTable.Rows.Count > 0 Then
                     Cdb.pTable(0).Item("学校名称") = Txt01Gakko.Text.Trim
                     Cdb.pTable(0).Item("代表者名") = Txt02Daihyo.Text.Trim
                     Cdb.pTable(0).Item("PTA") = Txt02PTA.Text.Trim
