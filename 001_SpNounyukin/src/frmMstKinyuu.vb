@@ -64,6 +64,12 @@ Public Class frmMstKinyuu
     ''' No.
     ''' </summary>
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
+        ' Clearing and restoring the current cell commits a pending cell edit to the table before
+        ' numbering.
+        Dim ddc As DataGridViewCell = DDgvEx1.CurrentCell
+        DDgvEx1.CurrentCell = Nothing
+        DDgvEx1.CurrentCell = ddc
+
         '自動連番セット
         For i = 0 To DtKiyuu.Rows.Count - 1
             ' Each added row takes the current highest GSEQ plus one, and rows are numbered in
@@ -81,12 +87,6 @@ Public Class frmMstKinyuu
 
 
         If MessageBox.Show("表示内容で更新しますか？", "確認", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.No Then Exit Sub
-
-        ' Clearing and restoring the current cell commits a pending cell edit to the table before
-        ' saving.
-        Dim ddc As DataGridViewCell = DDgvEx1.CurrentCell
-        DDgvEx1.CurrentCell = Nothing
-        DDgvEx1.CurrentCell = ddc
 
         Try
             Using conn As New OleDbConnection
