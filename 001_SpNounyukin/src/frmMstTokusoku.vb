@@ -88,20 +88,31 @@ Public Class frmMstTokusoku
                 Cdb = New clsDB(Strsql)
                 Cdb.pConn = cn1
                 Cdb.read()
-                ' Both row 0 and row 1 are written here, so two records with MCD greater than zero
-                ' must exist.
+                ' Row 0 is written here, and row 1 is written or, if missing, added after row 0.
                 If DtKihon.Rows.Count > 0 Then
                     Cdb.pTable(0).Item("Txt表題") = Txt01Hyodai.Text
                     Cdb.pTable(0).Item("TableMsg") = Txt02Msg.Text
                     Cdb.pTable(0).Item("TableBiko") = Txt02Biko.Text
                     Cdb.pTable(0).Item("Txt連絡先") = Txt03Renraku.Text
 
-                    Cdb.pTable(1).Item("Txt表題") = Txt21Hyodai.Text
-                    Cdb.pTable(1).Item("TableMsg") = Txt22Msg.Text
-                    Cdb.pTable(1).Item("TableBiko") = Txt22Biko.Text
-                    Cdb.pTable(1).Item("Txt連絡先") = Txt23Renraku.Text
-                    Cdb.pTable(1).Item("Txt納入方法") = Txt24Houhou.Text
-                    Cdb.pTable(1).Item("Txt未納内容") = Txt25Naiyo.Text
+                    If Cdb.pTable.Rows.Count > 1 Then
+                        Cdb.pTable(1).Item("Txt表題") = Txt21Hyodai.Text
+                        Cdb.pTable(1).Item("TableMsg") = Txt22Msg.Text
+                        Cdb.pTable(1).Item("TableBiko") = Txt22Biko.Text
+                        Cdb.pTable(1).Item("Txt連絡先") = Txt23Renraku.Text
+                        Cdb.pTable(1).Item("Txt納入方法") = Txt24Houhou.Text
+                        Cdb.pTable(1).Item("Txt未納内容") = Txt25Naiyo.Text
+                    Else
+                        Dim Ldr2 As DataRow = Cdb.pTable.NewRow
+                        Ldr2.Item("MCD") = CInt(Cdb.pTable(0).Item("MCD")) + 1
+                        Ldr2.Item("Txt表題") = Txt21Hyodai.Text
+                        Ldr2.Item("TableMsg") = Txt22Msg.Text
+                        Ldr2.Item("TableBiko") = Txt22Biko.Text
+                        Ldr2.Item("Txt連絡先") = Txt23Renraku.Text
+                        Ldr2.Item("Txt納入方法") = Txt24Houhou.Text
+                        Ldr2.Item("Txt未納内容") = Txt25Naiyo.Text
+                        Cdb.pTable.Rows.Add(Ldr2)
+                    End If
 
                 Else
                     ' New records get MCD 1 and 2 so the next load puts them back in the same
