@@ -157,7 +157,7 @@ Public Class frmNonyuBag
             cmd.Connection = dcon
             cmd.CommandText = Strsql
             Using da As New OleDbDataAdapter(cmd)
-                DtSeitSel = New DataTable
+                DtSeitSel.Clear()
                 da.Fill(DtSeitSel)
             End Using
             End Using
@@ -341,6 +341,7 @@ Public Class frmNonyuBag
         objChild.pHimokuName = strSel
 
         objChild.ShowDialog()                  '子フォームを開く 
+        objChild.Dispose()
 
     End Sub
     Private Sub ChkOnOffHi_CheckedChanged(sender As Object, e As EventArgs) Handles ChkOnOffHi.CheckedChanged
@@ -383,6 +384,7 @@ Public Class frmNonyuBag
         frm.ShowDialog()                       '子フォームを開く 
         TxtChikuCd.Text = frm.PPKakka
         LblChikuMei.Text = frm.PPKakkaName
+        frm.Dispose()
 
     End Sub
 
