@@ -64,7 +64,7 @@ Public Class frmNyukin
                         DtSeito.Rows(ctr).Item("徴収額") = 0
                         DV納計分(0).Item("徴収額") = 0
                     End If
-                    If DV納計分.Count > 0 Then
+                    If DV納計分.Count > 0 AndAlso Not IsDBNull(DV納計分(0).Item("徴収額")) Then
                         ' In exempt mode the amount due is the 区分=1 plan minus the 区分=2 plan. For
                         ' example, 5000 − 2000 = 3000.
                         DtSeito.Rows(ctr).Item("徴収額") = DtSeito.Rows(ctr).Item("徴収額") - DV納計分(0).Item("徴収額")
@@ -284,6 +284,7 @@ Public Class frmNyukin
         ' The picker's result overwrites both the code and the name.
         TxtChikuCd.Text = New_frmSelect.PPKakka
         LblChikuMei.Text = New_frmSelect.PPKakkaName
+        New_frmSelect.Dispose()
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
@@ -350,12 +351,11 @@ Public Class frmNyukin
                 Dt入金 = Cdb.pTable : Dt入金.Rows.Clear()
 
                 If LblMenjo.Text = "0" Then
-                    ' The plan query reads the month and year text boxes, while the rows below
-                    ' take 年度 and 月分 from the labels set at extraction. Both must still agree when
-                    ' saving.
-                    Strsql = "select SSEQ,長子SSEQ,費目CD,金額" & CInt(TxtMonth.Text.Trim).ToString("00") & " as 金額 from 納入計画パ where 年度=" & CInt(TxtNendo.Text).ToString
+                    ' The plan query and the rows below both take 年度 and 月分 from the labels set
+                    ' at extraction.
+                    Strsql = "select SSEQ,長子SSEQ,費目CD,金額" & CInt(LblMonth.Text.Trim).ToString("00") & " as 金額 from 納入計画パ where 年度=" & CInt(LblNendo.Text).ToString
                 Else
-                    Strsql = "select SSEQ,長子SSEQ,費目CD,金額" & CInt(TxtMonth.Text.Trim).ToString("00") & " as 金額 from 納入計画 where 年度=" & CInt(TxtNendo.Text).ToString & " and 区分=1"
+                    Strsql = "select SSEQ,長子SSEQ,費目CD,金額" & CInt(LblMonth.Text.Trim).ToString("00") & " as 金額 from 納入計画 where 年度=" & CInt(LblNendo.Text).ToString & " and 区分=1"
                 End If
                 Strsql += " order by SSEQ,費目CD"
                 Cdb = New clsDB(Strsql)
@@ -401,11 +401,13 @@ Public Class frmNyukin
                                 If LblMenjo.Text = "0" Then
                                     DR入金.Item("金額") = Dv納計(Ctr2).Item("金額")
                                 Else
-                                    ' Dv納計分 is read by the same position as Dv納計. Both are ordered
-                                    ' by SSEQ,費目CD and filtered to the same SSEQ, so the positions
-                                    ' match only when both plans list the same 費目CD set for that
-                                    ' student.
-                                    DR入金.Item("金額") = Dv納計(Ctr2).Item("金額") - Dv納計分(Ctr2).Item("金額")
+                                    ' Dv納計分 is filtered to the same SSEQ and searched for the row
+                                    ' with the same 費目CD. A missing 費目CD subtracts nothing.
+                                    Dim Amt分 As Object = 0
+                                    For Ctr3 As Integer = 0 To Dv納計分.Count - 1
+                                        If Dv納計分(Ctr3).Item("費目CD").Equals(Dv納計(Ctr2).Item("費目CD")) Then Amt分 = Dv納計分(Ctr3).Item("金額")
+                                    Next
+                                    DR入金.Item("金額") = Dv納計(Ctr2).Item("金額") - Amt分
                                 End If
 
                                 DR入金.Item("備考") = Today.ToShortDateString & " 入力分"
