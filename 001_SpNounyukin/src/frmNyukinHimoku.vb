@@ -90,7 +90,7 @@ Public Class frmNyukinHimoku
                     ' NULL billed amounts are treated as 0 before the subtraction.
                     If IsDBNull(DtSeito.Rows(i).Item("徴収額")) Then
                         DtSeito.Rows(i).Item("徴収額") = 0
-                        Dv免除(0)("徴収額") = 0
+                        If Dv免除.Count > 0 Then Dv免除(0)("徴収額") = 0
                     End If
                     ' The 区分=2 billed amount for the same pupil and item is taken off the 区分=1
                     ' amount. For example, 5000 billed less 2000 gives 3000 to collect.
@@ -393,6 +393,7 @@ Public Class frmNyukinHimoku
         frm.ShowDialog()
         TxtChikuCd.Text = frm.PPKakka
         LblChikuMei.Text = frm.PPKakkaName
+        frm.Dispose()
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
