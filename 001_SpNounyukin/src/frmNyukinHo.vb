@@ -72,7 +72,7 @@ Public Class frmNyukinHo
                             DtSeito.Rows(i)("徴収額") = 0
                             dvNoufu.Item(0)("徴収額") = 0
                         End If
-                        If dvNoufu.Count > 0 Then
+                        If dvNoufu.Count > 0 AndAlso Not IsDBNull(dvNoufu.Item(0)("徴収額")) Then
                             DtSeito.Rows(i)("徴収額") = DtSeito.Rows(i)("徴収額") - dvNoufu.Item(0)("徴収額")
                         End If
                         dvNoufu.RowFilter = ""
@@ -352,6 +352,7 @@ Public Class frmNyukinHo
         seiatuFrm.ShowDialog()
         Me.TxtChikuCd.Text = seiatuFrm.PPKakka
         Me.LblChikuMei.Text = seiatuFrm.PPKakkaName
+        seiatuFrm.Dispose()
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
@@ -429,9 +430,9 @@ Public Class frmNyukinHo
                     ' The Lbl values were captured at the last extraction, so the write uses the
                     ' same 免除 setting as the rows on screen.
                     If Me.LblMenjo.Text = "0" Then
-                        Strsql = "select SSEQ,長子SSEQ,費目CD,金額" & CInt(Me.TxtMonth.Text.Trim).ToString("00") & " as 金額 from 納入計画パ where 年度=" & Me.TxtNendo.Text.Trim
+                        Strsql = "select SSEQ,長子SSEQ,費目CD,金額" & CInt(Me.LblMonth.Text.Trim).ToString("00") & " as 金額 from 納入計画パ where 年度=" & Me.LblNendo.Text.Trim
                     Else
-                        Strsql = "select SSEQ,長子SSEQ,費目CD,金額" & CInt(Me.TxtMonth.Text.Trim).ToString("00") & " as 金額 from 納入計画 where 年度=" & Me.TxtNendo.Text.Trim & " and 区分=1"
+                        Strsql = "select SSEQ,長子SSEQ,費目CD,金額" & CInt(Me.LblMonth.Text.Trim).ToString("00") & " as 金額 from 納入計画 where 年度=" & Me.LblNendo.Text.Trim & " and 区分=1"
                     End If
 
                     Strsql += " order by SSEQ,費目CD"
@@ -443,8 +444,8 @@ Public Class frmNyukinHo
                     DvKeikaku = New DataView(DtKeikaku)
 
                     If Me.LblMenjo.Text = "1" Then '免除分の入金の場合
-                        ' Both plan queries are ordered by SSEQ and 費目CD, so row n of DvKeikaku2
-                        ' is meant to pair with row n of DvKeikaku for the same family.
+                        ' Both plan queries are ordered by SSEQ and 費目CD. Each DvKeikaku row is
+                        ' paired with the DvKeikaku2 row of the same SSEQ and 費目CD.
                         Strsql2 = Strsql.Replace(" 区分=1 ", " 区分=2 ")
                         Cdb = New clsDB(Strsql2)
                         Cdb.pConn = but
@@ -483,8 +484,14 @@ Public Class frmNyukinHo
                                     NewNyukinRow("金額") = DvKeikaku(KeikakuCnt)("金額")
                                 Else
                                     ' The waived payment per item is the 区分=1 amount minus the
-                                    ' matching 区分=2 amount.
-                                    NewNyukinRow("金額") = DvKeikaku(KeikakuCnt)("金額") - DvKeikaku2(KeikakuCnt)("金額")
+                                    ' matching 区分=2 amount, or 0 when there is none.
+                                    Dim menjo金額 As Object = 0
+                                    For Keikaku2Cnt As Integer = 0 To DvKeikaku2.Count - 1
+                                        If DvKeikaku2(Keikaku2Cnt)("SSEQ").Equals(DvKeikaku(KeikakuCnt)("SSEQ")) AndAlso DvKeikaku2(Keikaku2Cnt)("費目CD").Equals(DvKeikaku(KeikakuCnt)("費目CD")) Then
+                                            menjo金額 = DvKeikaku2(Keikaku2Cnt)("金額")
+                                        End If
+                                    Next
+                                    NewNyukinRow("金額") = DvKeikaku(KeikakuCnt)("金額") - menjo金額
                                 End If
 
                                 NewNyukinRow("備考") = Today.ToShortDateString & " 入力分"
