@@ -123,7 +123,7 @@ Public Class frmPrnDaichoTiku
         ' データ作成
         Call DataMk()
 
-        If wTableWaku.Rows.Count = 0 Then
+        If wTable.Rows.Count = 0 Then
             MessageBox.Show("印刷するデータはありません")
             Exit Sub
         End If
@@ -539,6 +539,7 @@ Public Class frmPrnDaichoTiku
         frmSel.ShowDialog()
         TxtChikuCd.Text = frmSel.PPKakka
         LblChikuMei.Text = frmSel.PPKakkaName
+        frmSel.Dispose()
 
     End Sub
 
