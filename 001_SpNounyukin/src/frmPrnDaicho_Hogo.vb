@@ -85,21 +85,21 @@ Public Class frmPrnDaicho_Hogo
         TxtBango.Text = TxtBango.Text.Trim
         '学年
         If Not String.IsNullOrEmpty(TxtGakunen.Text) Then
-            If Not IsNumeric(TxtGakunen.Text) Then
+            If Not Integer.TryParse(TxtGakunen.Text, IntGakunen) Then
                 MessageBox.Show("学年は数値を入力してください")
                 Exit Sub
             End If
         End If
         '組
         If Not String.IsNullOrEmpty(TxtKumi.Text) Then
-            If Not IsNumeric(TxtKumi.Text) Then
+            If Not Integer.TryParse(TxtKumi.Text, IntKumi) Then
                 MessageBox.Show("組は数値を入力してください")
                 Exit Sub
             End If
         End If
         '番号
         If Not String.IsNullOrEmpty(TxtBango.Text) Then
-            If Not IsNumeric(TxtBango.Text) Then
+            If Not Integer.TryParse(TxtBango.Text, IntBango) Then
                 MessageBox.Show("番号は数値を入力してください")
                 Exit Sub
             End If
@@ -108,9 +108,9 @@ Public Class frmPrnDaicho_Hogo
 
         DataMk()
 
-        ' wTableWaku always holds the two total rows after DataMk, so this only catches a query
-        ' that did not finish building rows.
-        If wTableWaku.Rows.Count = 0 Then
+        ' wTableWaku always holds the two total rows after DataMk, so the query result in wTable
+        ' is what shows whether any family matched.
+        If wTable.Rows.Count = 0 Then
             MessageBox.Show("印刷するデータはありません")
             Exit Sub
         End If
