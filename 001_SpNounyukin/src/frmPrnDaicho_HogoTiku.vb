@@ -125,7 +125,7 @@ Public Class frmPrnDaicho_HogoTiku
         'データの編集
         Call DataMk()
 
-        If wTableWaku.Rows.Count = 0 Then
+        If wTable.Rows.Count = 0 Then
             MessageBox.Show("印刷するデータはありません")
             Exit Sub
         End If
@@ -555,6 +555,7 @@ Public Class frmPrnDaicho_HogoTiku
 
         Me.TxtChikuCd.Text = frm.PPKakka
         Me.LblChikuMei.Text = frm.PPKakkaName
+        frm.Dispose()
     End Sub
 
     Private Sub TxtTiku_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtChikuCd.Validated
