@@ -118,21 +118,21 @@ Public Class frmPrnDaichosTiku
         TxtBango.Text = TxtBango.Text.Trim()
         '学年
         If Not String.IsNullOrEmpty(TxtGakunen.Text) Then
-            If Not IsNumeric(TxtGakunen.Text) Then
+            If Not Integer.TryParse(TxtGakunen.Text, IntGakunen) Then
                 MessageBox.Show("学年は数値を入力してください")
                 Exit Sub
             End If
         End If
         '組
         If Not String.IsNullOrEmpty(TxtKumi.Text) Then
-            If Not IsNumeric(TxtKumi.Text) Then
+            If Not Integer.TryParse(TxtKumi.Text, IntKumi) Then
                 MessageBox.Show("組は数値を入力してください")
                 Exit Sub
             End If
         End If
         '番号
         If Not String.IsNullOrEmpty(TxtBango.Text) Then
-            If Not IsNumeric(TxtBango.Text) Then
+            If Not Integer.TryParse(TxtBango.Text, IntBango) Then
                 MessageBox.Show("番号は数値を入力してください")
                 Exit Sub
             End If
@@ -142,7 +142,7 @@ Public Class frmPrnDaichosTiku
         '-----------------------------------------------------
         DataMk()
 
-        If wTableWaku.Rows.Count = 0 Then
+        If wTable.Rows.Count = 0 Then
             MessageBox.Show("印刷するデータはありません")
             Exit Sub
         End If
@@ -578,6 +578,7 @@ Public Class frmPrnDaichosTiku
         ' Overwrites the code and name with whatever the selection dialog returns.
         TxtChikuCd.Text = frm.PPKakka                 'コード
         LblChikuMei.Text = frm.PPKakkaName             '名前
+        frm.Dispose()
     End Sub
 
     Private Sub TxtTiku_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtChikuCd.Validated
