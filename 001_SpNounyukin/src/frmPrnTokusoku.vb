@@ -223,7 +223,7 @@ Public Class frmPrnTokusoku
         '学校名称
         '--------------------------
         Dim defLength As Integer = 32
-        Dim defStr As String = DtKanri.Rows(0).Item("学校名称").ToString
+        Dim defStr As String = If(DtKanri.Rows.Count > 0, DtKanri.Rows(0).Item("学校名称").ToString, "")
         Dim enc As System.Text.Encoding
 
         enc = System.Text.Encoding.GetEncoding("Shift_JIS")
@@ -232,7 +232,7 @@ Public Class frmPrnTokusoku
         ' Shortens one character at a time until the text fits in 32 bytes, so a double-byte
         ' character is never split.
         If encByte.Length > defLength Then
-            For i As Integer = defLength To 1 Step -1
+            For i As Integer = Math.Min(defLength, defStr.Length) To 1 Step -1
                 Dim buf As String = defStr.Substring(0, i)
                 Dim bufEncByte() As Byte = enc.GetBytes(buf)
                 If bufEncByte.Length <= defLength Then
@@ -246,7 +246,7 @@ Public Class frmPrnTokusoku
         ' bytes and gets 8 padding spaces to fill 32.
         Dim hole As Integer = defLength - enc.GetBytes(defStr).Length
         Dim insertStr As New String(" "c, hole)
-        defStr = DtKanri.Rows(0).Item("学校名称").ToString & insertStr
+        defStr = defStr & insertStr
 
         '基本情報から項目取得
         If DtKanri.Rows.Count > 0 Then
@@ -272,7 +272,7 @@ Public Class frmPrnTokusoku
         End If
 
         '児童名
-        PrintControl1.SetText("Txt児童名", DvSeito(0).Item("児童名").ToString + " さん")
+        PrintControl1.SetText("Txt児童名", If(DvSeito.Count > 0, DvSeito(0).Item("児童名").ToString + " さん", ""))
 
         '学年・組等
         PrintControl1.SetTableCellText("TableInfo", 0, 1, ConvertToFullWidth(Dr朝("学年").ToString) + "年" + ConvertToFullWidth(Dr朝("クラス").ToString) + "組")
@@ -305,10 +305,12 @@ Public Class frmPrnTokusoku
         Dim wYMD As String = Dtp期限.Value.ToString("M月d日（dddd）", New CultureInfo("ja-JP"))
         Dim wJYMD As String = ConvertToFullWidth(wYMD)
 
-        PrintControl1.SetText("Txt期限", wJYMD + "までに、" + DtMsg.Rows(0).Item("Txt納入方法").ToString)
+        If DtMsg.Rows.Count > 0 Then
+            PrintControl1.SetText("Txt期限", wJYMD + "までに、" + DtMsg.Rows(0).Item("Txt納入方法").ToString)
 
-        '未納内容
-        PrintControl1.SetText("Txt未納内容", DtMsg.Rows(0).Item("Txt未納内容").ToString)
+            '未納内容
+            PrintControl1.SetText("Txt未納内容", DtMsg.Rows(0).Item("Txt未納内容").ToString)
+        End If
 
         'メッセージ基本文
         If DtMsg.Rows.Count > 0 Then
