@@ -244,7 +244,7 @@ Public Class frmPrnTokusokuKoz
         Dim bt() As Byte = enc.GetBytes(strTmp)
 
         If bt.Length > intMaxByte Then
-            For i = intMaxByte To 1 Step -1
+            For i = Math.Min(intMaxByte, strTmp.Length) To 1 Step -1
                 Dim strTmp2 As String = strTmp.Substring(0, i)
                 '日本語の文字数を取得
                 Dim nihongoBytes As Integer = enc.GetBytes(strTmp2).Length
@@ -260,8 +260,6 @@ Public Class frmPrnTokusokuKoz
         ' place. For example, 10 full-width characters take 20 bytes, so 12 spaces are added.
         Dim len As Integer = intMaxByte - enc.GetBytes(strTmp).Length
         Dim space_ As String = New String(" "c, len)
-        ' The full name is printed; the cut copy above only measured the pad.
-        strTmp = If(DtKanri.Rows.Count > 0, DtKanri.Rows(0).Item("学校名称").ToString, "")
         strTmp += space_
 
         If DtKanri.Rows.Count > 0 Then
