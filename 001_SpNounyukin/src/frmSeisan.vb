@@ -4,7 +4,7 @@ Public Class frmSeisan
     Dim Strsql As String
     Dim DtKihon As New DataTable
     Dim DtNyukin As New DataTable
-    Dim StrGakko As String
+    Dim StrGakko As String = ""
     Private Sub frmSeito_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             sub納入金Ｄパス()
@@ -59,7 +59,7 @@ Public Class frmSeisan
                 cn.ConnectionString = mdl_conn
                 cn.Open()
                 ' Row 0 is the MCD 11 row only while the order stays ascending and no code between
-                ' 10 and 11 exists. The load step filled DtKihon only when that row was present.
+                ' 10 and 11 exists. DtKihon has rows once the load found that row or a save wrote it.
                 Strsql = "select * from メッセージ where MCD>10 order by MCD"
                 Cdb = New clsDB(Strsql)
                 Cdb.pConn = cn
@@ -81,6 +81,7 @@ Public Class frmSeisan
                     Cdb.pTable.Rows.Add(tr)
                 End If
                 Cdb.update()
+                DtKihon = Cdb.pTable.Copy
             End Using
             MessageBox.Show("データ更新が終了しました。")
         Catch ex As Exception
