@@ -54,6 +54,9 @@ Public Class frmSeitoAdd
             ' Class and number are optional; a blank or non-numeric entry is stored as 0.
             If Not IsNumeric(Txtクラス.Text.Trim) Then Txtクラス.Text = "0"
             If Not IsNumeric(Txt番号.Text.Trim) Then Txt番号.Text = "0"
+            Dim Dec学年 As Decimal = CDec(Txt学年.Text.Trim)
+            Dim Decクラス As Decimal = CDec(Txtクラス.Text.Trim)
+            Dim Dec番号 As Decimal = CDec(Txt番号.Text.Trim)
 
             Using Oledconn As New OleDbConnection
                 Oledconn.ConnectionString = mdl_conn
@@ -79,7 +82,7 @@ Public Class frmSeitoAdd
                 DvSeito = New DataView(DtSeito)
                 ' A row with the same grade, class and number in the loaded year blocks the
                 ' insert.
-                Dim StrF As String = "学年=" + Txt学年.Text.Trim + " and クラス=" + Txtクラス.Text.Trim + "and 番号=" + Txt番号.Text.Trim
+                Dim StrF As String = "学年=" + Dec学年.ToString(System.Globalization.CultureInfo.InvariantCulture) + " and クラス=" + Decクラス.ToString(System.Globalization.CultureInfo.InvariantCulture) + "and 番号=" + Dec番号.ToString(System.Globalization.CultureInfo.InvariantCulture)
                 DvSeito.RowFilter = StrF
                 If DvSeito.Count > 0 Then
                     MessageBox.Show("同じ年・クラス・番号の児童がいますので登録できません。")
@@ -99,9 +102,9 @@ Public Class frmSeitoAdd
                 Dim DR As DataRow = DtSeito.NewRow
                 DR.Item("SSEQ") = mySSEQ
                 DR.Item("年度") = LblNendo.Text.Trim
-                DR.Item("学年") = Txt学年.Text.Trim
-                DR.Item("クラス") = Txtクラス.Text.Trim
-                DR.Item("番号") = Txt番号.Text.Trim
+                DR.Item("学年") = Dec学年
+                DR.Item("クラス") = Decクラス
+                DR.Item("番号") = Dec番号
                 DR.Item("児童名") = Txt児童名.Text.Trim
                 ' A new pupil gets 長子区分 1 and 長子SSEQ equal to its own SSEQ.
                 DR.Item("長子区分") = 1
