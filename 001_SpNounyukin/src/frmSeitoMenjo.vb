@@ -91,7 +91,6 @@ Public Class frmSeitoMenjo
                 '生徒番号、免除ID=6でフィルター
                 Dv = New DataView(DtMenjo)
 
-                If DtSeito.Rows(x)("生徒番号") = 201912572 Then MessageBox.Show("ｓｔ")
 
                 Dim W1 As String = ""
                 W1 += "生徒番号=" & DtSeito.Rows(x)("生徒番号").ToString
@@ -399,7 +398,7 @@ Public Class frmSeitoMenjo
                 DvMenjo = New DataView(FugoNewTable)
 
                 'DDGV1で変更したものを取得
-                DtFugo = DtSeito.GetChanges.Copy
+                If DtSeito.GetChanges IsNot Nothing Then DtFugo = DtSeito.GetChanges.Copy
                 Dim Ffuzake As Integer
                 For X As Integer = 0 To DtFugo.Rows.Count - 1
                     Fugocode = ""
@@ -410,7 +409,7 @@ Public Class frmSeitoMenjo
                         '--------------------------------------------------------
                         '生徒の免除テーブルの状況を吸い上げる。
                         '--------------------------------------------------------
-                        W1 = "免除ID=6 and 生徒番号=" & DtFugo.Rows(X)("生徒番号").ToString & " and 費目CD=" & (Z - 8).ToString
+                        W1 = "免除ID=6 and 生徒番号=" & DtFugo.Rows(X)("生徒番号").ToString & " and 費目CD=" & arKaihi(Z - 9).ToString
 
                         DvMenjo.RowFilter = W1
                         If DvMenjo.Count = 0 Then 'マスタに免除なし
@@ -421,7 +420,7 @@ Public Class frmSeitoMenjo
                                 Drow("年度") = TxtNendo.Text & "/04/01"
                                 Drow("免除ID") = 6
                                 Drow("生徒番号") = CLng(DtFugo.Rows(X)("生徒番号").ToString)
-                                Drow("費目CD") = (Z - 8)
+                                Drow("費目CD") = CInt(arKaihi(Z - 9))
                                 Drow("保護者番号") = 0
                                 Drow("設定額") = 999999
                                 Drow("上限額") = 999999
@@ -462,9 +461,9 @@ Public Class frmSeitoMenjo
                             If DtFugo.Rows(X)(Z).ToString = "0" Then
                                 'デイフォールト選択
                                 If String.IsNullOrEmpty(Fugocode) Then
-                                    Fugocode = " and (費目CD=" & (Z - 8).ToString
+                                    Fugocode = " and (費目CD=" & arKaihi(Z - 9).ToString
                                 Else
-                                    Fugocode += " or 費目CD=" & (Z - 8).ToString
+                                    Fugocode += " or 費目CD=" & arKaihi(Z - 9).ToString
                                 End If
 
                                 Dim Dr() As DataRow = DtMenjo.Select(W1)
