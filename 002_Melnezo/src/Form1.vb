@@ -395,13 +395,13 @@ Public Class __frm会計M
         lbl戻り位置.Text = lbl顧客cur.Text
         Try
             If lbl処理.Text = "新規" Then
-                sqlStr = "insert into 会計科目マスタ values("
+                sqlStr = "insert into 会計科目マスタ (会計名コード,項) values("
                 sqlStr &= "?,"
                 sqlStr &= "?)"
             Else
 
                 sqlStr = "update 会計科目マスタ set "
-                sqlStr &= "NAME=?"
+                sqlStr &= "項=?"
                 sqlStr &= " where 会計名コード=?"
             End If
 
