@@ -223,6 +223,7 @@ Partial Public Class TLfrmMasterCsvInput
 
         Dim rs1 As New OleDbConnection
         Dim rs2 As New OleDbConnection
+        Dim myStream As System.IO.StreamReader = Nothing
 
         Try
 
@@ -231,25 +232,27 @@ Partial Public Class TLfrmMasterCsvInput
             Dim strFldr = New String(TxFilePath.Text)
             Dim strFname = New String(TxFileName1.Text)
 
-            Dim myStream As System.IO.StreamReader = New System.IO.StreamReader(strFldr.ToString + strFname.ToString, System.Text.Encoding.GetEncoding("shift_jis"))
+            myStream = New System.IO.StreamReader(strFldr.ToString + strFname.ToString, System.Text.Encoding.GetEncoding("shift_jis"))
 
             ' ConnectionString can only be changed while the connection is closed. Close on a
             ' connection that was never opened does nothing.
             rs1.Close()
             rs1.ConnectionString = mdl_conn    'プロジェクト直下（保存ﾌｧｲﾙ名が格納）
             rs1.Open()
+            Dim tx As OleDbTransaction = rs1.BeginTransaction()
 
             'ファイル初期化
             s_sql = ""
             ' The reader was opened above, so a missing file throws before this DELETE and the
-            ' year's existing rows are kept. Deletes and inserts run without a transaction, so an
-            ' exception on a later row leaves the year holding only the rows inserted before it.
+            ' year's existing rows are kept. Deletes and inserts run in one transaction that is
+            ' committed after the last row, so an exception on a later row keeps the existing rows.
             s_sql &= "DELETE * FROM 会計科目マスタ"
             ' The year key must equal the 年度 that the INSERT below writes. Keep this conversion
             ' and the one in Case 0 in step, or a rerun leaves the previous import's rows for that
             ' year in place.
             s_sql &= " where 年度=" & CDec(txt取込年度.Text) + 1988
             Dim cmd As New OleDb.OleDbCommand(s_sql, rs1)
+            cmd.Transaction = tx
             Dim reccount As Integer = cmd.ExecuteNonQuery()
 
             '1行読み込み
@@ -315,9 +318,10 @@ Partial Public Class TLfrmMasterCsvInput
                 If arrHyd(0).ToString = "会計年度開始月" Then
                     '見出し行のため読み飛ばす
                 Else
-                    ' The K_ and numeric variables are not reset per row, so a row with fewer
-                    ' columns keeps the previous row's values for the missing ones.
+                    ' A row with fewer columns is padded, so the missing ones take the empty-column
+                    ' values below rather than the previous row's.
                     i_aa = i_aa + 1
+                    If UBound(arrHyd) < 13 Then ReDim Preserve arrHyd(13)
                     '最大数取得
                     Max_keys = UBound(arrHyd)
                     '項目数分ループ
@@ -438,10 +442,11 @@ Partial Public Class TLfrmMasterCsvInput
                                     credit_03 = 0
                                 End If
 
-                            ' Reached once for each column past index 13. The message is shown per
-                            ' extra column, and the row is still inserted afterwards.
+                            ' Reached for the first column past index 13. The import stops there,
+                            ' and the uncommitted transaction keeps the year's existing rows.
                             Case Else
                                 MsgBox("既定のCSVフォーマットでは無いようです。" & vbLf & vbLf & s_WK & "行 " & I & "列" & vbLf & vbLf & "処理を中止します。", MsgBoxStyle.Information, ("確認"))
+                                Return False
                         End Select
 
                     Next
@@ -473,6 +478,8 @@ Partial Public Class TLfrmMasterCsvInput
                     ' list above, so reorder both together.
                     cmd.Parameters.AddWithValue("@p1", K_会計名コード)
                     cmd.Parameters.AddWithValue("@p2", K_会計名)
+                    ' 会計名 is bound twice: 会計科目マスタ keeps it in 項 as well (frmKaikeiM's
+                    ' 会計名(項)), so 目, 節 and 収支 take the file's 項, 目 and 節.
                     cmd.Parameters.AddWithValue("@p3", K_会計名)
                     cmd.Parameters.AddWithValue("@p4", K_項)
                     cmd.Parameters.AddWithValue("@p5", K_目)
@@ -491,9 +498,11 @@ Partial Public Class TLfrmMasterCsvInput
                 TxFileCount1.Refresh()
             Loop
 
+            tx.Commit()
             myStream.Close()                        '閉じる
             TxFileCpyMsg1.Text = "取込処理 終了"
             TxFileCpyMsg1.Refresh()
+            Return True
 
         Catch ex1 As System.IO.DriveNotFoundException
             MsgBox(TxFilePath.Text & vbLf & vbLf & "ドライブが見つかりませんでした。", MsgBoxStyle.Information, ("確認"))
@@ -507,6 +516,7 @@ Partial Public Class TLfrmMasterCsvInput
             TxFileCpyMsg1.Refresh()
             Return False
         Finally
+            If myStream IsNot Nothing Then myStream.Close()
             If rs1.State <> ConnectionState.Closed Then rs1.Close()
             rs1.Dispose()
 
