@@ -72,7 +72,7 @@ Partial Public Class TLfrmMasterCsvInput
         '----パス指定#####################
         Dim wConn As New OleDb.OleDbConnection
         Dim rConn As New OleDb.OleDbConnection
-        Dim wSp As StreamReader
+        Dim wSp As StreamReader = Nothing
 
 
         Try
@@ -207,6 +207,8 @@ Partial Public Class TLfrmMasterCsvInput
                                         strWork = numWork & "/" & Mid(wSplit(ix), 3, 2) & "/" & Mid(wSplit(ix), 5, 2)
                                     ElseIf wSplit(ix).Length = 8 Then
                                         strWork = Mid(wSplit(ix), 1, 4) & "/" & Mid(wSplit(ix), 5, 2) & "/" & Mid(wSplit(ix), 7, 2)
+                                    Else
+                                        strWork = wSplit(ix)
                                     End If
                                     col4 = DateTime.Parse(strWork)
                                 Else
@@ -423,6 +425,7 @@ Partial Public Class TLfrmMasterCsvInput
                                 End If
                             Case Else
                                 MsgBox("既定のCSVフォーマットでは無いようです。" & vbLf & vbLf & kousText & "行 " & ix & "列" & vbLf & vbLf & "処理を中止します。", MsgBoxStyle.Information, "確認")
+                                Return False
                         End Select
                     Next
 
@@ -554,6 +557,8 @@ Partial Public Class TLfrmMasterCsvInput
             TxFileCpyMsg2.Text = "取込処理 終了"
             TxFileCpyMsg2.Refresh()
 
+            Return True
+
         Catch dn As DriveNotFoundException
             MsgBox(TxFilePath.Text & vbLf & vbLf & "ドライブが見つかりませんでした。", MsgBoxStyle.Information, "確認")
             Return False
@@ -580,6 +585,10 @@ Partial Public Class TLfrmMasterCsvInput
             End If
 
             rConn.Dispose()
+
+            If wSp IsNot Nothing Then
+                wSp.Close()
+            End If
 
         End Try
 
@@ -613,7 +622,7 @@ Partial Public Class TLfrmMasterCsvInput
         Dim seq As Integer
 
         Dim wConn As New OleDb.OleDbConnection
-        Dim wSp As StreamReader
+        Dim wSp As StreamReader = Nothing
 
 
         Try
@@ -629,10 +638,11 @@ Partial Public Class TLfrmMasterCsvInput
 
             sqlstr = ""
             ' The whole master is emptied, not one year. The file was opened above, so a missing
-            ' file leaves the master intact.
+            ' file leaves the master intact, and the DELETE is committed with the last row only.
             sqlstr = sqlstr & "DELETE * FROM 摘要マスタ"
+            Dim tx As OleDb.OleDbTransaction = wConn.BeginTransaction()
 
-            Dim CmdC As New OleDb.OleDbCommand(sqlstr, wConn)
+            Dim CmdC As New OleDb.OleDbCommand(sqlstr, wConn, tx)
             CmdC.ExecuteNonQuery()
 
 
@@ -680,6 +690,7 @@ Partial Public Class TLfrmMasterCsvInput
                 If wSplit(0).ToString = "ｺｰﾄﾞ" Then
                 Else
                     seq = seq + 1
+                    If UBound(wSplit) < 1 Then ReDim Preserve wSplit(1)
 
                     For ix = 0 To UBound(wSplit)
 
@@ -702,6 +713,7 @@ Partial Public Class TLfrmMasterCsvInput
                                 End If
                             Case Else
                                 MsgBox("既定のCSVフォーマットでは無いようです。" & vbLf & vbLf & kousText & "行 " & ix & "列" & vbLf & vbLf & "処理を中止します。", MsgBoxStyle.Information, "確認")
+                                Return False
                         End Select
                     Next
 
@@ -725,11 +737,13 @@ Partial Public Class TLfrmMasterCsvInput
 
             Loop
 
+            tx.Commit()
             wSp.Close()
             wConn.Close()
 
             TxFileCpyMsg3.Text = "取込処理 終了"
             TxFileCpyMsg3.Refresh()
+            Return True
 
         Catch dn As DriveNotFoundException
             MsgBox(TxFilePath.Text & vbLf & vbLf & "ドライブが見つかりませんでした。", MsgBoxStyle.Information, "確認")
@@ -751,6 +765,10 @@ Partial Public Class TLfrmMasterCsvInput
             End If
 
             wConn.Dispose()
+
+            If wSp IsNot Nothing Then
+                wSp.Close()
+            End If
 
         End Try
 
