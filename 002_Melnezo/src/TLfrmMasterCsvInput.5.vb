@@ -29,6 +29,7 @@ Partial Public Class TLfrmMasterCsvInput
         Dim strSQL As String
         '---------------------------------------------
         Dim mdbFile As New System.Data.OleDb.OleDbConnection
+        Dim mstReader As System.IO.StreamReader = Nothing
         Try
 
             ' The path and the file name are joined without a separator, so TxFilePath must end
@@ -38,16 +39,17 @@ Partial Public Class TLfrmMasterCsvInput
             ' The reader is opened before the DELETE below, so a missing drive, folder or file
             ' raises before the table is touched. The file must be Shift_JIS, or Japanese text is
             ' misread and the header text no longer matches.
-            Dim mstReader As New System.IO.StreamReader(strPath.ToString & strFile.ToString, System.Text.Encoding.GetEncoding("shift_jis"))
+            mstReader = New System.IO.StreamReader(strPath.ToString & strFile.ToString, System.Text.Encoding.GetEncoding("shift_jis"))
             mdbFile.ConnectionString = mdl_conn
             mdbFile.Open()
+            Dim trn As System.Data.OleDb.OleDbTransaction = mdbFile.BeginTransaction()
 
             '~~> DBの内容を消去
             strSQL = ""
-            ' The table is emptied before any row is read and no transaction is used. An exception
-            ' partway through the file leaves only the rows inserted so far.
+            ' The table is emptied before any row is read, inside a transaction that is committed
+            ' only after the last row, so an exception partway through leaves the table as it was.
             strSQL = strSQL & "DELETE * FROM 支払先マスタ"
-            Dim cm3 As New System.Data.OleDb.OleDbCommand(strSQL, mdbFile)
+            Dim cm3 As New System.Data.OleDb.OleDbCommand(strSQL, mdbFile, trn)
             cm3.ExecuteNonQuery()
 
             '~~> CSVデータを順次読込後、SQL文にてDBに投入する。
@@ -131,9 +133,10 @@ Partial Public Class TLfrmMasterCsvInput
                     '------------------------------------------------------------------------
                     '   区分数だけループする
                     '------------------------------------------------------------------------
+                    ' A row with fewer columns is padded, so the missing ones take the empty-column
+                    ' values below rather than the previous row's.
+                    If UBound(strArry) < 1 Then ReDim Preserve strArry(1)
                     For cnt = 0 To UBound(strArry)
-                        ' r_cod and r_siDr are not reset per row. A row with fewer columns keeps
-                        ' the previous row's values for the missing ones.
                         Select Case cnt
                             Case 0      '支払先コード
                                 If String.IsNullOrEmpty(strArry(cnt)) = False Then
@@ -142,9 +145,9 @@ Partial Public Class TLfrmMasterCsvInput
                                     ' parses as 1234.
                                     itext = Replace(Replace(strArry(cnt).ToString, "@split@", ""), """", "")
                                     ' Non-numeric text throws FormatException, and a value above
-                                    ' 2147483647 throws OverflowException. None of the Catch
-                                    ' blocks below handle these, so they leave the function with
-                                    ' the table partly filled.
+                                    ' 2147483647 throws OverflowException. The Catch blocks
+                                    ' below report these, and the transaction is not committed,
+                                    ' so the table is left as it was.
                                     r_cod = Integer.Parse(itext)
                                 Else
                                     r_cod = 0
@@ -161,10 +164,9 @@ Partial Public Class TLfrmMasterCsvInput
                                     r_siDr = 0
                                 End If
                             Case Else
-                                ' After the message the loop goes on. The row is still inserted
-                                ' from columns 0 and 1, and the message repeats for each extra
-                                ' column.
+                                ' The first extra column stops the import; nothing is committed.
                                 MsgBox("既定のCSVフォーマットでは無いようです。" & Chr(10) & Chr(10) & r_val & "行 " & cnt & "列" & Chr(10) & Chr(10) & "処理を中止します。", MsgBoxStyle.Information, "確認")
+                                Return False
                         End Select
                     Next
                     '支払先マスタ
@@ -194,8 +196,10 @@ Partial Public Class TLfrmMasterCsvInput
                 ' would not update otherwise.
                 Me.TxFileCount4.Refresh()
             End While
+            trn.Commit()
             mstReader.Close()
             mdbFile.Close()
+            fn_return = True
             Me.TxFileCpyMsg4.Text = "取込処理 終了"
             Me.TxFileCpyMsg4.Refresh()
         Catch exDir As System.IO.DriveNotFoundException
@@ -209,9 +213,15 @@ Partial Public Class TLfrmMasterCsvInput
             Me.TxFileCpyMsg4.Text = "取込処理 失敗"
             Me.TxFileCpyMsg4.Refresh()
             fn_return = False
+        Catch exNum As System.Exception When TypeOf exNum Is System.FormatException OrElse TypeOf exNum Is System.OverflowException
+            MsgBox(r_val & Chr(10) & Chr(10) & "数値に変換できない項目があります。" & Chr(10) & Chr(10) & "処理を中止します。", MsgBoxStyle.Information, "確認")
+            Me.TxFileCpyMsg4.Text = "取込処理 失敗"
+            Me.TxFileCpyMsg4.Refresh()
+            fn_return = False
         Finally
 
             ' A State other than 0 (Closed) means the connection is still open after an exception.
+            If mstReader IsNot Nothing Then mstReader.Close()
             If mdbFile.State <> 0 Then mdbFile.Close()
             mdbFile.Dispose()
         End Try
@@ -245,20 +255,22 @@ Partial Public Class TLfrmMasterCsvInput
         Dim sKou As Integer
         Dim strSQL As String
         '---------------------------------------------
+        Dim mstReader As System.IO.StreamReader = Nothing
+        Dim mdbFile As New System.Data.OleDb.OleDbConnection
         Try
 
             Dim strPath As New String(Me.TxFilePath.Text) 'CSV出力先
             Dim strFile As New String(Me.TxFileName5.Text)
             ' As in the payee import, the file is opened before the table is emptied.
-            Dim mstReader As New System.IO.StreamReader(strPath.ToString & strFile.ToString, System.Text.Encoding.GetEncoding("shift_jis"))
-            Dim mdbFile As New System.Data.OleDb.OleDbConnection
+            mstReader = New System.IO.StreamReader(strPath.ToString & strFile.ToString, System.Text.Encoding.GetEncoding("shift_jis"))
             mdbFile.ConnectionString = mdl_conn
             mdbFile.Open()
+            Dim trn As System.Data.OleDb.OleDbTransaction = mdbFile.BeginTransaction()
 
             '~~> DBの内容を消去
             strSQL = ""
             strSQL = strSQL & "DELETE * FROM 領収証宛名マスタ"
-            Dim cm3 As New System.Data.OleDb.OleDbCommand(strSQL, mdbFile)
+            Dim cm3 As New System.Data.OleDb.OleDbCommand(strSQL, mdbFile, trn)
             cm3.ExecuteNonQuery()
 
             '~~> CSVデータを順次読込後、SQL文にてDBに投入する。
@@ -329,6 +341,7 @@ Partial Public Class TLfrmMasterCsvInput
                     '------------------------------------------------------------------------
                     '   区分数だけループする
                     '------------------------------------------------------------------------
+                    If UBound(strArry) < 1 Then ReDim Preserve strArry(1)
                     For cnt = 0 To UBound(strArry)
                         Select Case cnt
                             Case 0      '領収宛名（項）
@@ -348,6 +361,7 @@ Partial Public Class TLfrmMasterCsvInput
                                 End If
                             Case Else
                                 MsgBox("既定のCSVフォーマットでは無いようです。" & Chr(10) & Chr(10) & r_val & "行 " & cnt & "列" & Chr(10) & Chr(10) & "処理を中止します。", MsgBoxStyle.Information, "確認")
+                                Return False
                         End Select
                     Next
                     '領収証宛名マスタ
@@ -374,8 +388,10 @@ Partial Public Class TLfrmMasterCsvInput
                 Me.TxFileCount5.Text = Format(sKou, "#,##0") & "件"
                 Me.TxFileCount5.Refresh()
             End While
+            trn.Commit()
             mstReader.Close()
             mdbFile.Close()
+            fn_return = True
             Me.TxFileCpyMsg5.Text = "取込処理 終了"
             Me.TxFileCpyMsg5.Refresh()
         Catch exDir As System.IO.DriveNotFoundException
@@ -389,6 +405,10 @@ Partial Public Class TLfrmMasterCsvInput
             Me.TxFileCpyMsg5.Text = "取込処理 失敗"
             Me.TxFileCpyMsg5.Refresh()
             fn_return = False
+        Finally
+            If mstReader IsNot Nothing Then mstReader.Close()
+            If mdbFile.State <> 0 Then mdbFile.Close()
+            mdbFile.Dispose()
         End Try
         Return fn_return
     End Function
@@ -425,21 +445,23 @@ Partial Public Class TLfrmMasterCsvInput
         Dim sBest As Integer
         Dim strSQL As String
         '---------------------------------------------
+        Dim mstReader As System.IO.StreamReader = Nothing
+        Dim mdbFile As New System.Data.OleDb.OleDbConnection
         Try
 
             Dim strPath As New String(Me.TxFilePath.Text) 'CSV出力先
             Dim strFile As New String(Me.TxFileName6.Text)
             ' The file is opened before the table is emptied, so a missing file leaves the table
             ' as it was.
-            Dim mstReader As New System.IO.StreamReader(strPath.ToString & strFile.ToString, System.Text.Encoding.GetEncoding("shift_jis"))
-            Dim mdbFile As New System.Data.OleDb.OleDbConnection
+            mstReader = New System.IO.StreamReader(strPath.ToString & strFile.ToString, System.Text.Encoding.GetEncoding("shift_jis"))
             mdbFile.ConnectionString = mdl_conn
             mdbFile.Open()
+            Dim trn As System.Data.OleDb.OleDbTransaction = mdbFile.BeginTransaction()
 
             '~~> DBの内容を消去
             strSQL = ""
             strSQL = strSQL & "DELETE * FROM 出力調書マスタ"
-            Dim cm3 As New System.Data.OleDb.OleDbCommand(strSQL, mdbFile)
+            Dim cm3 As New System.Data.OleDb.OleDbCommand(strSQL, mdbFile, trn)
             cm3.ExecuteNonQuery()
 
             '~~> CSVデータを順次読込後、SQL文にてDBに投入する。
@@ -510,6 +532,7 @@ Partial Public Class TLfrmMasterCsvInput
                     '------------------------------------------------------------------------
                     '   区分数だけループする
                     '------------------------------------------------------------------------
+                    If UBound(strArry) < 6 Then ReDim Preserve strArry(6)
                     For cnt = 0 To UBound(strArry)
                         Select Case cnt
                             Case 0      '項１
@@ -531,7 +554,7 @@ Partial Public Class TLfrmMasterCsvInput
                                     itext = Replace(Replace(strArry(cnt).ToString, "@split@", ""), """", "")
                                     ' The four document columns must be integers, with commas
                                     ' inside quotes dropped. Other text throws FormatException,
-                                    ' which none of the Catch blocks handle.
+                                    ' which the Catch blocks below report before any commit.
                                     r_shi = Integer.Parse(itext)
                                 Else
                                     r_shi = 0
@@ -566,6 +589,7 @@ Partial Public Class TLfrmMasterCsvInput
                                 End If
                             Case Else
                                 MsgBox("既定のCSVフォーマットでは無いようです。" & Chr(10) & Chr(10) & r_val & "行 " & cnt & "列" & Chr(10) & Chr(10) & "処理を中止します。", MsgBoxStyle.Information, "確認")
+                                Return False
                         End Select
                     Next
                     '出力調書マスタ
@@ -593,8 +617,10 @@ Partial Public Class TLfrmMasterCsvInput
                 Me.TxFileCount6.Text = Format(sBest, "#,##0") & "件"
                 Me.TxFileCount6.Refresh()
             End While
+            trn.Commit()
             mstReader.Close()
             mdbFile.Close()
+            fn_return = True
             Me.TxFileCpyMsg6.Text = "取込処理 終了"
             Me.TxFileCpyMsg6.Refresh()
         Catch exDir As System.IO.DriveNotFoundException
@@ -608,6 +634,15 @@ Partial Public Class TLfrmMasterCsvInput
             Me.TxFileCpyMsg6.Text = "取込処理 失敗"
             Me.TxFileCpyMsg6.Refresh()
             fn_return = False
+        Catch exNum As System.Exception When TypeOf exNum Is System.FormatException OrElse TypeOf exNum Is System.OverflowException
+            MsgBox(r_val & Chr(10) & Chr(10) & "数値に変換できない項目があります。" & Chr(10) & Chr(10) & "処理を中止します。", MsgBoxStyle.Information, "確認")
+            Me.TxFileCpyMsg6.Text = "取込処理 失敗"
+            Me.TxFileCpyMsg6.Refresh()
+            fn_return = False
+        Finally
+            If mstReader IsNot Nothing Then mstReader.Close()
+            If mdbFile.State <> 0 Then mdbFile.Close()
+            mdbFile.Dispose()
         End Try
         Return fn_return
     End Function
