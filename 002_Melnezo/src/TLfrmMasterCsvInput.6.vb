@@ -12,7 +12,8 @@ Partial Public Class TLfrmMasterCsvInput
     Private Function Komok500tbl_インポート() As Boolean
         Dim Ret As Boolean
 
-        Dim objReadFile As System.IO.StreamReader
+        Dim objReadFile As System.IO.StreamReader = Nothing
+        Dim cn As OleDbConnection = Nothing
 
         Dim strLine As String
 
@@ -41,17 +42,18 @@ Partial Public Class TLfrmMasterCsvInput
             ' rows. Path and name are joined with no separator added, so TxFilePath must end with
             ' a path separator. The file is decoded as Shift_JIS.
             objReadFile = New System.IO.StreamReader(wrkCsvImportPath.ToString & wrkCsvImportFile.ToString(), System.Text.Encoding.GetEncoding("shift_jis"))
-            Dim cn As New OleDbConnection
+            cn = New OleDbConnection
             '接続文字列をセット
             cn.ConnectionString = Module1.mdl_conn
             cn.Open()
 
             strBuf = ""
-            ' Every existing row is removed before any line of the file is read or checked. Each
-            ' insert below runs as its own statement, so a failure part way leaves only the rows
-            ' written up to that point.
+            ' Every existing row is removed before any line of the file is read or checked. The
+            ' DELETE and the inserts share one transaction, committed after the last line, so a
+            ' failure part way leaves the table as it was.
             strBuf &= "DELETE * FROM 書式決裁者マスタ"
-            Dim cmd As OleDbCommand = New OleDbCommand(strBuf, cn)
+            Dim tx As OleDbTransaction = cn.BeginTransaction()
+            Dim cmd As OleDbCommand = New OleDbCommand(strBuf, cn, tx)
             '実行
             cmd.ExecuteNonQuery()
 
@@ -133,6 +135,7 @@ Partial Public Class TLfrmMasterCsvInput
 
                 ' Index N is stored in strCsv決裁者N, and index 0 in strCsv区分. The insert layout
                 ' below depends on these positions.
+                If UBound(strArray) < 68 Then ReDim Preserve strArray(68)
                 For intIdx = 0 To UBound(strArray)
                     Select Case intIdx
                         Case 0
@@ -622,13 +625,13 @@ Partial Public Class TLfrmMasterCsvInput
                                 strCsv決裁者68 = ""
                             End If
 
-                        ' Columns past index 68 are not stored. Each such column shows this
-                        ' message once.
+                        ' The first column past index 68 stops the import; nothing is committed.
                         Case Else
                             MsgBox("既定のCSVフォーマットでは無いようです。" &
                                               vbLf & vbLf & strLine & "行 " &
                                               intIdx & "列" & vbLf & vbLf &
                                               "処理を中止します。", vbInformation, "確認")
+                            Return False
 
                     End Select
                 Next
@@ -724,6 +727,7 @@ Return1:
                 Me.TxFileCount7.Refresh()
             Loop
 
+            tx.Commit()
             objReadFile.Close()
             cn.Close()
 
@@ -731,6 +735,7 @@ Return1:
             ' line has been processed.
             TxFileCpyMsg7.Text = "取込処理 終了"
             TxFileCpyMsg7.Refresh()
+            Ret = True
 
         Catch ex As System.IO.DriveNotFoundException
             ' Only these three open-time path errors are caught here. Any other exception,
@@ -752,6 +757,9 @@ Return1:
             TxFileCpyMsg7.Refresh()
             Ret = False
             Exit Function
+        Finally
+            If objReadFile IsNot Nothing Then objReadFile.Close()
+            If cn IsNot Nothing Then cn.Close()
         End Try
         Return Ret
     End Function
