@@ -11,7 +11,9 @@ Partial Public Class TLfrmMasterCsvInput
 
         Dim brRet As Boolean
 
-        Dim stream As System.IO.StreamReader
+        Dim stream As System.IO.StreamReader = Nothing
+        Dim MyDB As System.Data.OleDb.OleDbConnection = Nothing
+        Dim rs As System.Data.OleDb.OleDbDataReader = Nothing
 
         Dim strFilePath As String
         Dim strFileName As String
@@ -32,7 +34,7 @@ Partial Public Class TLfrmMasterCsvInput
             stream = New System.IO.StreamReader(strFilePath.ToString & strFileName.ToString, System.Text.Encoding.GetEncoding("shift_jis"))
 
             'データベースOPEN=======================================
-            Dim MyDB As New System.Data.OleDb.OleDbConnection
+            MyDB = New System.Data.OleDb.OleDbConnection
             MyDB.ConnectionString = mdl_conn
             MyDB.Open()
 
@@ -46,7 +48,10 @@ Partial Public Class TLfrmMasterCsvInput
             s = s & "DELETE * FROM 摘要マスタ"
 
             ' This one command is reused for every row INSERT and for the grouping SELECT below.
-            Dim cn As System.Data.OleDb.OleDbCommand = New System.Data.OleDb.OleDbCommand(s, MyDB)
+            ' All of them run in one transaction, committed at the end, so a stop part way keeps
+            ' the master as it was.
+            Dim tx As System.Data.OleDb.OleDbTransaction = MyDB.BeginTransaction()
+            Dim cn As System.Data.OleDb.OleDbCommand = New System.Data.OleDb.OleDbCommand(s, MyDB, tx)
             cn.ExecuteNonQuery()
 
             ' The first line is read before the loop. A header line goes through the same parsing
@@ -118,43 +123,43 @@ Partial Public Class TLfrmMasterCsvInput
 
 
                     ' In VB, locals declared without an initializer inside the loop keep their
-                    ' value from the previous row. A row with fewer fields therefore carries over
-                    ' the earlier row's values for the missing ones.
-                    Dim NENDO As Integer
-                    Dim SHIKIBETUKUBUN As Integer
-                    Dim DENPYOU_NO As Integer
-                    Dim EDA_NO As Integer
-                    Dim DENPYOU_DATE As DateTime
-                    Dim TEKIYOU As String
-                    Dim KAMOKU_CODE As Integer
-                    Dim KAMOKU_NAME As String
-                    Dim KMK_KIKAN As String
-                    Dim HJNM_KAMOKU_CODE As String
-                    Dim HJNM_KAMOKU_NAME As String
-                    Dim KESSAN_KAMOKU_CODE As String
-                    Dim KESSAN_KAMOKU_NAME As Integer
-                    Dim KARI_KAMOKU_CODE As Integer
-                    Dim KARI_KAMOKU_NAME As String
-                    Dim KASI_KAMOKU_CODE As Integer
-                    Dim KASI_KAMOKU_NAME As String
-                    Dim TORIHIKIMOTO As String
-                    Dim HOJO_KA_CODE As Integer
-                    Dim BUMON_CODE As String
+                    ' value from the previous row. Each one below is therefore given an initializer,
+                    ' so a row with fewer fields leaves the missing ones blank.
+                    Dim NENDO As Integer = 0
+                    Dim SHIKIBETUKUBUN As Integer = 0
+                    Dim DENPYOU_NO As Integer = 0
+                    Dim EDA_NO As Integer = 0
+                    Dim DENPYOU_DATE As DateTime = Nothing
+                    Dim TEKIYOU As String = ""
+                    Dim KAMOKU_CODE As Integer = 0
+                    Dim KAMOKU_NAME As String = ""
+                    Dim KMK_KIKAN As String = ""
+                    Dim HJNM_KAMOKU_CODE As String = ""
+                    Dim HJNM_KAMOKU_NAME As String = ""
+                    Dim KESSAN_KAMOKU_CODE As String = ""
+                    Dim KESSAN_KAMOKU_NAME As Integer = 0
+                    Dim KARI_KAMOKU_CODE As Integer = 0
+                    Dim KARI_KAMOKU_NAME As String = ""
+                    Dim KASI_KAMOKU_CODE As Integer = 0
+                    Dim KASI_KAMOKU_NAME As String = ""
+                    Dim TORIHIKIMOTO As String = ""
+                    Dim HOJO_KA_CODE As Integer = 0
+                    Dim BUMON_CODE As String = ""
 
                     '2017/01/16 課税区分コード追加(ここから)-------------
-                    Dim WORK_KINGAKU As Double
-                    Dim KARIKATA_ZEINUKI_KINGAKU As Double
-                    Dim KARIKATA_SHOHIZEI_KINGAKU As Double
-                    Dim KASIKATA_ZEINUKI_KINGAKU As Double
-                    Dim KASIKATA_SHOHIZEI_KINGAKU As Double
+                    Dim WORK_KINGAKU As Double = 0
+                    Dim KARIKATA_ZEINUKI_KINGAKU As Double = 0
+                    Dim KARIKATA_SHOHIZEI_KINGAKU As Double = 0
+                    Dim KASIKATA_ZEINUKI_KINGAKU As Double = 0
+                    Dim KASIKATA_SHOHIZEI_KINGAKU As Double = 0
 
-                    Dim KAZEI_HOUSHIKI_CODE As Integer
+                    Dim KAZEI_HOUSHIKI_CODE As Integer = 0
                     '2017/01/16 課税区分コード追加(ここまで)-------------
 
-                    Dim KANRI_1 As Integer
-                    Dim KANRI_2 As Integer
-                    Dim KANRI_3 As Integer
-                    Dim KOUMOKU_CODE As Integer
+                    Dim KANRI_1 As Integer = 0
+                    Dim KANRI_2 As Integer = 0
+                    Dim KANRI_3 As Integer = 0
+                    Dim KOUMOKU_CODE As Integer = 0
 
 
                     For j = 0 To UBound(w4)
@@ -188,9 +193,8 @@ Partial Public Class TLfrmMasterCsvInput
                                 If Not String.IsNullOrEmpty(w4(j)) Then
                                     ' Six digits are read as a two-digit year plus 1988, then
                                     ' month and day, so 290401 gives 2017/04/01. Eight digits are
-                                    ' read as YYYYMMDD. With any other length wMoji is not
-                                    ' reassigned here, and DateTime.Parse receives its earlier
-                                    ' content.
+                                    ' read as YYYYMMDD. With any other length DateTime.Parse
+                                    ' receives the field text as it is.
                                     If w4(j).Length = 6 Then
                                         s6 = CStr(Mid(w4(j), 1, 2) + 1988)
 
@@ -198,11 +202,13 @@ Partial Public Class TLfrmMasterCsvInput
                                     Else
                                         If w4(j).Length = 8 Then
                                             wMoji = Mid(w4(j), 1, 4) & "/" & Mid(w4(j), 5, 2) & "/" & Mid(w4(j), 7, 2)
+                                        Else
+                                            wMoji = w4(j)
                                         End If
                                     End If
                                     DENPYOU_DATE = DateTime.Parse(wMoji)
                                 Else
-                                    DENPYOU_DATE = ""
+                                    DENPYOU_DATE = Nothing
                                 End If
                             Case 5
                                 If Not String.IsNullOrEmpty(w4(j)) Then
@@ -377,12 +383,12 @@ Partial Public Class TLfrmMasterCsvInput
                                     KAZEI_HOUSHIKI_CODE = 0
                                 End If
 
-                            ' This only shows a message. The loop goes on, and the row is still
-                            ' inserted with fields 0 to 29.
+                            ' The first field past 29 stops the import.
                             Case Else
                                 MsgBox("既定のCSVフォーマットでは無いようです。" & vbLf & vbLf _
                                      & line & "行 " & j & "列" & vbLf & vbLf _
                                    & "処理を中止します。", MsgBoxStyle.Information, "確認")
+                                Return False
                         End Select
                     Next j
                     'INSERT実行
@@ -484,7 +490,7 @@ Partial Public Class TLfrmMasterCsvInput
             s = s & "ORDER BY Max(F05) DESC"
 
             cn.CommandText = s
-            Dim rs As System.Data.OleDb.OleDbDataReader = cn.ExecuteReader()
+            rs = cn.ExecuteReader()
 
             If rs.HasRows Then
 
@@ -502,7 +508,7 @@ Partial Public Class TLfrmMasterCsvInput
                     s = s & sCount & ",'" & Replace(rs("摘要").ToString, "'", "''") & "'"
                     s = s & ")"
 
-                    Dim cm As System.Data.OleDb.OleDbCommand = New System.Data.OleDb.OleDbCommand(s, MyDB)
+                    Dim cm As System.Data.OleDb.OleDbCommand = New System.Data.OleDb.OleDbCommand(s, MyDB, tx)
                     cm.ExecuteNonQuery()
                 Loop
 
@@ -510,6 +516,7 @@ Partial Public Class TLfrmMasterCsvInput
             End If
 
             rs.Close()
+            tx.Commit()
 
             '######################################################
 
@@ -517,6 +524,7 @@ Partial Public Class TLfrmMasterCsvInput
             MyDB.Close()
 
             TxFileCpyMsg3.Text = "取込処理 終了"
+            brRet = True
             TxFileCount3.Refresh()
 
         Catch ex As System.IO.DriveNotFoundException
@@ -530,9 +538,13 @@ Partial Public Class TLfrmMasterCsvInput
         Catch ex As System.IO.FileNotFoundException
             MsgBox(TxFilePath.Text & TxFileName3.Text & vbLf & vbLf _
                    & "ファイルが見つかりませんでした。", MsgBoxStyle.Information, "確認")
-            TxFileCpyMsg1.Text = "取込処理 失敗"
-            TxFileCount1.Refresh()
+            TxFileCpyMsg3.Text = "取込処理 失敗"
+            TxFileCount3.Refresh()
             brRet = False
+        Finally
+            If rs IsNot Nothing Then rs.Close()
+            If stream IsNot Nothing Then stream.Close()
+            If MyDB IsNot Nothing Then MyDB.Close()
         End Try
 
         Return brRet
@@ -548,6 +560,7 @@ Partial Public Class TLfrmMasterCsvInput
     Private Function fncTable削除(ByVal wTable As String) As Boolean
 
         Dim brRet As Boolean = True
+        Dim MyDB As System.Data.OleDb.OleDbConnection = Nothing
 
         Try
             Dim strDBPath As String
@@ -556,7 +569,7 @@ Partial Public Class TLfrmMasterCsvInput
             strDBPath = strDBPath & "Data Source=""D:\スクールプロ会計\Kaikei.mdb"";"
 
             'データベースOPEN=======================================
-            Dim MyDB As New System.Data.OleDb.OleDbConnection
+            MyDB = New System.Data.OleDb.OleDbConnection
             MyDB.ConnectionString = strDBPath
             MyDB.Open()
 
@@ -564,6 +577,7 @@ Partial Public Class TLfrmMasterCsvInput
             '仕訳データテーブル削除
             '####################################################################
             Dim MyCommand As New System.Data.OleDb.OleDbCommand
+            MyCommand.Connection = MyDB
             Dim strSQL As String
 
             ' Doubling ] keeps any bracket in the name inside the bracketed identifier.
@@ -577,10 +591,16 @@ Partial Public Class TLfrmMasterCsvInput
             MsgBox(vbLf & vbLf _
                    & "Tableが見つかりませんでした。", MsgBoxStyle.Information, "確認")
             brRet = False
+        Catch ex As System.Data.OleDb.OleDbException
+            MsgBox(vbLf & vbLf _
+                   & "Tableが見つかりませんでした。", MsgBoxStyle.Information, "確認")
+            brRet = False
         Catch ex As System.IO.FileNotFoundException
             MsgBox(TxFilePath.Text & TxFileName1.Text & vbLf & vbLf _
                    & "ファイルが見つかりませんでした。", MsgBoxStyle.Information, "確認")
             brRet = False
+        Finally
+            If MyDB IsNot Nothing Then MyDB.Close()
         End Try
 
         Return brRet
