@@ -148,7 +148,7 @@ Public Class TLfrmMasterCsvInput20
         Dim Ls連絡事項フラグ As Integer
 
         ' Only drive, directory and file-not-found errors are caught here. A parse or database
-        ' error goes up to Button12_Click after the table has already been emptied.
+        ' error goes up to Button12_Click, and the DELETE is rolled back with the transaction.
         Try
 
 
@@ -172,12 +172,12 @@ Public Class TLfrmMasterCsvInput20
             FileName = New String(chrArrayFileName)
             ' -------------------------------------------------------------------------------------------------------------------------
 
-            Dim Conn1 As New OleDb.OleDbConnection  ' 出力先.mdbファイル パスあり　接続子　Object
+            Using Conn1 As New OleDb.OleDbConnection  ' 出力先.mdbファイル パスあり　接続子　Object
             Dim connIn As New OleDb.OleDbConnection  ' csvファイル パスあり　接続子　Object
 
 
             'CsvデータをRead用に開く-------------------------------------------------------------------------------------------------------------
-            Dim MySt As New System.IO.StreamReader(PathStr.ToString & "csv\" & FileName.ToString, System.Text.Encoding.GetEncoding("shift_jis"))
+            Using MySt As New System.IO.StreamReader(PathStr.ToString & "csv\" & FileName.ToString, System.Text.Encoding.GetEncoding("shift_jis"))
 
             ' The CSV was opened just above, before the database is touched. A missing file raises
             ' FileNotFoundException here, before the DELETE, so the table keeps its rows.
@@ -193,14 +193,15 @@ Public Class TLfrmMasterCsvInput20
             Conn1.Open()
 
 
-            ' The whole table is emptied before the first row is parsed. Once this runs, a failure
-            ' part way through leaves only the rows inserted so far.
+            ' The whole table is emptied before the first row is parsed. The DELETE and the inserts
+            ' share one transaction, so a failure part way through leaves the table as it was.
+            Dim tx As OleDb.OleDbTransaction = Conn1.BeginTransaction()
             sqlstr = ""
             sqlstr = sqlstr & "DELETE * FROM 会計科目マスタ"
 
 
 
-            Dim cmd1Ins As New OleDb.OleDbCommand(sqlstr, Conn1)
+            Dim cmd1Ins As New OleDb.OleDbCommand(sqlstr, Conn1, tx)
             cmd1Ins.ExecuteNonQuery()
 
 
@@ -256,8 +257,9 @@ Public Class TLfrmMasterCsvInput20
 
                 Else
                     itmX = itmX + 1
-                    ' Every variable is declared outside the loop. A short row leaves its missing
-                    ' columns with the values from the previous row.
+                    ' A short row is padded, so its missing columns take the empty-column values
+                    ' below rather than the previous row's.
+                    If UBound(wColmun) < 13 Then ReDim Preserve wColmun(13)
                     For wC = 0 To UBound(wColmun) ' 配列の要素数はUBound
                         Select Case wC
                             '　年月、名称
@@ -269,11 +271,11 @@ Public Class TLfrmMasterCsvInput20
                                     stt = Replace(Replace(wColmun(wC).ToString, "@split@", ","), """", "")
                                     Ctl開始月 = stt
 
-                                    ' The length test uses the raw column, so a quoted value
-                                    ' counts its quote marks. A 4-character value is two-digit
+                                    ' The length test uses the value with its quote marks
+                                    ' removed. A 4-character value is two-digit
                                     ' year plus month: "2504" gives year 25 + 1988 = 2013, month
                                     ' 4.
-                                    If wColmun(wC).Length = 4 Then '年月でSPACEでつながっている。
+                                    If Ctl開始月.Length = 4 Then '年月でSPACEでつながっている。
                                         年度 = Integer.Parse(CDbl(Mid(Ctl開始月, 1, 2)) + 1988)
                                         会計発生年 = 年度
                                         年度 = Integer.Parse(Mid(Ctl開始月, 3, 2))
@@ -282,7 +284,7 @@ Public Class TLfrmMasterCsvInput20
                                         ' A 6-character value is four-digit year plus month:
                                         ' "201304" gives year 2013, month 4. Any other length
                                         ' falls back to txt年度 + mdl_西暦開始年 with month 4.
-                                        If wColmun(wC).Length = 6 Then '年月でSPACEとれている。
+                                        If Ctl開始月.Length = 6 Then '年月でSPACEとれている。
                                             年度 = Integer.Parse(Mid(Ctl開始月, 1, 4))
                                             会計発生年 = 年度
                                             年度 = Integer.Parse(Mid(Ctl開始月, 5, 2))
@@ -392,12 +394,12 @@ Public Class TLfrmMasterCsvInput20
                                 Else
                                     Ls連絡事項フラグ = 0
                                 End If
-                            ' Each column beyond index 13 shows this box once. The loop goes on
-                            ' and the row is still inserted below.
+                            ' The first column beyond index 13 stops the import; nothing is committed.
                             Case Else
                                 MsgBox("既定のCSVフォーマットでは無いようです。" & vbLf & vbLf & _
                                        wCsvRec & "行 " & wC & "列" & vbLf & vbLf & _
                                        "処理を中止します。", MsgBoxStyle.Information, "確認")
+                                Return False
                         End Select
                     Next
 
@@ -449,11 +451,15 @@ Public Class TLfrmMasterCsvInput20
                 TxFileCount1.Text = Format(itmX, "#,##0") & "件"
                 TxFileCount1.Refresh()
             Loop
-            ' The reader is closed only on this path.
+            ' The reader is closed here on this path, and by End Using on any other.
             MySt.Close()
+            tx.Commit()
+            End Using
+            End Using
             '*************************************************************************************************************************************
             TxFileCpyMsg1.Text = "取込処理 終了"
             TxFileCount1.Refresh()
+            Return True
         Catch ex As System.IO.DriveNotFoundException
             MsgBox(TxFilePath.Text & vbLf & vbLf & "ドライブが見つかりませんでした。", MsgBoxStyle.Information, "確認")
             Return False
@@ -558,28 +564,30 @@ Public Class TLfrmMasterCsvInput20
             FileName = New String(chrArrayFileName)
             ' -------------------------------------------------------------------------------------------------------------------------
 
-            Dim Conn1 As New OleDb.OleDbConnection
+            Using Conn1 As New OleDb.OleDbConnection
             Dim connIn As New OleDb.OleDbConnection
             'CsvデータをRead用に開く-------------------------------------------------------------------------------------------------------------
-            Dim MySt As New System.IO.StreamReader(PathStr.ToString() & "csv\" & FileName.ToString, System.Text.Encoding.GetEncoding("shift_jis"))
+            Using MySt As New System.IO.StreamReader(PathStr.ToString() & "csv\" & FileName.ToString, System.Text.Encoding.GetEncoding("shift_jis"))
 
             ' The StreamReader above is opened before the DELETE, so a missing CSV leaves 会計管理
             ' untouched.
             Conn1.Close()
             sqlstr = ""
             sqlstr = sqlstr & "Provider=""Microsoft.Jet.OLEDB.4.0"";"
-            sqlstr = sqlstr & "Data Source=""c:\nordara\2015kaikei\Kaikei.mdb" & """;"
+            sqlstr = sqlstr & "Data Source=""" & TxFilePath.Text & "\data\Kaikei.mdb" & """;"
 
             Conn1.ConnectionString = sqlstr
             Conn1.Open()
 
 
-            ' 会計管理 is emptied in full before any CSV row is read.
+            ' 会計管理 is emptied in full before any CSV row is read, in the transaction that is
+            ' committed after the last row.
+            Dim tx As OleDb.OleDbTransaction = Conn1.BeginTransaction()
             sqlstr = ""
             sqlstr = sqlstr & "DELETE * FROM 会計管理"
 
 
-            Dim cmd1Ins As New OleDb.OleDbCommand(sqlstr, Conn1)
+            Dim cmd1Ins As New OleDb.OleDbCommand(sqlstr, Conn1, tx)
             cmd1Ins.ExecuteNonQuery()
 
 
@@ -666,11 +674,13 @@ Public Class TLfrmMasterCsvInput20
                                         stt = wStr & "/" & Mid(wColmun(wC), 3, 2) & "/" & Mid(wColmun(wC), 5, 2)
                                     Else
                                         ' Eight digits are already year, month and day: "20130401"
-                                        ' gives "2013/04/01". Any other length leaves stt as it
-                                        ' was from an earlier column or row.
+                                        ' gives "2013/04/01". Any other length is parsed as
+                                        ' written, without its quote marks.
                                         If wColmun(wC).Length = 8 Then
                                             '年月でSPACEとれている。
                                             stt = Mid(wColmun(wC), 1, 4) & "/" & Mid(wColmun(wC), 5, 2) & "/" & Mid(wColmun(wC), 7, 2)
+                                        Else
+                                            stt = Replace(wColmun(wC), """", "")
                                         End If
                                     End If
                                     会計日付 = Date.Parse(stt)
@@ -888,6 +898,7 @@ Public Class TLfrmMasterCsvInput20
                                 MsgBox("既定のCSVフォーマットでは無いようです。" & vbLf & vbLf & _
                                        wCsvRec & "行 " & wC & "列" & vbLf & vbLf & _
                                        "処理を中止します。", MsgBoxStyle.Information, "確認")
+                                Return False
                         End Select
                     Next
                     'ThisGengou  登録される西暦年度の元号を取得する。
@@ -1007,9 +1018,13 @@ Public Class TLfrmMasterCsvInput20
                 TxFileCount2.Refresh()
             Loop
             MySt.Close()
+            tx.Commit()
+            End Using
+            End Using
             '*************************************************************************************************************************************
             TxFileCpyMsg2.Text = "取込処理 終了"
             TxFileCount2.Refresh()
+            Return True
         Catch ex As System.IO.DriveNotFoundException
             MsgBox(TxFilePath.Text & vbLf & vbLf & "ドライブが見つかりませんでした。", MsgBoxStyle.Information, "確認")
             Return False
