@@ -106,6 +106,10 @@ Public Class frmCSVIO
 
         'フォルダ名変換
         Dim wNen As Integer = mdl_nendo
+        If Not IsNumeric(txt年sta.Text) OrElse Not IsNumeric(txt月end.Text) Then
+            MessageBox.Show("日付が正しくありません", "年月日エラー")
+            Exit Sub
+        End If
         Dim wYmd As Integer = CInt(txt年sta.Text) + mdl_西暦開始年
         If Not IsDate(wYmd & "/" & txt月sta.Text & "/01") Then
             MessageBox.Show("日付が正しくありません", "年月日エラー")
@@ -214,11 +218,13 @@ Public Class frmCSVIO
                 MessageBox.Show(DecKensu.ToString & "件、出力しました")
             Else
                 'マスタがＯＫならトラン取り込み
+                IntErrCnt = 0
+                StrErrCodeName = ""
                 DecKensu = fncCsvinMstr()
                 ' The message counts entry rows only, and stays 0 when the master found conflicts.
                 DecKensu = 0
-                ' IntErrCnt and StrErrCodeName are never reset on this form, so after one conflict
-                ' every later import skips the entries until the form is closed.
+                ' IntErrCnt and StrErrCodeName are reset before each master import, so only a
+                ' conflict found in this import skips the entries.
                 If IntErrCnt = 0 Then
                     DecKensu = fncCsvin()
                 End If
