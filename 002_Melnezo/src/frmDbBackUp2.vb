@@ -208,9 +208,17 @@ Public Class frmDbBackUp2
                         ' The live database is moved into the bk folder under the startup path
                         ' (made when missing) before the chosen file is copied over it.
                         System.IO.Directory.CreateDirectory(Application.StartupPath + "\bk")
-                        System.IO.File.Move(msg3, Application.StartupPath + "\bk\" + Now.ToString("yyyyMMddHHmmss") + "_Kaikei.mdb")
+                        Dim bkPath As String = Application.StartupPath + "\bk\" + Now.ToString("yyyyMMddHHmmss") + "_Kaikei.mdb"
+                        System.IO.File.Move(msg3, bkPath)
 
-                        System.IO.File.Copy(lbl保存先fo.Text, msg3, True)
+                        Try
+                            System.IO.File.Copy(lbl保存先fo.Text, msg3, True)
+                        Catch
+                            ' Put the moved database back so the system keeps a database file.
+                            If System.IO.File.Exists(msg3) Then System.IO.File.Delete(msg3)
+                            System.IO.File.Move(bkPath, msg3)
+                            Throw
+                        End Try
 
                         System.Threading.Thread.Sleep(1000)
 
