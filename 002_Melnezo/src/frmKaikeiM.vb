@@ -298,6 +298,8 @@ Public Class frmKaikeiM
 
             Catch ex As Exception
                 MessageBox.Show(ex.Message & vbCrLf & "(" & sqlstr & ")", "F9一括削除でエラー")
+            Finally
+                mdl_connection.Close()
             End Try
 
         End If
@@ -406,6 +408,8 @@ Public Class frmKaikeiM
 
         Catch ex As Exception
             MessageBox.Show(ex.Message & vbCrLf & "(" & sqlstr & ")", "F12登録でエラー")
+        Finally
+            mdl_connection.Close()
         End Try
 
     End Sub
@@ -526,8 +530,12 @@ Public Class frmKaikeiM
     Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
         Dim wfrm As New frmKaikeiMeiM
         wfrm.ShowDialog()
+        wfrm.Dispose()
         DgvEx1.Select()
         Call sub会計名表示()
+        If LblKCD.Text <> "" Then
+            DvKaikei.RowFilter = "KCD=" & LblKCD.Text
+        End If
         DgvEx1.CurrentCell = DgvEx1(1, 0)
     End Sub
 
