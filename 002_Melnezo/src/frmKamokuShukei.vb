@@ -12,6 +12,9 @@ Public Class frmKamokuShukei
     Dim wTableShukei As New DataTable
  
     Dim wHidukeS As Date
+    Dim w年S As String
+    Dim w月S As String
+    Dim w日S As String
     '*********************************************************************************
     '学校納入金連動 ファイルパス取得
     '--------------------------------------------------------------------------------
@@ -56,9 +59,9 @@ Public Class frmKamokuShukei
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click     
-        ' The check runs on the raw text, before the year offset is added. The month and day are
+        ' The check runs on the year after the offset is added. The month and day are
         ' later reused exactly as typed.
-        If Not IsDate(txt年.Text & "/" & txt月.Text & "/" & txt日.Text) = True Then
+        If Not IsNumeric(txt年.Text) OrElse Not IsDate(CStr(CInt(txt年.Text) + mdl_西暦開始年) & "/" & txt月.Text & "/" & txt日.Text) = True Then
             MessageBox.Show("日付が正しくありません", _
                             "年月日エラー")
             Exit Sub
@@ -68,14 +71,14 @@ Public Class frmKamokuShukei
         Dim wnen As Integer
         wnen = CInt(txt年.Text) + mdl_西暦開始年
         ' The year box holds a two-digit year counted from mdl_西暦開始年. If that start year were 2018
-        ' and the box held 6, wnen would be 2024. The string is then converted into the Date
-        ' field.
-        wHidukeS = CStr(wnen) & "/" & txt月.Text & "/" & txt日.Text
+        ' and the box held 6, wnen would be 2024. The string is then converted into a Date, which
+        ' replaces wHidukeS only once the extraction runs.
+        Dim wHiduke As Date = CStr(wnen) & "/" & txt月.Text & "/" & txt日.Text
 
         '*****************************************************************************************
         '年度内かチェック
         '-----------------------------------------------------------------------------------------
-        If Not fnc年度内日付chk(wHidukeS) Then
+        If Not fnc年度内日付chk(wHiduke) Then
 
             MessageBox.Show("年度が間違っています。", "入力エラー")
             txt月.Select()
@@ -86,6 +89,10 @@ Public Class frmKamokuShukei
         '科目を表示
         '-----------------------------------------------------------------------------------------
         
+        wHidukeS = wHiduke
+        w年S = txt年.Text.Trim
+        w月S = txt月.Text.Trim
+        w日S = txt日.Text.Trim
         sub費目集計()
 
 
@@ -373,9 +380,9 @@ Public Class frmKamokuShukei
                     nr.Item("目") = wTableShukei.Rows(i).Item("目")
                     nr.Item("節") = wTableShukei.Rows(i).Item("節")
                     ' The date parts are stored as typed and trimmed, so "05" stays "05".
-                    nr.Item("年") = txt年.Text.Trim
-                    nr.Item("月") = txt月.Text.Trim
-                    nr.Item("日") = txt日.Text.Trim
+                    nr.Item("年") = w年S
+                    nr.Item("月") = w月S
+                    nr.Item("日") = w日S
                     nr.Item("元号") = mdl_gengo
 
                     '***************************************************************************************************************
