@@ -171,12 +171,14 @@ Public Class frmKessaisha
 
                     con.ConnectionString = mdl_conn
                     con.Open()
+                    Dim tran As System.Data.OleDb.OleDbTransaction = con.BeginTransaction()
 
-                    ' Save replaces the whole table: one delete, then six inserts. Each statement
-                    ' stands alone, so if an insert fails, the rows already deleted stay deleted.
+                    ' Save replaces the whole table: one delete, then six inserts. They run in one
+                    ' transaction, so if an insert fails, nothing is committed and the old rows remain.
                     sqlstr = "delete from 書式決裁者マスタ"
 
                     cmd.Connection = con
+                    cmd.Transaction = tran
                     cmd.CommandText = sqlstr
                     cmd.ExecuteNonQuery()
                     '----- 書式決裁者マスタ　←　収入
@@ -188,6 +190,7 @@ Public Class frmKessaisha
                     ' that every insert still supplies seven values.
                     Call sub決裁者追加(cmd, 5, txt収入裁決1.Text, txt収入裁決2.Text, txt収入裁決3.Text, "", "", "", "")
                     Call sub決裁者追加(cmd, 6, txt支出裁決1.Text, txt支出裁決2.Text, txt支出裁決3.Text, "", "", "", "")
+                    tran.Commit()
 
                     '履歴ファイル登録
 
