@@ -162,8 +162,10 @@ Public Class frmSelect
 
     Private Sub DgvEx1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DgvEx1.KeyDown
         If e.KeyCode = Keys.Return Then
-            ' Enter needs no row check here because FormClosing only reads values when CurrentRow
-            ' is set.
+            ' Enter is ignored when the grid is empty or no row is current.
+            If DgvEx1.Rows.Count = 0 OrElse DgvEx1.CurrentRow Is Nothing Then
+                Exit Sub
+            End If
             Call Button1_Click(Me, Nothing)
         End If
     End Sub
