@@ -114,14 +114,18 @@ Public Class frmShusi修正検索
                 w日E = txt日E.Text
                 Dim wS As String = w年S & "/" & w月S & "/" & w日S
                 Dim wE As String = w年E & "/" & w月E & "/" & w日E
-                ' If either composed date is not a valid date, wDate stays empty, so neither the
-                ' typed range nor the year window nor 西暦年度 restricts the search.
+                ' If either composed date is not a valid date, the typed range is dropped, but the
+                ' year window and 西暦年度 still restrict the search.
                 If IsDate(wS) And IsDate(wE) Then
                     wDate = "(年月日 between #" & wS.Trim & "# and #" & wE.Trim & "#)" _
                     & " and (年月日 between #" & CStr(mdl_dateStart) & "# " _
                     & "and #" & CStr(mdl_dateEnd) & "#)"
                     ' Even an explicit date range is ANDed with the year window and 西暦年度, so a
                     ' search never reaches outside the current year.
+                    wDate &= " and 西暦年度=" & CStr(mdl_nendo + mdl_西暦開始年)
+                Else
+                    wDate = "(年月日 between #" & CStr(mdl_dateStart) & "# " _
+                    & "and #" & CStr(mdl_dateEnd) & "#)"
                     wDate &= " and 西暦年度=" & CStr(mdl_nendo + mdl_西暦開始年)
                 End If
             Else
@@ -190,9 +194,8 @@ Public Class frmShusi修正検索
             wTekiyo = "" AndAlso wSiharaisaki = "" Then
             b = True
         End If
-        ' When the date box is unchecked, wDate is always filled, so b can be True only when the
-        ' date box is ticked and a composed date fails IsDate. In that case no WHERE is built
-        ' unless 収支 is set, and the query returns every row of every year.
+        ' wDate is always filled, so b is never True and the WHERE always carries the year
+        ' window.
         If b = False OrElse wSyushi <> "" Then
             If wKomoku <> "" Then
                 wWhere &= wKomoku
@@ -283,7 +286,7 @@ Public Class frmShusi修正検索
                     cmb元号.Items.Add(objDB.pTable.Rows(c1)("元号"))
                 Next
                 If dt.Rows.Count <= 0 Then
-                    Dim msg As String = cmb元号.Text & CStr(mdl_nendo) & "年度のデータはありません"
+                    Dim msg As String = mdl_gengo & CStr(mdl_nendo) & "年度のデータはありません"
                     MessageBox.Show(msg, "データチェック")
                 End If
             End If
@@ -371,6 +374,7 @@ Public Class frmShusi修正検索
             Dim f As frmSelect = New frmSelect
             f.prType = 4 : f.ShowDialog()
             txt会計名.Text = f.prName : txt会計名.Select()
+            f.Dispose()
         End If
         If lbl位置.Text = "txt費目CD" Then
             Dim f As frmSelect = New frmSelect
@@ -393,6 +397,7 @@ Public Class frmShusi修正検索
             End If
             f.ShowDialog()
             txt費目CD.Text = f.prCodeS : txt費目CD.Select()
+            f.Dispose()
         End If
     End Sub
 
@@ -435,6 +440,7 @@ Public Class frmShusi修正検索
                 Dim f As frmPrnChosho = New frmPrnChosho
                 f.prSeqDV = dv
                 f.ShowDialog()
+                f.Dispose()
             End If
 
         End If
@@ -498,12 +504,14 @@ Public Class frmShusi修正検索
             ' afterwards so the edit shows.
             Me.Visible = False
             frm.ShowDialog()
+            frm.Dispose()
             Me.Visible = True
         Else
             Dim fs As frmYosanZogenInput = New frmYosanZogenInput
             fs.prSeq = CDec(DgvEx1.Rows(DgvEx1.CurrentRow.Index).Cells("SEQ").Value)
             Me.Visible = False
             fs.ShowDialog()
+            fs.Dispose()
             Me.Visible = True
         End If
         Call sub会計データ表示(False)
