@@ -17,7 +17,7 @@ Public Class frmSiharaisakiM
                 ' Focus moves to 登録 first so that CellValidating exits early and a half-typed cell
                 ' cannot cancel the save. EndEdit then commits the current row's pending edit
                 ' before update runs.
-                wTable.Rows(DgvEx1.CurrentRow.Index).EndEdit()
+                sub現在行確定()
                 Button12_Click(Me, Nothing)
         End Select
 
@@ -101,6 +101,13 @@ Public Class frmSiharaisakiM
             If MessageBox.Show("削除しますか？", "確認", MessageBoxButtons.YesNo) = System.Windows.Forms.DialogResult.Yes Then
                 ' This only removes the row from the bound table. The database changes at 登録.
                 DgvEx1.Rows.Remove(DgvEx1.CurrentRow)
+
+                ' Later rows move up, so their codes are set again to match their positions.
+                For i As Integer = 0 To DgvEx1.Rows.Count - 1
+                    If Not DgvEx1.Rows(i).IsNewRow Then
+                        DgvEx1.Rows(i).Cells(0).Value = i + 1
+                    End If
+                Next
             End If
             DgvEx1.Select()
         Catch ex As Exception
@@ -141,8 +148,16 @@ Public Class frmSiharaisakiM
 
     End Sub
 
+    Private Sub sub現在行確定()
+        If DgvEx1.CurrentRow Is Nothing OrElse DgvEx1.CurrentRow.IsNewRow Then Exit Sub
+        Dim drv As DataRowView = TryCast(DgvEx1.CurrentRow.DataBoundItem, DataRowView)
+        If drv IsNot Nothing Then drv.EndEdit()
+    End Sub
+
     Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
         Try
+            DgvEx1.EndEdit()
+            sub現在行確定()
             wdb.update()
             Dim sS As String = ""
             sS = "更新しました"
