@@ -133,6 +133,13 @@ Public Class frmTekiyoM
             If MessageBox.Show("削除しますか？", "確認", MessageBoxButtons.YesNo) = DialogResult.Yes Then
                 DgvEx1.Rows.Remove(DgvEx1.CurrentRow)
 
+                ' Later rows move up, so their codes are set again to match their positions.
+                For i As Integer = 0 To DgvEx1.Rows.Count - 1
+                    If Not DgvEx1.Rows(i).IsNewRow Then
+                        DgvEx1.Rows(i).Cells(0).Value = i + 1
+                    End If
+                Next
+
             End If
 
             DgvEx1.Select()
