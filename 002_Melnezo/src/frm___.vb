@@ -72,6 +72,7 @@ Public Class __frm会計名
         wfrm.pName = ""
 
         wfrm.ShowDialog()
+        wfrm.Dispose()
 
         ' Reloads whatever the dialog outcome, so saved changes appear.
         Call sub表示()
@@ -96,6 +97,7 @@ Public Class __frm会計名
         wfrm.pName = DgvEx1.Rows(DgvEx1.CurrentRow.Index).Cells(1).Value
 
         wfrm.ShowDialog()
+        wfrm.Dispose()
 
         Call sub表示()
 
@@ -110,6 +112,7 @@ Public Class __frm会計名
         Dim wfrm As New frmMainMenu
 
         wfrm.ShowDialog()
+        wfrm.Dispose()
 
         Me.Visible = True
     End Sub
