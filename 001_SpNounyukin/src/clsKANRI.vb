@@ -58,8 +58,7 @@ Public Class clsKANRI
         Dim da As New OleDbDataAdapter(com)
         Dim cb As New OleDbCommandBuilder(da)
 
-        ' Unlike clsDB.update there is no Try here, so command-building and update errors reach
-        ' the caller.
+        ' As in clsDB.update, command-building and update errors reach the caller.
         da.InsertCommand = cb.GetInsertCommand()
         da.UpdateCommand = cb.GetUpdateCommand()
         da.DeleteCommand = cb.GetDeleteCommand()
