@@ -66,6 +66,19 @@ Public Class MasterTests
             f.Button5.PerformClick()
         End Using
         Assert.Equal({"1 北町", "3 東"}, Rows(Query(mdb, "select * from 地区 order by 地区CD")))
+        ' a code already taken fails to save, and the screen says so rather than that it saved
+        Using f As New frmMstChiku
+            f.Show() : Pump(100)
+            For Each c In {"0 1", "1 西"}
+                f.DDgvEx1.CurrentCell = f.DDgvEx1(CInt(c.Split(" "c)(0)), 2)
+                f.DDgvEx1.BeginEdit(True)
+                f.DDgvEx1.EditingControl.Text = c.Split(" "c)(1)
+            Next
+            Messages.Clear()
+            f.Button5.PerformClick()
+        End Using
+        Assert.Contains(Messages, Function(m) m.Contains("更新エラー"))
+        Assert.DoesNotContain(Messages, Function(m) m.Contains("データ更新が終了しました"))
     End Sub
 
     <Fact>
