@@ -335,6 +335,9 @@ Public Class SeitoTests
             f.Button1.PerformClick()
             f.BtnCancel1.PerformClick()
             Assert.False(f.chk金融.Checked)
+            ' a later line short of fields stops the import before the old banks are removed
+            f.lblCsvFileK.Text = Csv("名称,銀行NO,銀行名,銀行名カナ,支店NO,支店名,支店名カナ,備考", "一銀 本店,0001,一銀,ｲﾁｷﾞﾝ,001,本店,ﾎﾝﾃﾝ,", "二銀 駅前,0002")
+            f.Button1.PerformClick()
         End Using
         Assert.Contains(Messages, Function(m) m.Contains("データが間違っています"))
         Assert.Contains(Messages, Function(m) m.Contains("16個より少ない"))
