@@ -84,6 +84,13 @@ Public Class FurikaeTests
         Assert.Empty(lines)
         Assert.Equal(2, TestEnv.Messages.Where(Function(m) m.Contains("作成する振替データはありません")).Count)
         f.Close()
+        ' plans under a second 区分 make one debit, the month's payment taken off once: 1300 + 500 - 1300 + 10
+        NyukinData.Make()
+        TestEnv.Exec(NyukinData.Db, "insert into 納入計画パ (NSEQ,年度,区分,学年,クラス,番号,児童名,SSEQ,長子SSEQ,費目CD,費目名,金額05,金額計) values (99,?,2,1,1,1,'山田一郎',1,1,3,'遠足',500,500)", NyukinData.Y)
+        NyukinData.Pay(1, 1, 1, 1300, 0)
+        f = Debit(lines)
+        Assert.Equal({"0000001310", "0000000510"}, lines.Where(Function(l) l(0) = "2"c).Select(Function(l) l.Substring(80, 10)))
+        f.Close()
     End Sub
 
     <Fact>
