@@ -134,6 +134,7 @@ Public Class StartTests
     <Fact>
     Public Sub LeavingTheMenu_BacksUpThenCompacts_OrReportsAFailedBackup()
         Dim db As String = 起動()
+        File.Copy(db, Path.Combine(Module1.AccdbPath, "wkS.mdb")) ' left by an earlier run that failed after compacting
         Using m As New frmMainMenu
             m.Show() : Pump(100)
             m.Button31.PerformClick()
