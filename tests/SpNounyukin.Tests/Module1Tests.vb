@@ -16,6 +16,8 @@ Public Class Module1Tests
         Assert.Equal("あい ", Module1.fnc文字数で作成("あいう", 5))
         Assert.Equal("ｱｲｳ  ", Module1.fnc文字数で作成("ｱｲｳ", 5))
         Assert.Equal("ABC", Module1.fnc文字数で作成("ABCDEF", 3))
+        ' a leading space takes its byte and no character at the end is lost
+        Assert.Equal(" ab ", Module1.fnc文字数で作成(" ab", 4))
     End Sub
 
     <Fact>
