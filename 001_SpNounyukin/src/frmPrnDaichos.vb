@@ -129,21 +129,21 @@ Public Class frmPrnDaichos
         '   入力チェック
         '----------------------------------------
         If Not String.IsNullOrEmpty(TxtGakunen.Text) Then
-            If Not IsNumeric(TxtGakunen.Text) Then
+            If Not Integer.TryParse(TxtGakunen.Text, IntGakunen) Then
                 MessageBox.Show("学年は数値を入力してください")
                 Exit Sub
             End If
         End If
 
         If Not String.IsNullOrEmpty(TxtKumi.Text) Then
-            If Not IsNumeric(TxtKumi.Text) Then
+            If Not Integer.TryParse(TxtKumi.Text, IntKumi) Then
                 MessageBox.Show("組は数値を入力してください")
                 Exit Sub
             End If
         End If
 
         If Not String.IsNullOrEmpty(TxtBango.Text) Then
-            If Not IsNumeric(TxtBango.Text) Then
+            If Not Integer.TryParse(TxtBango.Text, IntBango) Then
                 MessageBox.Show("番号は数値を入力してください")
                 Exit Sub
             End If
