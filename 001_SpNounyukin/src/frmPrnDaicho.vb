@@ -93,7 +93,7 @@ Public Class frmPrnDaicho
 
         'データ作成
         DataMk()
-        If wTableWaku.Rows.Count = 0 Then
+        If wTable.Rows.Count = 0 Then
             MessageBox.Show("印刷するデータはありません")
             Exit Sub
         End If
