@@ -134,7 +134,7 @@ Public Class frmPrnDaichosHimoku
         '----------------
 
         DataMk()
-        If wTableWaku.Rows.Count = 0 Then
+        If wTable.Rows.Count = 0 Then
             MessageBox.Show("印刷するデータはありません")
             Exit Sub
         End If
@@ -452,6 +452,7 @@ Public Class frmPrnDaichosHimoku
         ' Copies back the code and name returned by frmSelectvb.
         TxtChikuCd.Text = frm42.PPKakka
         LblChikuMei.Text = frm42.PPKakkaName
+        frm42.Dispose()
     End Sub
     Private Sub TxtTiku_Validated(sender As Object, e As EventArgs) Handles TxtChikuCd.Validated
         ' Clears any earlier filter first, so every exit leaves DvTiku unfiltered or filtered on
