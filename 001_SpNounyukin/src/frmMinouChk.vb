@@ -71,7 +71,7 @@ Public Class frmMinouChk
 
                     ' The category-2 plan amount is taken off the charge, so 5000 charged with
                     ' 2000 under 区分=2 leaves 3000.
-                    If DvMenjo.Count > 0 Then
+                    If DvMenjo.Count > 0 AndAlso Not IsDBNull(DvMenjo.Item(0)("徴収額")) Then
                         DtSeito.Rows(i).Item("徴収額") = DtSeito.Rows(i).Item("徴収額") - DvMenjo.Item(0)("徴収額")
                     End If
 
@@ -426,6 +426,7 @@ Public Class frmMinouChk
         frm.ShowDialog()
         TxtChikuCd.Text = frm.PPKakka
         LblChikuMei.Text = frm.PPKakkaName
+        frm.Dispose()
 
     End Sub
 
@@ -509,9 +510,9 @@ Public Class frmMinouChk
 
                 '納入計画表
                 If LblMenjo.Text = "0" Then
-                    Strsql = "select SSEQ,長子SSEQ,費目CD,金額" & CInt(TxtMonth.Text.Trim).ToString("00") & " as 金額 from 納入計画パ where 年度=" & TxtNendo.Text.Trim
+                    Strsql = "select SSEQ,長子SSEQ,費目CD,金額" & CInt(LblMonth.Text.Trim).ToString("00") & " as 金額 from 納入計画パ where 年度=" & LblNendo.Text.Trim
                 Else
-                    Strsql = "select SSEQ,長子SSEQ,費目CD,金額" & CInt(TxtMonth.Text.Trim).ToString("00") & " as 金額 from 納入計画 where 年度=" & TxtNendo.Text.Trim & " and 区分=1"
+                    Strsql = "select SSEQ,長子SSEQ,費目CD,金額" & CInt(LblMonth.Text.Trim).ToString("00") & " as 金額 from 納入計画 where 年度=" & LblNendo.Text.Trim & " and 区分=1"
                 End If
 
                 Strsql = Strsql & " order by SSEQ,費目CD"
@@ -558,10 +559,13 @@ Public Class frmMinouChk
                             If LblMenjo.Text = "0" Then
                                 drkaku.Item("金額") = DvStest(cnt).Item("金額")
                             Else
-                                ' DvMenjo(cnt) is paired with DvStest(cnt) by position. Both are
-                                ' sorted by SSEQ and 費目CD, so the amounts line up only when both
-                                ' views hold the same rows for the family.
-                                drkaku.Item("金額") = DvStest(cnt).Item("金額") - DvMenjo(cnt).Item("金額")
+                                ' The DvMenjo row of the same SSEQ and 費目CD is taken off, or 0
+                                ' when there is none.
+                                Dim menjo金額 As Object = 0
+                                For mcnt As Integer = 0 To DvMenjo.Count - 1
+                                    If DvMenjo(mcnt).Item("SSEQ").Equals(DvStest(cnt).Item("SSEQ")) AndAlso DvMenjo(mcnt).Item("費目CD").Equals(DvStest(cnt).Item("費目CD")) Then menjo金額 = DvMenjo(mcnt).Item("金額")
+                                Next
+                                drkaku.Item("金額") = DvStest(cnt).Item("金額") - menjo金額
                             End If
 
 
