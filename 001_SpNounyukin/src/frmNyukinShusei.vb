@@ -301,6 +301,7 @@ Public Class frmNyukinShusei
         frm.ShowDialog()
         TxtChikuCd.Text = frm.PPKakka
         LblChikuMei.Text = frm.PPKakkaName
+        frm.Dispose()
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
@@ -530,5 +531,6 @@ Public Class frmNyukinShusei
         frm.PPsql = "select DSEQ,max(備考) from 入金 group by DSEQ order by DSEQ"
         frm.ShowDialog()
         TxtDSEQ.Text = frm.PPKakka
+        frm.Dispose()
     End Sub
 End Class
