@@ -164,10 +164,12 @@ Public Class NyukinTests
         NyukinData.Click(f.Button6)
         NyukinData.Click(f.Button5)
         Assert.Equal(0, NyukinData.Payments().Rows.Count)
-        ' listed again, ticked, the whole family is booked
+        ' listed again, ticked, the whole family is booked, for the listed month even when another is typed
         NyukinData.Click(f.Button6)
+        f.TxtMonth.Text = "6"
         NyukinData.Click(f.Button5)
         Dim p = NyukinData.Payments()
+        Assert.Equal(2600L, p.Rows.Cast(Of DataRow).Sum(Function(x) CLng(x("金額"))))
         Assert.Equal({1L, 1L, 2L, 2L}, p.Rows.Cast(Of DataRow).Select(Function(x) CLng(x("SSEQ"))).OrderBy(Function(x) x))
         Assert.All(p.Rows.Cast(Of DataRow), Sub(x) Assert.Equal(1L, x("長子SSEQ")))
         f.Close()
@@ -209,12 +211,15 @@ Public Class NyukinTests
         Dim r As DataRowView = f.DDgvEx1.Rows(0).DataBoundItem
         Assert.Equal(500, CInt(r("徴収額")))
         NyukinData.Click(f.Button6)
+        ' a month typed after listing does not change what the listed month books
+        f.TxtMonth.Text = "6"
         NyukinData.Click(f.Button5)
         Dim p = NyukinData.Payments("費目CD=1")
         Assert.Equal(2, p.Rows.Count)
         Assert.All(p.Rows.Cast(Of DataRow), Sub(x) Assert.Equal(500L, x("金額")))
         Assert.All(NyukinData.Payments().Rows.Cast(Of DataRow), Sub(x) Assert.Equal(5L, x("徴収区分")))
         ' the exempt payments count only in exempt mode
+        f.TxtMonth.Text = "5"
         f.Chk免除.Checked = False
         NyukinData.Click(f.Button1)
         r = f.DDgvEx1.Rows(0).DataBoundItem
