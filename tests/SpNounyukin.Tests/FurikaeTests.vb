@@ -45,6 +45,8 @@ Public Class FurikaeTests
         Assert.Equal("1910" & "1234567890" & "ﾀﾞｲｲﾁｼﾖｳｶﾞﾂｺｳ".PadRight(40) & "0527" & "0001" & "ﾐｽﾞﾎ".PadRight(15) & "001", lines(0).Substring(0, 80))
         Assert.Equal("20005" & "ﾐﾂﾋﾞｼ".PadRight(15) & "002" & "ｼﾌﾞﾔ".PadRight(15) & "    " & "1" & "1111111" & "ﾔﾏﾀﾞ ﾀﾛｳ".PadRight(30) & "0000001610" & "1" & "0000000001", lines(1).Substring(0, 101))
         Assert.Equal("8000001000000001610", lines(2).Substring(0, 19))
+        ' a school name of 20 full-width characters (40 bytes) is cut to the 32 bytes of its field
+        TestEnv.Exec(NyukinData.Db, "update 基本情報 set 学校名称='東京都第一区立第一小学校附属特別支援学校'")
         TestEnv.OnDialog = NyukinData.Printer(Sub(d)
                                                    Dim g = d.Controls.Find("DataGridView1", True)
                                                    If g.Length > 0 Then CType(d.Controls.Find("ChkOnOff", True)(0), CheckBox).Checked = True
@@ -55,6 +57,8 @@ Public Class FurikaeTests
         Dim pages = NyukinData.Printed()
         Assert.Contains("04引落し依頼書", pages)
         Assert.Contains("05督促状再", pages)
+        Assert.Contains("Txt学校名=東京都第一区立第一小学校附属特別", pages)
+        Assert.DoesNotContain("附属特別支援学校", pages)
         Assert.Contains("08振替明細", pages)
         Assert.Contains("1,610", pages)
         ' the folder opens in the EXPLORER.EXE stand-in found on PATH

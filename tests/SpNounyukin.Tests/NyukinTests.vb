@@ -279,11 +279,15 @@ Public Class NyukinTests
         Assert.Equal(1, f.DDgvEx1.Rows.Count)
         Dim r As DataRowView = f.DDgvEx1.Rows(0).DataBoundItem
         Assert.Equal({2600, 1000, 1600}, {CInt(r("徴収額")), CInt(r("入金額")), CInt(r("未納額"))})
+        ' a school name of 20 full-width characters (40 bytes) is cut to the 32 bytes of its field
+        TestEnv.Exec(NyukinData.Db, "update 基本情報 set 学校名称='東京都第一区立第一小学校附属特別支援学校'")
         TestEnv.OnDialog = NyukinData.Printer()
         NyukinData.Click(f.Button7)
         NyukinData.Click(f.Button8)
         Dim pages = NyukinData.Printed()
         Assert.Contains("05督促状", pages)
+        Assert.Contains("Txt学校名=東京都第一区立第一小学校附属特別", pages)
+        Assert.DoesNotContain("附属特別支援学校", pages)
         Assert.Contains("09未納者一覧表", pages)
         Assert.Contains("1,600", pages)
         f.Button5.Visible = True : f.Button6.Visible = True
@@ -346,6 +350,10 @@ Public Class NyukinTests
         f.Txt03Renraku.Text = "担当：事務 花子"
         NyukinData.Click(f.Button5)
         Assert.Equal("担当：事務 花子", TestEnv.Scalar(NyukinData.Db, "select Txt連絡先 from メッセージ where MCD=11"))
+        ' saved again in the same session: the row saved first is updated
+        f.Txt03Renraku.Text = "担当：事務 次郎"
+        NyukinData.Click(f.Button5)
+        Assert.Equal("担当：事務 次郎", TestEnv.Scalar(NyukinData.Db, "select Txt連絡先 from メッセージ where MCD=11"))
         TestEnv.OnDialog = NyukinData.Printer()
         NyukinData.Click(f.Button1)
         Assert.Contains("11精算のお願い", NyukinData.Printed())

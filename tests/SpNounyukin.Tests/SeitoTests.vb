@@ -267,7 +267,7 @@ Public Class SeitoTests
             Dim main As String = mdl_conn
             CreateDb("001_SpNounyukin/db/納入金管理DATA.sql", mdb)
             Dim y As String = Today.Year & "-04-01"
-            Exec(mdb, "insert into T_会費マスタ values(1,'給食費',1),(2,'教材費',1)")
+            Exec(mdb, "insert into T_会費マスタ values(1,'給食費',1),(3,'教材費',1)")
             Exec(mdb, "insert into T_生徒テーブル(年度,生徒番号,姓,学,組,出席番号,地区CD,援助免除フラグ) values(?,101,'山田',1,1,1,0,0),(?,102,'佐藤',1,2,1,0,1),(?,201,'鈴木',2,1,1,0,0)", y, y, y)
             Exec(mdb, "insert into T_徴収生徒免除テーブル(年度,生徒番号,免除ID,費目CD) values(?,102,6,1)", y & " 00:00:00")
             WatchDialogs()
@@ -286,9 +286,12 @@ Public Class SeitoTests
                 f.Button7.PerformClick()
                 f.Button5.PerformClick()
                 Assert.Equal("データ更新が終了しました。", Messages.Last.Trim.Split(" "c)(0))
+                ' saved again with nothing changed
+                f.Button5.PerformClick()
+                Assert.Equal("データ更新が終了しました。", Messages.Last.Trim.Split(" "c)(0))
             End Using
             Assert.Equal(main, mdl_conn)
-            Assert.Equal("101 2 6 999999 " & y & " 00:00:00", String.Join(" ", Query(mdb, "select 生徒番号,費目CD,免除ID,設定額,cast(年度 as text) from T_徴収生徒免除テーブル").Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray))))
+            Assert.Equal("101 3 6 999999 " & y & " 00:00:00", String.Join(" ", Query(mdb, "select 生徒番号,費目CD,免除ID,設定額,cast(年度 as text) from T_徴収生徒免除テーブル").Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray))))
             Assert.Equal("101 1,102 0,201 0", Scalar(mdb, "select group_concat(生徒番号||' '||援助免除フラグ) from (select * from T_生徒テーブル order by 生徒番号)"))
         Finally
             If keep IsNot Nothing Then File.WriteAllBytes(mdb, keep)
