@@ -136,7 +136,7 @@ Public Class frmSelect02
     End Sub
 
     Private Sub DgvEx1_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles DgvEx1.KeyDown
-        ' Enter confirms without the checks double-click makes; FormClosing handles a missing row.
-        If e.KeyCode = Keys.Enter Then Button1_Click(Me, Nothing)
+        ' Enter is ignored when the grid is empty or no row is current.
+        If e.KeyCode = Keys.Enter AndAlso DgvEx1.Rows.Count > 0 AndAlso DgvEx1.CurrentRow IsNot Nothing Then Button1_Click(Me, Nothing)
     End Sub
 End Class
