@@ -85,6 +85,7 @@ Public Class frmKinsenSuitoBo
             sikin.prKaikeiKbn = ""
             sikin.prName = pr収支.会計名
             sikin.ShowDialog()
+            sikin.Dispose()
         Else
             MessageBox.Show("該当データはありません。", "確認")
         End If
