@@ -108,7 +108,10 @@ Public Class MasterTests
             f.Show() : Pump(100)
             f.CmbKaikei.SelectedIndex = 0
             f.Button7.PerformClick()
+            ' another account's row, read again on the way back from the sub form, stays hidden
+            Exec(mdb, "insert into 会計科目マスタ(開始月,会計名コード,会計名,項,目,節,収支,項1,年度,KCD,CODE) values(4,'020001','特別会計','特別会計','積立','','収入','02',?,2,'0001')", y)
             f.Button13.PerformClick()
+            Assert.Equal(2, f.DgvEx1.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
         End Using
         Assert.Equal("frmKaikeiMeiM", opened)
         Assert.Equal({"会計コード,会計名(項),科目名(目),費目名(節),収支区分", "010002,一般会計,交通費,,支出", "010003,一般会計,印刷費,,"},
@@ -170,6 +173,25 @@ Public Class MasterTests
                 Click(g, DirectCast(f.Controls("Button12"), Button))
             End Using
             Assert.Equal("1 交通費", Rows(Query(mdb, "select * from " & t & "マスタ order by 1")))
+            ' F12 with the cursor on the blank row saves the row typed above it
+            Using f As Form = If(t = "摘要", CType(New frmTekiyoM, Form), New frmSiharaisakiM)
+                f.Show() : Pump(100)
+                Dim g = DirectCast(f.Controls("DgvEx1"), DataGridView)
+                Type(g, 1, 1, "文具費")
+                g.CurrentCell = g(1, 2)
+                GetType(Form).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {New KeyEventArgs(Keys.F12)})
+            End Using
+            ' the first of four deleted: the rows below take their new positions as codes before a row is added
+            Exec(mdb, "insert into " & t & "マスタ values(3,'郵送費'),(4,'印刷費')")
+            Using f As Form = If(t = "摘要", CType(New frmTekiyoM, Form), New frmSiharaisakiM)
+                f.Show() : Pump(100)
+                Dim g = DirectCast(f.Controls("DgvEx1"), DataGridView)
+                g.CurrentCell = g(1, 0)
+                DirectCast(f.Controls("Button3"), Button).PerformClick()
+                Type(g, 3, 1, "茶菓")
+                Click(g, DirectCast(f.Controls("Button12"), Button))
+            End Using
+            Assert.Equal("1 文具費|2 郵送費|3 印刷費|4 茶菓", Rows(Query(mdb, "select * from " & t & "マスタ order by 1")))
         Next
         Assert.Contains("削除しますか", Messages(0))
     End Sub
