@@ -138,6 +138,15 @@ Public Class SystemTests
             Assert.Contains("リストアが終了しました", Messages.Last())
             Assert.Equal(1L, Scalar(mdb, "select count(*) from 摘要マスタ"))
             Assert.Equal(0L, Scalar(kept.Single(), "select count(*) from 摘要マスタ"))
+            ' the live file itself chosen: the restore fails and the live file stays where it was
+            Using f As New frmDbBackUp2
+                f.Show() : Pump(100)
+                f.RadioButton2.Checked = True
+                f.lbl保存先fo.Text = mdb
+                f.Button12.PerformClick()
+            End Using
+            Assert.Contains("リストアが異常終了しました", Messages.Last())
+            Assert.Equal(1L, Scalar(mdb, "select count(*) from 摘要マスタ"))
         Finally
             kept.ForEach(Sub(x) File.Delete(x))
         End Try
