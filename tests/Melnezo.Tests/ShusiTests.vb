@@ -194,6 +194,9 @@ Public Class ShusiTests
             Assert.Equal(2, f.DgvEx1.Rows.Count)
             f.Button11.PerformClick()
             Assert.Contains(Messages, Function(m) m.Contains("収入額合計 : 0") AndAlso m.Contains("支出額合計 : 800"))
+            f.txt月E.Text = "13"   ' no such date: the year's rows
+            f.Button12.PerformClick()
+            Assert.Equal(4, f.DgvEx1.Rows.Count)
         End Using
     End Sub
 
@@ -281,6 +284,9 @@ Public Class ShusiTests
                 f.txt年.Text = CStr(Y - 2018) : f.txt月.Text = "13" : f.txt日.Text = "1"
                 f.Button5.PerformClick()
                 Assert.Contains(Messages, Function(m) m.Contains("日付が正しくありません"))
+                f.txt年.Text = "8" : f.txt月.Text = "2" : f.txt日.Text = "29"   ' 2026 has no 29 February (2008 had)
+                f.Button5.PerformClick()
+                Assert.Equal(2, Messages.Where(Function(m) m.Contains("日付が正しくありません")).Count())
                 f.txt年.Text = CStr(Y - 2018 + 1) : f.txt月.Text = "4"
                 f.Button5.PerformClick()
                 Assert.Contains(Messages, Function(m) m.Contains("年度が間違っています"))
