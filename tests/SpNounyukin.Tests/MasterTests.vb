@@ -97,6 +97,14 @@ Public Class MasterTests
             End Using
         Next
         Assert.Equal({"1 再振替B 本文A 連絡B  ", "2 督促B   方法B 内容B"}, Rows(Query(mdb, "select MCD,Txt表題,TableMsg,Txt連絡先,Txt納入方法,Txt未納内容 from メッセージ order by MCD")))
+        ' a database that holds only the first letter gets the dunning letter added on save
+        Exec(mdb, "delete from メッセージ where MCD=2")
+        Using f As New frmMstTokusoku
+            f.Show() : Pump(100)
+            f.Txt21Hyodai.Text = "督促C" : f.Txt25Naiyo.Text = "内容C"
+            f.Button5.PerformClick()
+        End Using
+        Assert.Equal({"1 再振替B", "2 督促C"}, Rows(Query(mdb, "select MCD,Txt表題 from メッセージ order by MCD")))
     End Sub
 
     <Fact>
