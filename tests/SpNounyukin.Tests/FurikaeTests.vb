@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Text
 Imports SpNounyukin
 
-' The bank debit jobs of issue 11: the month's debit list and file, its prints, and the import of
+' The bank debit jobs: the month's debit list and file, its prints, and the import of
 ' the bank's results (data of NyukinData; 佐藤 is moved to debit where a second account is needed).
 Public Class FurikaeTests
     Private Shared ReadOnly Sjis As Encoding = Encoding.GetEncoding("shift_jis")

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports SpNounyukin
 
-' 001's masters (issue 12): school details, districts, letters, and frmETC's banks, users and table maintenance.
+' 001's masters: school details, districts, letters, and frmETC's banks, users and table maintenance.
 Public Class MasterTests
     Implements IDisposable
 

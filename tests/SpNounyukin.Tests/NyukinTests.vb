@@ -117,7 +117,7 @@ Friend Module NyukinData
     End Function
 End Module
 
-' The payment jobs of issue 10: entry per student, per guardian and per fee item, corrections,
+' The payment jobs: entry per student, per guardian and per fee item, corrections,
 ' unpaid check and dunning, settlement, envelopes and the reconciliation sheets.
 Public Class NyukinTests
 

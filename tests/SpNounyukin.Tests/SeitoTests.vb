@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports SpNounyukin.Musashi.RprtNET
 Imports SpNounyukin
 
-' 001's register jobs (issue 8): student register, guardians and accounts, exemptions, CSV import, grade roll-over.
+' 001's register jobs: student register, guardians and accounts, exemptions, CSV import, grade roll-over.
 Public Class SeitoTests
 
     ''' <summary>納入金管理DATA2.mdb from the schema in a new DATA folder, and the globals the login sets.</summary>

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports SpNounyukin
 
-' 001's start (issue 5): start-up settings, login, main menu, table maintenance, backup on leaving,
+' 001's start: start-up settings, login, main menu, table maintenance, backup on leaving,
 ' and frmSeitoMenjo handing the main database back.
 Public Class StartTests
     Implements IDisposable
