@@ -607,30 +607,30 @@ Public Class frmHimoku
                 Next
                 Dim colIndex開始 As Integer = DDgvEx1.CurrentCell.ColumnIndex
                 Dim i開始 As Integer = DDgvEx1.CurrentCell.RowIndex
-                Dim colIndex始点 As Integer = DDgvEx1.CurrentCell.ColumnIndex
-                Dim i始点行 As Integer = DDgvEx1.CurrentCell.RowIndex
+                Dim colIndex終点 As Integer = DDgvEx1.CurrentCell.ColumnIndex
+                Dim i終点行 As Integer = DDgvEx1.CurrentCell.RowIndex
                 '2014.02.17　追加　複数選択対応 開始
                 'カレントセルから現在選択されているセルを左上から最大の範囲を検索する。
                 Dim i終端行 As Integer
 
-                ' 開始 ends as the smallest column and row in the selection and 始点 as the largest,
+                ' 開始 ends as the smallest column and row in the selection and 終点 as the largest,
                 ' which gives the box the paste may fill.
                 For Each c As System.Windows.Forms.DataGridViewCell In DDgvEx1.SelectedCells
                     If colIndex開始 > c.ColumnIndex Then colIndex開始 = c.ColumnIndex
                     If i開始 > c.RowIndex Then i開始 = c.RowIndex
-                    If colIndex始点 < c.ColumnIndex Then colIndex始点 = c.ColumnIndex
-                    If i始点行 < c.RowIndex Then i始点行 = c.RowIndex
+                    If colIndex終点 < c.ColumnIndex Then colIndex終点 = c.ColumnIndex
+                    If i終点行 < c.RowIndex Then i終点行 = c.RowIndex
                 Next c
                 i終端行 = DDgvEx1.RowCount
 
                 ' With a single selected cell, the paste may run right to the last month column
                 ' and down to the last grid row.
-                If colIndex開始 = colIndex始点 Then
-                    If i開始 = i始点行 Then
+                If colIndex開始 = colIndex終点 Then
+                    If i開始 = i終点行 Then
                         '単独セルの場合は、コンボボックス内で貼付可能なので、
                         'フォーカス行より下に貼付可能とする。
-                        colIndex始点 = c終了列
-                        i始点行 = i終端行
+                        colIndex終点 = c終了列
+                        i終点行 = i終端行
 
                     End If
                 End If
@@ -649,7 +649,7 @@ Public Class frmHimoku
                     If i開始 + i >= i終端行 Then
                         Exit For
                     End If
-                    If i開始 + i > i始点行 Then
+                    If i開始 + i > i終点行 Then
                         Exit For
                     End If
 
@@ -658,7 +658,7 @@ Public Class frmHimoku
                         ' The paste also stops past March and past the right edge of the
                         ' selection.
                         If colIndex開始 + jkk > c終了列 Then Exit For
-                        If colIndex開始 + jkk > colIndex始点 Then Exit For
+                        If colIndex開始 + jkk > colIndex終点 Then Exit For
 
 
                         ' A blank pasted cell is stored as 0.
