@@ -168,8 +168,8 @@ Public Class frmFurikaeKekka
                                 ' debit fee. For example, a plan of 12000 with a fee of 300
                                 ' expects 12300. If the file shows 12000, 備考 becomes "振替済.予定額
                                 ' 12300". When no plan row matches, the amount is not checked.
-                                If dv2.Count > 0 AndAlso dr("振替金額") <> CDec(CDec(dv2(0)("金額")) + CDec(DecTesuu)) Then
-                                    dr("備考") += ".予定額 " & CDec(CDec(dv2(0)("金額")) + CDec(DecTesuu)).ToString
+                                If dv2.Count > 0 AndAlso dr("振替金額") <> CDec(dv2(0)("金額")) + CDec(DecTesuu) Then
+                                    dr("備考") += ".予定額 " & (CDec(dv2(0)("金額")) + CDec(DecTesuu)).ToString
                                 End If
                             Else
                                 dr("備考") = ""

@@ -92,13 +92,13 @@ Public Class frmSeisan
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         '---新規入力
         Dim f As New frmPrnSeisan
-        f.pJidoMei = Txt04JIdo.Text.Trim.ToString
-        f.pMessage1 = Txt01Hyodai.Text.ToString
-        f.pMessage2 = Txt02Msg.Text.ToString
-        f.pRenraku = Txt03Renraku.Text.Trim.ToString
-        f.pRiyu = Txt05Riyu.Text.ToString
+        f.pJidoMei = Txt04JIdo.Text.Trim
+        f.pMessage1 = Txt01Hyodai.Text
+        f.pMessage2 = Txt02Msg.Text
+        f.pRenraku = Txt03Renraku.Text.Trim
+        f.pRiyu = Txt05Riyu.Text
         ' The total is passed as the formatted label text, separators included.
-        f.pKingaku = Lbl金額.Text.Trim.ToString
+        f.pKingaku = Lbl金額.Text.Trim
         f.pGakko = StrGakko.Trim.ToString
         ' The print form gets this same table, not a copy, so it sees the edited amounts.
         f.pTable = DtNyukin

@@ -149,7 +149,7 @@ Public Class __frm会計M
                 If t.Name = "txtCD" Then
                     If IsNumeric(t.Text) Then
                         '4ｹﾀ作成10→0010
-                        t.Text = CStr("0000" & t.Text.Trim).Substring(t.Text.Trim.Length, 4)
+                        t.Text = ("0000" & t.Text.Trim).Substring(t.Text.Trim.Length, 4)
                     End If
 
                     'ここでコード重複チェックをかける-2010/3/3
