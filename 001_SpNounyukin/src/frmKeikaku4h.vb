@@ -483,6 +483,7 @@ Public Class frmKeikaku4h
         frmSelect.ShowDialog()
         TxtChikuCd.Text = frmSelect.PPKakka
         LblChikuMei.Text = frmSelect.PPKakkaName
+        frmSelect.Dispose()
 
     End Sub
 
