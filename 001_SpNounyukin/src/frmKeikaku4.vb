@@ -473,6 +473,7 @@ Public Class frmKeikaku4
 
         TxtChikuCd.Text = frm1.PPKakka
         LblChikuMei.Text = frm1.PPKakkaName
+        frm1.Dispose()
     End Sub
 
     Private Sub TxtTiku_Validated(sender As Object, e As EventArgs) Handles TxtChikuCd.Validated

@@ -572,6 +572,7 @@ Public Class frmKeikaku4s
         f.ShowDialog()
         TxtChikuCd.Text = f.PPKakka
         LblChikuMei.Text = f.PPKakkaName
+        f.Dispose()
     End Sub
     Private Sub TxtTiku_Validated(sender As Object, e As EventArgs) Handles TxtChikuCd.Validated
         DvTiku.RowFilter = ""

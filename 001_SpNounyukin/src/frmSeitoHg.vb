@@ -213,6 +213,7 @@ Public Class frmSeitoHg
         ' filter.
         TxtChikuCd.Text = w地区.PPKakka
         LblChikuMei.Text = w地区.PPKakkaName
+        w地区.Dispose()
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
@@ -318,6 +319,7 @@ Public Class frmSeitoHg
                     w.Value = w地区.PPKakka
                 End If
             Next
+            w地区.Dispose()
         End If
     End Sub
 

@@ -251,6 +251,7 @@ Public Class frmSeitoHg2
         Dsp.ShowDialog()
         TxtChikuCd.Text = Dsp.PPKakka
         LblChikuMei.Text = Dsp.PPKakkaName
+        Dsp.Dispose()
     End Sub
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         MyBase.Dispose()

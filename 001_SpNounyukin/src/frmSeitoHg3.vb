@@ -294,6 +294,7 @@ Public Class frmSeitoHg3
         frm.ShowDialog()
         TxtChikuCd.Text = frm.PPKakka
         LblChikuMei.Text = frm.PPKakkaName
+        frm.Dispose()
 
     End Sub
 

@@ -323,6 +323,7 @@ Public Class frmSeitoMenjo
         F3.ShowDialog()
         TxtChikuCd.Text = F3.PPKakka
         LblChikuMei.Text = F3.PPKakkaName
+        F3.Dispose()
 
     End Sub
 
