@@ -123,6 +123,8 @@ Public Module TestEnv
                 f.DialogResult = r
             ElseIf OnDialog IsNot Nothing Then
                 mSeen.Add(f)
+                ' a user answers only after the program's idle-time work has seen the dialog
+                Application.RaiseIdle(EventArgs.Empty)
                 OnDialog(f)
             ElseIf TypeOf f Is PrintPreviewDialog Then
                 mSeen.Add(f)
