@@ -66,7 +66,7 @@ Public Class frmFurikaeKekka
                 ' month picks the column, so 2024/05 reads 金額05.
                 If IntKozaShukei = 1 Then
                     Strsql = "select P.長子SSEQ,sum(" & StrYM & ") as 金額 from 納入計画パ P"
-                    Strsql += " left outer join (select * from 生徒台帳 where 年度=" & TxtNendo.Text.Trim & ") S on S.SSEQ = P.SSEQ"
+                    Strsql += " left outer join (select * from 生徒台帳 where 年度=" & mdl_西暦年度.ToString & ") S on S.SSEQ = P.SSEQ"
                     Strsql += " where P.年度=" & mdl_西暦年度.ToString & " and S.徴収区分=0"
                     Strsql += " group by P.長子SSEQ"
                 Else
@@ -168,8 +168,8 @@ Public Class frmFurikaeKekka
                                 ' debit fee. For example, a plan of 12000 with a fee of 300
                                 ' expects 12300. If the file shows 12000, 備考 becomes "振替済.予定額
                                 ' 12300". When no plan row matches, the amount is not checked.
-                                If dv2.Count > 0 AndAlso dr("振替金額") <> CDec(CDec(dv2(0)("金額")) + CDec(DecTesuu)) Then
-                                    dr("備考") += ".予定額 " & CDec(CDec(dv2(0)("金額")) + CDec(DecTesuu)).ToString
+                                If dv2.Count > 0 AndAlso dr("振替金額") <> CDec(dv2(0)("金額")) + CDec(DecTesuu) Then
+                                    dr("備考") += ".予定額 " & (CDec(dv2(0)("金額")) + CDec(DecTesuu)).ToString
                                 End If
                             Else
                                 dr("備考") = ""

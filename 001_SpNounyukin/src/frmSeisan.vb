@@ -4,7 +4,7 @@ Public Class frmSeisan
     Dim Strsql As String
     Dim DtKihon As New DataTable
     Dim DtNyukin As New DataTable
-    Dim StrGakko As String
+    Dim StrGakko As String = ""
     Private Sub frmSeito_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             sub納入金Ｄパス()
@@ -59,7 +59,7 @@ Public Class frmSeisan
                 cn.ConnectionString = mdl_conn
                 cn.Open()
                 ' Row 0 is the MCD 11 row only while the order stays ascending and no code between
-                ' 10 and 11 exists. The load step filled DtKihon only when that row was present.
+                ' 10 and 11 exists. DtKihon has rows once the load found that row or a save wrote it.
                 Strsql = "select * from メッセージ where MCD>10 order by MCD"
                 Cdb = New clsDB(Strsql)
                 Cdb.pConn = cn
@@ -81,6 +81,7 @@ Public Class frmSeisan
                     Cdb.pTable.Rows.Add(tr)
                 End If
                 Cdb.update()
+                DtKihon = Cdb.pTable.Copy
             End Using
             MessageBox.Show("データ更新が終了しました。")
         Catch ex As Exception
@@ -91,13 +92,13 @@ Public Class frmSeisan
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         '---新規入力
         Dim f As New frmPrnSeisan
-        f.pJidoMei = Txt04JIdo.Text.Trim.ToString
-        f.pMessage1 = Txt01Hyodai.Text.ToString
-        f.pMessage2 = Txt02Msg.Text.ToString
-        f.pRenraku = Txt03Renraku.Text.Trim.ToString
-        f.pRiyu = Txt05Riyu.Text.ToString
+        f.pJidoMei = Txt04JIdo.Text.Trim
+        f.pMessage1 = Txt01Hyodai.Text
+        f.pMessage2 = Txt02Msg.Text
+        f.pRenraku = Txt03Renraku.Text.Trim
+        f.pRiyu = Txt05Riyu.Text
         ' The total is passed as the formatted label text, separators included.
-        f.pKingaku = Lbl金額.Text.Trim.ToString
+        f.pKingaku = Lbl金額.Text.Trim
         f.pGakko = StrGakko.Trim.ToString
         ' The print form gets this same table, not a copy, so it sees the edited amounts.
         f.pTable = DtNyukin

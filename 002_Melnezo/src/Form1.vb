@@ -149,7 +149,7 @@ Public Class __frm会計M
                 If t.Name = "txtCD" Then
                     If IsNumeric(t.Text) Then
                         '4ｹﾀ作成10→0010
-                        t.Text = CStr("0000" & t.Text.Trim).Substring(t.Text.Trim.Length, 4)
+                        t.Text = ("0000" & t.Text.Trim).Substring(t.Text.Trim.Length, 4)
                     End If
 
                     'ここでコード重複チェックをかける-2010/3/3
@@ -395,13 +395,13 @@ Public Class __frm会計M
         lbl戻り位置.Text = lbl顧客cur.Text
         Try
             If lbl処理.Text = "新規" Then
-                sqlStr = "insert into 会計科目マスタ values("
+                sqlStr = "insert into 会計科目マスタ (会計名コード,項) values("
                 sqlStr &= "?,"
                 sqlStr &= "?)"
             Else
 
                 sqlStr = "update 会計科目マスタ set "
-                sqlStr &= "NAME=?"
+                sqlStr &= "項=?"
                 sqlStr &= " where 会計名コード=?"
             End If
 

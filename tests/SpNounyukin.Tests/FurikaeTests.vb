@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Text
 Imports SpNounyukin
 
-' The bank debit jobs of issue 11: the month's debit list and file, its prints, and the import of
+' The bank debit jobs: the month's debit list and file, its prints, and the import of
 ' the bank's results (data of NyukinData; 佐藤 is moved to debit where a second account is needed).
 Public Class FurikaeTests
     Private Shared ReadOnly Sjis As Encoding = Encoding.GetEncoding("shift_jis")
@@ -45,6 +45,8 @@ Public Class FurikaeTests
         Assert.Equal("1910" & "1234567890" & "ﾀﾞｲｲﾁｼﾖｳｶﾞﾂｺｳ".PadRight(40) & "0527" & "0001" & "ﾐｽﾞﾎ".PadRight(15) & "001", lines(0).Substring(0, 80))
         Assert.Equal("20005" & "ﾐﾂﾋﾞｼ".PadRight(15) & "002" & "ｼﾌﾞﾔ".PadRight(15) & "    " & "1" & "1111111" & "ﾔﾏﾀﾞ ﾀﾛｳ".PadRight(30) & "0000001610" & "1" & "0000000001", lines(1).Substring(0, 101))
         Assert.Equal("8000001000000001610", lines(2).Substring(0, 19))
+        ' a school name of 20 full-width characters (40 bytes) is cut to the 32 bytes of its field
+        TestEnv.Exec(NyukinData.Db, "update 基本情報 set 学校名称='東京都第一区立第一小学校附属特別支援学校'")
         TestEnv.OnDialog = NyukinData.Printer(Sub(d)
                                                    Dim g = d.Controls.Find("DataGridView1", True)
                                                    If g.Length > 0 Then CType(d.Controls.Find("ChkOnOff", True)(0), CheckBox).Checked = True
@@ -55,6 +57,8 @@ Public Class FurikaeTests
         Dim pages = NyukinData.Printed()
         Assert.Contains("04引落し依頼書", pages)
         Assert.Contains("05督促状再", pages)
+        Assert.Contains("Txt学校名=東京都第一区立第一小学校附属特別", pages)
+        Assert.DoesNotContain("附属特別支援学校", pages)
         Assert.Contains("08振替明細", pages)
         Assert.Contains("1,610", pages)
         ' the folder opens in the EXPLORER.EXE stand-in found on PATH
@@ -83,6 +87,13 @@ Public Class FurikaeTests
         f = Debit(lines)
         Assert.Empty(lines)
         Assert.Equal(2, TestEnv.Messages.Where(Function(m) m.Contains("作成する振替データはありません")).Count)
+        f.Close()
+        ' plans under a second 区分 make one debit, the month's payment taken off once: 1300 + 500 - 1300 + 10
+        NyukinData.Make()
+        TestEnv.Exec(NyukinData.Db, "insert into 納入計画パ (NSEQ,年度,区分,学年,クラス,番号,児童名,SSEQ,長子SSEQ,費目CD,費目名,金額05,金額計) values (99,?,2,1,1,1,'山田一郎',1,1,3,'遠足',500,500)", NyukinData.Y)
+        NyukinData.Pay(1, 1, 1, 1300, 0)
+        f = Debit(lines)
+        Assert.Equal({"0000001310", "0000000510"}, lines.Where(Function(l) l(0) = "2"c).Select(Function(l) l.Substring(80, 10)))
         f.Close()
     End Sub
 

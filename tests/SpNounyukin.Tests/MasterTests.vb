@@ -1,7 +1,7 @@
 Imports System.IO
 Imports SpNounyukin
 
-' 001's masters (issue 12): school details, districts, letters, and frmETC's banks, users and table maintenance.
+' 001's masters: school details, districts, letters, and frmETC's banks, users and table maintenance.
 Public Class MasterTests
     Implements IDisposable
 
@@ -66,6 +66,19 @@ Public Class MasterTests
             f.Button5.PerformClick()
         End Using
         Assert.Equal({"1 北町", "3 東"}, Rows(Query(mdb, "select * from 地区 order by 地区CD")))
+        ' a code already taken fails to save, and the screen says so rather than that it saved
+        Using f As New frmMstChiku
+            f.Show() : Pump(100)
+            For Each c In {"0 1", "1 西"}
+                f.DDgvEx1.CurrentCell = f.DDgvEx1(CInt(c.Split(" "c)(0)), 2)
+                f.DDgvEx1.BeginEdit(True)
+                f.DDgvEx1.EditingControl.Text = c.Split(" "c)(1)
+            Next
+            Messages.Clear()
+            f.Button5.PerformClick()
+        End Using
+        Assert.Contains(Messages, Function(m) m.Contains("更新エラー"))
+        Assert.DoesNotContain(Messages, Function(m) m.Contains("データ更新が終了しました"))
     End Sub
 
     <Fact>
@@ -84,6 +97,14 @@ Public Class MasterTests
             End Using
         Next
         Assert.Equal({"1 再振替B 本文A 連絡B  ", "2 督促B   方法B 内容B"}, Rows(Query(mdb, "select MCD,Txt表題,TableMsg,Txt連絡先,Txt納入方法,Txt未納内容 from メッセージ order by MCD")))
+        ' a database that holds only the first letter gets the dunning letter added on save
+        Exec(mdb, "delete from メッセージ where MCD=2")
+        Using f As New frmMstTokusoku
+            f.Show() : Pump(100)
+            f.Txt21Hyodai.Text = "督促C" : f.Txt25Naiyo.Text = "内容C"
+            f.Button5.PerformClick()
+        End Using
+        Assert.Equal({"1 再振替B", "2 督促C"}, Rows(Query(mdb, "select MCD,Txt表題 from メッセージ order by MCD")))
     End Sub
 
     <Fact>

@@ -117,7 +117,7 @@ Friend Module NyukinData
     End Function
 End Module
 
-' The payment jobs of issue 10: entry per student, per guardian and per fee item, corrections,
+' The payment jobs: entry per student, per guardian and per fee item, corrections,
 ' unpaid check and dunning, settlement, envelopes and the reconciliation sheets.
 Public Class NyukinTests
 
@@ -164,10 +164,12 @@ Public Class NyukinTests
         NyukinData.Click(f.Button6)
         NyukinData.Click(f.Button5)
         Assert.Equal(0, NyukinData.Payments().Rows.Count)
-        ' listed again, ticked, the whole family is booked
+        ' listed again, ticked, the whole family is booked, for the listed month even when another is typed
         NyukinData.Click(f.Button6)
+        f.TxtMonth.Text = "6"
         NyukinData.Click(f.Button5)
         Dim p = NyukinData.Payments()
+        Assert.Equal(2600L, p.Rows.Cast(Of DataRow).Sum(Function(x) CLng(x("金額"))))
         Assert.Equal({1L, 1L, 2L, 2L}, p.Rows.Cast(Of DataRow).Select(Function(x) CLng(x("SSEQ"))).OrderBy(Function(x) x))
         Assert.All(p.Rows.Cast(Of DataRow), Sub(x) Assert.Equal(1L, x("長子SSEQ")))
         f.Close()
@@ -209,12 +211,15 @@ Public Class NyukinTests
         Dim r As DataRowView = f.DDgvEx1.Rows(0).DataBoundItem
         Assert.Equal(500, CInt(r("徴収額")))
         NyukinData.Click(f.Button6)
+        ' a month typed after listing does not change what the listed month books
+        f.TxtMonth.Text = "6"
         NyukinData.Click(f.Button5)
         Dim p = NyukinData.Payments("費目CD=1")
         Assert.Equal(2, p.Rows.Count)
         Assert.All(p.Rows.Cast(Of DataRow), Sub(x) Assert.Equal(500L, x("金額")))
         Assert.All(NyukinData.Payments().Rows.Cast(Of DataRow), Sub(x) Assert.Equal(5L, x("徴収区分")))
         ' the exempt payments count only in exempt mode
+        f.TxtMonth.Text = "5"
         f.Chk免除.Checked = False
         NyukinData.Click(f.Button1)
         r = f.DDgvEx1.Rows(0).DataBoundItem
@@ -274,11 +279,15 @@ Public Class NyukinTests
         Assert.Equal(1, f.DDgvEx1.Rows.Count)
         Dim r As DataRowView = f.DDgvEx1.Rows(0).DataBoundItem
         Assert.Equal({2600, 1000, 1600}, {CInt(r("徴収額")), CInt(r("入金額")), CInt(r("未納額"))})
+        ' a school name of 20 full-width characters (40 bytes) is cut to the 32 bytes of its field
+        TestEnv.Exec(NyukinData.Db, "update 基本情報 set 学校名称='東京都第一区立第一小学校附属特別支援学校'")
         TestEnv.OnDialog = NyukinData.Printer()
         NyukinData.Click(f.Button7)
         NyukinData.Click(f.Button8)
         Dim pages = NyukinData.Printed()
         Assert.Contains("05督促状", pages)
+        Assert.Contains("Txt学校名=東京都第一区立第一小学校附属特別", pages)
+        Assert.DoesNotContain("附属特別支援学校", pages)
         Assert.Contains("09未納者一覧表", pages)
         Assert.Contains("1,600", pages)
         f.Button5.Visible = True : f.Button6.Visible = True
@@ -341,6 +350,10 @@ Public Class NyukinTests
         f.Txt03Renraku.Text = "担当：事務 花子"
         NyukinData.Click(f.Button5)
         Assert.Equal("担当：事務 花子", TestEnv.Scalar(NyukinData.Db, "select Txt連絡先 from メッセージ where MCD=11"))
+        ' saved again in the same session: the row saved first is updated
+        f.Txt03Renraku.Text = "担当：事務 次郎"
+        NyukinData.Click(f.Button5)
+        Assert.Equal("担当：事務 次郎", TestEnv.Scalar(NyukinData.Db, "select Txt連絡先 from メッセージ where MCD=11"))
         TestEnv.OnDialog = NyukinData.Printer()
         NyukinData.Click(f.Button1)
         Assert.Contains("11精算のお願い", NyukinData.Printed())

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports SpNounyukin
 
-' 001's start (issue 5): start-up settings, login, main menu, table maintenance, backup on leaving,
+' 001's start: start-up settings, login, main menu, table maintenance, backup on leaving,
 ' and frmSeitoMenjo handing the main database back.
 Public Class StartTests
     Implements IDisposable
@@ -134,6 +134,7 @@ Public Class StartTests
     <Fact>
     Public Sub LeavingTheMenu_BacksUpThenCompacts_OrReportsAFailedBackup()
         Dim db As String = 起動()
+        File.Copy(db, Path.Combine(Module1.AccdbPath, "wkS.mdb")) ' left by an earlier run that failed after compacting
         Using m As New frmMainMenu
             m.Show() : Pump(100)
             m.Button31.PerformClick()
