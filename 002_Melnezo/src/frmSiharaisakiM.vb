@@ -15,9 +15,8 @@ Public Class frmSiharaisakiM
             Case Keys.F12
                 Button12.Select()
                 ' Focus moves to 登録 first so that CellValidating exits early and a half-typed cell
-                ' cannot cancel the save. EndEdit then commits the current row's pending edit
-                ' before update runs.
-                sub現在行確定()
+                ' cannot cancel the save. 登録 then commits the current row's pending edit before
+                ' update runs.
                 Button12_Click(Me, Nothing)
         End Select
 
