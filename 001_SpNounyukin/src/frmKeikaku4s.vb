@@ -374,6 +374,8 @@ Public Class frmKeikaku4s
             Next
 
             DtNou = Dt2入納予.Copy
+            ' These rows are built here from sums, not read from 納入計画パ: 更新 must not insert them.
+            DtNou.AcceptChanges()
             DDgvEx1.DataSource = DtNou
             Lbl人数.Text = DtNou.Rows.Count.ToString & " 件"
             LblTtlCho.Text = DecTtlChoushuu.ToString("#,##0")
