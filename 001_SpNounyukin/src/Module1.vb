@@ -250,9 +250,11 @@ Module Module1
                 cdb = New clsDB(sql)
                 cdb.pConn = dbconn4
                 cdb.read()
-                ' Once any 会計科目マスタ row exists for the target year nothing is copied, so rows
-                ' inserted before an error make a later call skip this year.
+                ' Once any 会計科目マスタ row exists for the target year nothing is copied. The copy
+                ' runs in one transaction, so an error leaves no rows and a later call copies again.
                 If cdb.pTable.Rows.Count = 0 Then
+                    Dim tx As OleDbTransaction = dbconn4.BeginTransaction()
+                    mdlcmd.Transaction = tx
                     Try
                         ' Emptying the target year first stops the MAX(年度) query below from
                         ' picking the target year itself, and lets the copy run again without
@@ -265,6 +267,7 @@ Module Module1
                         sql = "select * from 会計科目マスタ where 年度=(select MAX(年度) from 会計科目マスタ)"
                         cdb = New clsDB(sql)
                         cdb.pConn = dbconn4
+                        cdb.pTran = tx
                         cdb.read()
                         dt = cdb.pTable.Copy
                         For ii1 As Integer = 0 To dt.Rows.Count - 1
@@ -301,6 +304,7 @@ Module Module1
                         sql = "select * from 同一通帳管理 where 年度=(select MAX(年度) from 同一通帳管理)"
                         cdb = New clsDB(sql)
                         cdb.pConn = dbconn4
+                        cdb.pTran = tx
                         cdb.read()
                         For ii1 As Integer = 0 To cdb.pTable.Rows.Count - 1
                             sql = "insert into 同一通帳管理 values(?,?,?"
@@ -314,9 +318,11 @@ Module Module1
                             mdlcmd.ExecuteNonQuery()
                         Next
                         mdlcmd.Parameters.Clear()
+                        tx.Commit()
 
                     Catch ex As Exception
-                        ' The error is shown and swallowed, and the caller returns normally.
+                        ' The copy is undone, the error shown and swallowed, and the caller returns normally.
+                        tx.Rollback()
                         MessageBox.Show(ex.Message, "会計名マスタ作成にてエラー")
                     End Try
                 End If

@@ -27,6 +27,8 @@ Public Class clsDB
             _table = value
         End Set
     End Property
+    ''' <summary>A transaction pending on pConn, which read's command must then name.</summary>
+    Public Property pTran As OleDbTransaction
     Public ReadOnly Property Row() As DataRow
         Get
             If _table.Rows.Count > 0 Then
@@ -50,7 +52,7 @@ Public Class clsDB
     End Property
     '
     Public Function read() As DataTable
-        Dim com As New OleDbCommand(_sqlcmd, _con)
+        Dim com As New OleDbCommand(_sqlcmd, _con, pTran)
         Dim da As New OleDbDataAdapter(com)
 
         ' Fill adds to the existing _table instead of replacing it.
