@@ -262,18 +262,18 @@ Public Class frmSeitoHg2
             Return
         End If
 
+        ' Clearing and restoring the current cell ends a pending cell edit so the value reaches
+        ' DtSeito.
+        Dim srgc As DataGridViewCell = DDgvEx1.CurrentCell
+        DDgvEx1.CurrentCell = Nothing
+        DDgvEx1.CurrentCell = srgc
+
         Dim dtmod As New DataTable
         ' The changed rows are captured here. The 長子SSEQ copies below work only on this list.
         If DtSeito.GetChanges IsNot Nothing Then
             dtmod = New DataTable
             dtmod = DtSeito.GetChanges.Copy
         End If
-
-        ' Clearing and restoring the current cell ends a pending cell edit so the value reaches
-        ' DtSeito.
-        Dim srgc As DataGridViewCell = DDgvEx1.CurrentCell
-        DDgvEx1.CurrentCell = Nothing
-        DDgvEx1.CurrentCell = srgc
 
         LblProc.Visible = True
         ' Update paints the notice now, because the save below runs on this same thread.

@@ -170,7 +170,8 @@ Public Class SeitoTests
         Dim mdb As String = Start()
         Student(mdb, 1, 3, 1, 1, "長男")
         Student(mdb, 2, 1, 1, 2, "次男", "ｼﾞｭﾝ")
-        Exec(mdb, "insert into 納入計画(NSEQ,年度,区分,SSEQ,長子SSEQ) values(1,?,1,2,2)", mdl_西暦年度)
+        Exec(mdb, "update 生徒台帳 set 長子SSEQ=null where SSEQ=1")   ' no eldest yet, as the CSV import leaves it
+        Exec(mdb, "insert into 納入計画(NSEQ,年度,区分,SSEQ,長子SSEQ) values(1,?,1,2,2),(2,?,1,1,null)", mdl_西暦年度, mdl_西暦年度)
         PrintControl.PrintedPages.Clear()
         Watch(Sub(f)
                   If TypeOf f Is frmSelectJido Then Pick(f, 1) Else Print(f)
@@ -184,12 +185,16 @@ Public Class SeitoTests
             f.Enabled = True   ' under Mono the screen stays disabled after a picker disposes itself
             f.DDgvEx1(17, 0).Value = "999"
             f.DDgvEx1(17, 1).Value = "1"
+            ' 長男's own SSEQ typed as his eldest, saved while the cell is still being edited
+            f.DDgvEx1.CurrentCell = f.DDgvEx1(16, 1)
+            f.DDgvEx1.BeginEdit(True)
+            f.DDgvEx1.EditingControl.Text = "1"
             f.Button5.PerformClick()
             Pump(100)
         End Using
         Assert.True(Messages.Count > 1, String.Join("/", Messages))
         Assert.Equal("2 1 3-1-1 ｼﾞﾕﾝ", String.Join(" ", Query(mdb, "select 長子区分,長子SSEQ,長子児童,口座名義カナ from 生徒台帳 where SSEQ=2").Rows(0).ItemArray))
-        Assert.Equal(1L, Scalar(mdb, "select 長子SSEQ from 納入計画"))
+        Assert.Equal("1,1", Scalar(mdb, "select group_concat(長子SSEQ) from 納入計画").ToString)
         Using f As New frmSeitoHg2
             f.Show() : Pump(100)
             f.Button7.PerformClick()
