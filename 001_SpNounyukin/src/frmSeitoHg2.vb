@@ -659,7 +659,8 @@ Public Class frmSeitoHg2
 
             DvTemp.RowFilter = ""
             ' c年, cク and c番 take the eldest's class number through 長子SSEQ. Pupils whose 長子SSEQ
-            ' finds no row keep 0.
+            ' is blank or finds no row keep 0.
+            If Not IsNumeric(DtTmp.Rows(i).Item("長子SSEQ").ToString) Then Continue For
             DvTemp.RowFilter = "SSEQ=" + DtTmp.Rows(i).Item("長子SSEQ").ToString
             If DvTemp.Count > 0 Then
                 DtTmp(i).Item("c年") = DvTemp(0).Item("学年")

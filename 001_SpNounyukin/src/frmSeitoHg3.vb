@@ -470,8 +470,9 @@ Public Class frmSeitoHg3
             hh = "000" & DtDB(jj)("よび2").ToString.Trim
             DtDB(jj)("よび2") = hh.Substring(hh.Length - 3, 3)
             DvTiku.RowFilter = ""
-            ' Finds the eldest child's row through 長子SSEQ. With no match, c年, cク and c番 stay 0 and
-            ' the pupil sorts with the other unmatched rows.
+            ' Finds the eldest child's row through 長子SSEQ. With a blank 長子SSEQ or no match, c年, cク
+            ' and c番 stay 0 and the pupil sorts with the other unmatched rows.
+            If Not IsNumeric(DtDB.Rows(jj)("長子SSEQ").ToString) Then Continue For
             DvTiku.RowFilter = "SSEQ=" & DtDB.Rows(jj)("長子SSEQ").ToString
             If DvTiku.Count > 0 Then
                 DtDB(jj)("c年") = DvTiku(0)("学年")

@@ -195,13 +195,14 @@ Public Class SeitoTests
         Assert.True(Messages.Count > 1, String.Join("/", Messages))
         Assert.Equal("2 1 3-1-1 ｼﾞﾕﾝ", String.Join(" ", Query(mdb, "select 長子区分,長子SSEQ,長子児童,口座名義カナ from 生徒台帳 where SSEQ=2").Rows(0).ItemArray))
         Assert.Equal("1,1", Scalar(mdb, "select group_concat(長子SSEQ) from 納入計画").ToString)
+        Exec(mdb, "insert into 生徒台帳(SSEQ,年度,学年,クラス,番号,児童名,よび2) values(3,?,2,1,1,'未定','999')", mdl_西暦年度)
         Using f As New frmSeitoHg2
             f.Show() : Pump(100)
             f.Button7.PerformClick()
         End Using
         Dim p As String = PrintControl.PrintedPages.Single()
         Assert.StartsWith("12世帯確認表", p)
-        For Each s In {"Table1[0,1]=3-1-1", "Table1[0,3]=長男", "Table1[0,4]=1", "Table1[1,3]=次男", "Table1[1,5]=2名"}
+        For Each s In {"Table1[0,1]=3-1-1", "Table1[0,3]=長男", "Table1[0,4]=1", "Table1[1,3]=次男", "Table1[1,5]=2名", "Table1[2,3]=未定"}
             Assert.Contains(s, p)
         Next
     End Sub
@@ -251,6 +252,7 @@ Public Class SeitoTests
         Student(mdb, 2, 1, 1, 1, "弟")
         Exec(mdb, "update 生徒台帳 set 長子区分=2,長子SSEQ=1,よび2='999' where SSEQ=2")
         Exec(mdb, "update 生徒台帳 set よび2='1' where SSEQ=1")
+        Exec(mdb, "insert into 生徒台帳(SSEQ,年度,学年,クラス,番号,児童名,よび2) values(3,?,1,2,1,'未定','999')", mdl_西暦年度)
         PrintControl.PrintedPages.Clear()
         Watch(AddressOf Print)
         Using f As New frmSeitoHg3
@@ -258,7 +260,7 @@ Public Class SeitoTests
             f.Button6.PerformClick()
         End Using
         Dim p As String = PrintControl.PrintedPages.Single()
-        For Each s In {"Table1[0,1]=2-1-1", "Table1[0,3]=兄", "Table1[0,4]=1", "Table1[1,3]=弟", "Table1[1,4]=2", "Table1[1,5]=2名"}
+        For Each s In {"Table1[0,1]=2-1-1", "Table1[0,3]=兄", "Table1[0,4]=1", "Table1[1,3]=弟", "Table1[1,4]=2", "Table1[1,5]=2名", "Table1[2,3]=未定"}
             Assert.Contains(s, p)
         Next
     End Sub
