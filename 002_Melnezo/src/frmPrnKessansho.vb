@@ -809,7 +809,8 @@ Public Class frmPrnKessansho
         End Using
 
 
-        If a = 1 Then
+        '収入データのあるページは、その下から支出を印刷
+        If a = 1 OrElse i > 0 Then
             w左マージン = w左マージン + w行幅 * (i + 2) + w行幅 * 3
         Else
             w左マージン = 50

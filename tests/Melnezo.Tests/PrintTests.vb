@@ -160,6 +160,26 @@ Public Class PrintTests
                           "1,,目A,,60,000,5,000,65,000,12,000,53,000|1,目A,節B,備品を購入した代金の一部を支払っ,60,000,5,000,65,000,12,000,53,000|" &
                           "1,,目B,,40,000,0,40,000,3,000,37,000|1,目B,節C,,40,000,0,40,000,3,000,37,000|1,,合　計,,100,000,5,000,105,000,15,000,90,000"}, shown)
             Assert.Equal("備品を購入した代金の一部を支払っ", Scalar(mdb, "select 備考 from wk決算書備考 where 会計名='節B'"))
+            ' 30 income 節 run onto page 2, where the expense table follows them
+            For k = 10 To 39
+                ChoboTests.科目(mdb, "一般会計", "目A", "節" & k, "収入")
+            Next
+            Dim page2 As Drawing.Bitmap = Nothing
+            shown = Print(m, 11, "select count(*) from wk決算書 where PAGE=2 group by SEQ<100000",
+                          Sub(f)
+                              Dim p = DirectCast(f, frmPrnKessansho)
+                              p.cmb会計名.SelectedItem = "一般会計"
+                              p.Button1.PerformClick()
+                              Dim pc As New PreviewPrintController
+                              p.PrintDocument1.PrintController = pc
+                              p.PrintDocument1.Print()
+                              page2 = pc.GetPreviewPageInfo()(1).Image
+                          End Sub)
+            Assert.Equal({"pages:2 5|4"}, shown)
+            ' the expense table stands below them: two runs of ink down the left rule (10 mm) below the 40 mm of heading
+            Dim mm As Single = Drawing.Graphics.FromImage(page2).DpiX / 25.4, x As Integer = 10 * mm, top As Integer = 40 * mm
+            Dim ink = Function(r As Integer) Enumerable.Range(x - 1, 3).Any(Function(c) page2.GetPixel(c, r).GetBrightness() < 0.5)
+            Assert.Equal(2, Enumerable.Range(top, page2.Height - top).Count(Function(r) ink(r) AndAlso Not ink(r - 1)))
         End Using
     End Sub
 
