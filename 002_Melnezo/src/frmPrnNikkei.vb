@@ -258,9 +258,9 @@ Public Class frmPrnNikkei
                     ' Both orders keep each 項 contiguous. The subtotal logic below relies on this,
                     ' because it detects a group's last row by max(SEQ) per 項.
                     If chk登録順印刷.Checked = False Then
-                        sqlstr += " order by K.年月日,D.項１,D.項,K.SEQ"
+                        sqlstr += " order by K.年月日,D.項１,K.項,K.SEQ"
                     Else
-                        sqlstr += " order by K.年月日,D.項１,D.項,K.会計名コード,K.SEQ"
+                        sqlstr += " order by K.年月日,D.項１,K.項,K.会計名コード,K.SEQ"
                     End If
                     wdb = New clsDB(sqlstr)
                     wdb.pConn = conn

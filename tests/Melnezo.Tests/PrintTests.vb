@@ -57,16 +57,21 @@ Public Class PrintTests
             ChoboTests.伝票(mdb, 2, d, "収入", "一般会計", "節A", 3000)
             ChoboTests.伝票(mdb, 3, d, "支出", "特別会計", "節B", 1200)
             ChoboTests.伝票(mdb, 4, d, "支出", "旅行会計", "節B", 700)
-            Dim shown = Print(m, 7, "select 項,摘要S,支出額S,通帳残額S from wk日計表 order by SEQ",
+            Dim day = Function(pDay As String) Print(m, 7, "select 項,摘要S,支出額S,通帳残額S from wk日計表 order by SEQ",
                               Sub(f)
                                   Dim p = DirectCast(f, frmPrnNikkei)
                                   p.txt年.Text = CStr(y - 2018)
                                   p.txt月.Text = "6"
-                                  p.txt日.Text = "10"
+                                  p.txt日.Text = pDay
                                   p.Button1.PerformClick()
                               End Sub)
             Assert.Equal({"pages:1 一般会計,摘要2,3,000,13,000|,小　計,3,000,0|,合　計,3,000,0",
-                          "pages:1 特別会計,摘要3,1,200,11,800|,小　計,1,200,0|旅行会計,摘要4,700,-700|,小　計,700,0|,合　計,1,900,0"}, shown)
+                          "pages:1 特別会計,摘要3,1,200,11,800|,小　計,1,200,0|旅行会計,摘要4,700,-700|,小　計,700,0|,合　計,1,900,0"}, day("10"))
+            ' 項 with no 同一通帳管理 row each stay together under their own subtotal
+            ChoboTests.伝票(mdb, 5, d.AddDays(1), "支出", "会計X", "節B", 100)
+            ChoboTests.伝票(mdb, 6, d.AddDays(1), "支出", "会計Y", "節B", 200)
+            ChoboTests.伝票(mdb, 7, d.AddDays(1), "支出", "会計X", "節B", 300)
+            Assert.Equal({"pages:1 会計X,摘要5,100,0|会計X,摘要7,300,0|,小　計,400,0|会計Y,摘要6,200,0|,小　計,200,0|,合　計,600,0"}, day("11"))
         End Using
     End Sub
 
