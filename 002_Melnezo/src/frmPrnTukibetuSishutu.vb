@@ -192,6 +192,7 @@ Public Class frmPrnTukibetuSishutu
                         '-----------------------------
                         '目のmaxseqを取得するsql文
                         sqlstr = "select max(SEQ) from wk月別支出 where 目='" & dt.Rows(inx).Item("目") & "'"
+                        sqlstr &= " and 項='" & dt.Rows(inx).Item("項") & "'"
                         wdb = New clsDB(sqlstr)
                         wdb.pConn = ConnLocal
                         wdb.read()

@@ -199,6 +199,18 @@ Public Class PrintTests
                                   p.Button1.PerformClick()
                               End Sub)
             Assert.Equal({"pages:1 節B,,12,000,,,12,000,53,000,|節C,,,3,000,,3,000,37,000,|合計,,12,000,3,000,,15,000,90,000,計"}, shown)
+            ' 同一通帳１ also holds 特別会計, whose 目A has a 節 too: each 項 closes its own 目A
+            ChoboTests.科目(mdb, "特別会計", "目A", "節D", "支出")
+            ChoboTests.伝票(mdb, 8, New Date(MenuTests.FiscalYear(4), 5, 1), "支出", "特別会計", "節D", 700)
+            shown = Print(m, 12, "select 項,節,支出額合計S,予算残額S from wk月別支出 order by SEQ",
+                          Sub(f)
+                              Dim p = DirectCast(f, frmPrnTukibetuSishutu)
+                              p.cmb会計名.SelectedItem = "同一通帳１"
+                              p.chk目計印字.Checked = True
+                              p.Button1.PerformClick()
+                          End Sub)
+            Assert.Equal({"pages:2 一般会計,節B,12,000,53,000|一般会計,(目)計,12,000,53,000|一般会計,節C,3,000,37,000|一般会計,(目)計,3,000,37,000|一般会計,合計,15,000,90,000|" &
+                          "特別会計,節D,700,-700|特別会計,(目)計,700,-700|特別会計,合計,700,-700"}, shown)
         End Using
     End Sub
 
