@@ -190,6 +190,8 @@ Public Class frmPrnZandaka
 
             g.DrawLine(p, intXS, intHeader + intRowH * (intDX + 1), intXE, intHeader + intRowH * (intDX + 1))      '上段　横線
         Next intDX
+        ' After the last page the counter starts again, so printing from the preview begins at page 1.
+        If e.HasMorePages = False Then a = 0
 
         ' After a full page the loop variable ends at 25, so the vertical lines reach 25 + 10 × 26
         ' = 285 mm. After an early exit they stop under the last printed row.

@@ -224,6 +224,27 @@ Public Class PrintTests
                                   p.Button1.PerformClick()
                               End Sub)
             Assert.Equal({"pages:1 1,一般会計,100000,15000,85000"}, shown)
+            ' 25 rows fill one page: the preview's print button prints that page alone
+            For k = 1 To 24
+                ChoboTests.伝票(mdb, 10 + k, New Date(MenuTests.FiscalYear(4), 8, 1), "収入", "会計" & k, "節A", k)
+            Next
+            Dim printed As Integer = 0
+            shown = Print(m, 13, "DtPrn",
+                          Sub(f)
+                              Dim p = DirectCast(f, frmPrnZandaka), pv = p.PrintPreviewDialog1
+                              AddHandler p.PrintDocument1.BeginPrint, Sub() printed = 0
+                              AddHandler p.PrintDocument1.PrintPage, Sub() printed += 1
+                              ' once the preview has drawn its page, the user presses its print button
+                              Dim press As Action = Sub()
+                                                        Pump(200)
+                                                        Dim tb = pv.Controls.OfType(Of ToolBar)().First()
+                                                        GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tb, {New ToolBarButtonClickEventArgs(tb.Buttons(0))})
+                                                    End Sub
+                              AddHandler pv.VisibleChanged, Sub() If pv.Visible Then pv.BeginInvoke(press)
+                              p.Button1.PerformClick()
+                          End Sub)
+            Assert.StartsWith("pages:1 ", shown.Single())
+            Assert.Equal(1, printed)
         End Using
     End Sub
 
