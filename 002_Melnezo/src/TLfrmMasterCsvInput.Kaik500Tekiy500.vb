@@ -7,7 +7,7 @@ Partial Public Class TLfrmMasterCsvInput
     ''' Replaces the ledger rows of the year typed in 取込年度 with the rows of the Shift-JIS file
     ''' TxFileName2, numbering SEQ and 伝番 and adding the era name. A missing drive, folder or file
     ''' shows a message and returns False. Other exceptions reach the caller after the connection is
-    ''' closed.
+    ''' closed, which undoes the DELETE and the rows inserted so far.
     ''' </summary>
     Private Function Kaik500tbl_インポート() As Boolean
 
@@ -95,7 +95,11 @@ Partial Public Class TLfrmMasterCsvInput
             ' the file.
             sqlstr = sqlstr & " where 年度=" & CInt(txt取込年度.Text.Trim)
 
-            Dim CmdC As New OleDb.OleDbCommand(sqlstr, wConn)
+            ' The DELETE, the reads and the inserts run in one transaction that is committed after
+            ' the last row, so an error part way keeps the year's rows as they were.
+            Dim tx As OleDb.OleDbTransaction = wConn.BeginTransaction()
+            Dim CmdC As New OleDb.OleDbCommand(sqlstr, wConn, tx)
+            Dim da As New OleDb.OleDbDataAdapter(CmdC)
             CmdC.ExecuteNonQuery()
 
 
@@ -107,8 +111,8 @@ Partial Public Class TLfrmMasterCsvInput
             ' other years. An empty table gives Null, and numbering starts at 1.
             Me.sqlstr = "select max(SEQ) as maxSEQM from 会計管理"
             wdb = New clsDB(Me.sqlstr)
-            wdb.pConn = wConn
-            wdb.read()
+            CmdC.CommandText = Me.sqlstr
+            da.Fill(wdb.pTable)
 
             If wdb.pTable.Rows.Count > 0 Then
                 If Not IsDBNull(wdb.pTable.Rows(0)("maxSEQM")) Then
@@ -468,8 +472,8 @@ Partial Public Class TLfrmMasterCsvInput
                     Me.sqlstr = Me.sqlstr & " and 年度=" & CInt(txt取込年度.Text)
 
                     wdb = New clsDB(Me.sqlstr)
-                    wdb.pConn = wConn
-                    wdb.read()
+                    CmdC.CommandText = Me.sqlstr
+                    da.Fill(wdb.pTable)
                     ' Only 収入 and 支出 rows get a number; all others keep the 0 set above. An
                     ' aggregate without GROUP BY always returns one row, so Rows(0) exists even
                     ' when nothing matches.
@@ -552,6 +556,7 @@ Partial Public Class TLfrmMasterCsvInput
 
             Loop
 
+            tx.Commit()
             wSp.Close()
 
             TxFileCpyMsg2.Text = "取込処理 終了"
