@@ -216,7 +216,7 @@ Partial Public Class TLfrmMasterCsvInput
                                     End If
                                     col4 = DateTime.Parse(strWork)
                                 Else
-                                    col4 = ""
+                                    col4 = Nothing
                                 End If
                             Case 5
                                 If Not String.IsNullOrEmpty(wSplit(ix)) Then
@@ -500,7 +500,12 @@ Partial Public Class TLfrmMasterCsvInput
                     ' 22, and 当初予算 and 増減予算 take columns 26 and 27. 年, 月 and 日 take columns 1 to
                     ' 3, and 西暦年度 takes column 34.
                     sqlstr = sqlstr & "(" & col0
-                    sqlstr = sqlstr & ",#" & col4 & "#"
+                    ' An empty date column leaves 年月日 Null.
+                    If col4 = Nothing Then
+                        sqlstr = sqlstr & ",Null"
+                    Else
+                        sqlstr = sqlstr & ",#" & col4 & "#"
+                    End If
                     sqlstr = sqlstr & ",'" & Replace(col7, "'", "''") & "'"
                     sqlstr = sqlstr & ",'" & col14 & "'"
                     sqlstr = sqlstr & ",'" & Replace(col16, "'", "''") & "'"
