@@ -685,7 +685,7 @@ Public Class TLfrmMasterCsvInput20
                                     End If
                                     会計日付 = Date.Parse(stt)
                                 Else
-                                    会計日付 = ""
+                                    会計日付 = Nothing
                                 End If
                             Case 5
                                 If Not String.IsNullOrEmpty(wColmun(wC)) Then
@@ -981,7 +981,8 @@ Public Class TLfrmMasterCsvInput20
 
                     cmd1Ins.CommandText = sqlstr
                     cmd1Ins.Parameters.AddWithValue("?", key年度)
-                    cmd1Ins.Parameters.AddWithValue("?", 会計日付)
+                    ' An empty date column leaves 年月日 Null.
+                    cmd1Ins.Parameters.AddWithValue("?", If(会計日付 = Nothing, DBNull.Value, CObj(会計日付)))
                     cmd1Ins.Parameters.AddWithValue("?", 会計法)
                     cmd1Ins.Parameters.AddWithValue("?", CStr(当初予算))
                     cmd1Ins.Parameters.AddWithValue("?", 摘要)
