@@ -312,6 +312,11 @@ Public Class frmShusiInput3
     Private Sub Button12_Click(sender As Object, e As EventArgs) Handles Button12.Click
 
         Try
+            ' F12 pressed inside a box runs that box's checks first, as focus leaves it; a value they
+            ' refuse keeps focus there and stops the save.
+            Button12.Select()
+            If Me.ActiveControl.Name <> "Button12" Then Exit Sub
+
             Dim dt As DateTime
 
             Dim nseireki As Integer
@@ -345,8 +350,6 @@ Public Class frmShusiInput3
                 Exit Sub
             End If
 
-            ' When F12 is pressed inside a box, this focus change runs that box's Validating
-            ' before the amounts are read.
             txt年.Select()
 
             Dim conn As New OleDbConnection

@@ -39,6 +39,11 @@ Public Class ShusiTests
         Next
     End Sub
 
+    ''' <summary>Presses F12 where the focus is.</summary>
+    Friend Shared Sub F12(ByVal f As Form)
+        GetType(Form).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {New KeyEventArgs(Keys.F12)})
+    End Sub
+
     <Fact>
     Public Sub ShusiInput3_EntersCorrectsAndDeletes()
         Dim mdb As String = Start()
@@ -121,6 +126,10 @@ Public Class ShusiTests
             Assert.Contains(Messages, Function(m) m.Contains("日付入力が範囲外です"))
             Enter(f, 5, "010001", "", 0)
             Assert.Contains(Messages, Function(m) m.Contains("収入額または支出額、摘要は入力してください"))
+            ' F12 while still in the code box, over an unknown code
+            Type(f.txt摘要, "会費", f.txt収入額, 100, f.txtコード, "999999")
+            F12(f)
+            Type(f.txtコード, "010001")
             OnDialog = Sub(d) Assert.Fail(d.Text)   ' finishing with nothing entered prints no vouchers
             f.Button1.PerformClick()
             Assert.True(f.IsDisposed)
