@@ -142,9 +142,12 @@ Public Class frmShusiInput3
             txt月.Text = wTable.Rows(0).Item("月")
             txt日.Text = wTable.Rows(0).Item("日")
             txtコード.Text = wTable.Rows(0).Item("会計名コード")
-            ' e is Nothing here; the calls are made for the lookup of 項/目/節/収支 and for the amount
-            ' formatting.
-            Call txt_Validating(txtコード, Nothing)
+            ' The calls are made for the lookup of 項/目/節/収支 and for the amount formatting. The
+            ' code's checks set Cancel, so it gets an argument; a code they refuse keeps focus in the
+            ' code box, as when typed. e is Nothing for the amounts.
+            Dim eコード As New System.ComponentModel.CancelEventArgs
+            Call txt_Validating(txtコード, eコード)
+            If eコード.Cancel Then Me.ActiveControl = txtコード
             txt摘要.Text = wTable.Rows(0).Item("摘要")
             txt支払先.Text = wTable.Rows(0).Item("支払先")
             txt収入額.Text = wTable.Rows(0).Item("収入額")

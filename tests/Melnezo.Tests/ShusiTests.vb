@@ -79,6 +79,16 @@ Public Class ShusiTests
         Assert.Equal(900L, Scalar(mdb, "select 支出額 from 会計管理 where SEQ=2"))
         Assert.Contains("(支出額:800 → 900)", CStr(Scalar(mdb, "select 内容 from 処理履歴 where 内容 like 'No: 2を更新%'")))
 
+        ' a row whose code the year's master lacks: told so, and F12 keeps its heads
+        Exec(mdb, "update 会計科目マスタ set 会計名コード='019999' where 会計名コード='010002'")
+        Using f As New frmShusiInput3 With {.prSeq = 3}
+            f.Show() : Pump(100)
+            F12(f)
+        End Using
+        Assert.Contains(Messages, Function(m) m.Contains("コードが会計科目マスタに設定されていません"))
+        Assert.DoesNotContain(Messages, Function(m) m.Contains("txt_Validatingでエラー"))
+        Assert.Equal("支出 会議費", String.Join(" ", Query(mdb, "select 収支,目 from 会計管理 where SEQ=3").Rows(0).ItemArray))
+
         ' delete, after the confirmation (No keeps the row)
         Using f As New frmShusiInput3 With {.prSeq = 1}
             f.Show() : Pump(100)
