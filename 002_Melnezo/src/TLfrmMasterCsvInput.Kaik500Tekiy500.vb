@@ -99,7 +99,6 @@ Partial Public Class TLfrmMasterCsvInput
             ' the last row, so an error part way keeps the year's rows as they were.
             Dim tx As OleDb.OleDbTransaction = wConn.BeginTransaction()
             Dim CmdC As New OleDb.OleDbCommand(sqlstr, wConn, tx)
-            Dim da As New OleDb.OleDbDataAdapter(CmdC)
             CmdC.ExecuteNonQuery()
 
 
@@ -111,8 +110,9 @@ Partial Public Class TLfrmMasterCsvInput
             ' other years. An empty table gives Null, and numbering starts at 1.
             Me.sqlstr = "select max(SEQ) as maxSEQM from 会計管理"
             wdb = New clsDB(Me.sqlstr)
-            CmdC.CommandText = Me.sqlstr
-            da.Fill(wdb.pTable)
+            wdb.pConn = wConn
+            wdb.pTran = tx
+            wdb.read()
 
             If wdb.pTable.Rows.Count > 0 Then
                 If Not IsDBNull(wdb.pTable.Rows(0)("maxSEQM")) Then
@@ -472,8 +472,9 @@ Partial Public Class TLfrmMasterCsvInput
                     Me.sqlstr = Me.sqlstr & " and 年度=" & CInt(txt取込年度.Text)
 
                     wdb = New clsDB(Me.sqlstr)
-                    CmdC.CommandText = Me.sqlstr
-                    da.Fill(wdb.pTable)
+                    wdb.pConn = wConn
+                    wdb.pTran = tx
+                    wdb.read()
                     ' Only 収入 and 支出 rows get a number; all others keep the 0 set above. An
                     ' aggregate without GROUP BY always returns one row, so Rows(0) exists even
                     ' when nothing matches.
