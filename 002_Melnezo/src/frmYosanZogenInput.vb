@@ -146,10 +146,11 @@ Public Class frmYosanZogenInput
             txt月.Text = wTable.Rows(0).Item("月")
             txt日.Text = wTable.Rows(0).Item("日")
             txtコード.Text = wTable.Rows(0).Item("会計名コード")
-            ' e is Nothing here, so this call only fills 項, 目, 節 and 収支 from the master. A check
-            ' that sets e.Cancel raises an exception instead, which txt_Validating's own Catch
-            ' reports.
-            txt_Validating(txtコード, Nothing)
+            ' This call fills 項, 目, 節 and 収支 from the master. The code's checks set Cancel, so it
+            ' gets an argument; a code they refuse keeps focus in the code box, as when typed.
+            Dim eコード As New System.ComponentModel.CancelEventArgs
+            txt_Validating(txtコード, eコード)
+            If eコード.Cancel Then Me.ActiveControl = txtコード
             txt摘要.Text = wTable.Rows(0).Item("摘要")
             txt予算額.Text = wTable.Rows(0).Item("予算額")
             txt_Validating(txt予算額, Nothing)
@@ -266,6 +267,11 @@ Public Class frmYosanZogenInput
         Dim i As Integer
         Dim 開始西暦年 As Integer
         Try
+            ' F12 pressed inside a box runs that box's checks first, as focus leaves it; a value they
+            ' refuse keeps focus there and stops the save.
+            Button12.Select()
+            If Me.ActiveControl.Name <> "Button12" Then Exit Sub
+
             For i = 0 To wTable和暦.Rows.Count - 1
                 If wTable和暦.Rows(i).Item("元号") = lbl和暦.Text Then
                     開始西暦年 = wTable和暦.Rows(i).Item("開始西暦年")

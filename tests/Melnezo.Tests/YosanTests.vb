@@ -69,6 +69,19 @@ Public Class YosanTests
             f.Button3.PerformClick()
         End Using
         Assert.Equal(0L, Scalar(mdb, "select count(*) from 会計管理"))
+        ' a row whose code the year's master lacks: told so, and F12 keeps its heads
+        Using f As New frmYosanZogenInput
+            f.Show() : Pump(100)
+            Enter(f, 9, "010002", "補正", "-2000")
+        End Using
+        Exec(mdb, "update 会計科目マスタ set 会計名コード='019999' where 会計名コード='010002'")
+        Using f As New frmYosanZogenInput With {.prSeq = 1}
+            f.Show() : Pump(100)
+            ShusiTests.F12(f)
+        End Using
+        Assert.Contains(Messages, Function(m) m.Contains("コードが会計科目マスタに設定されていません"))
+        Assert.DoesNotContain(Messages, Function(m) m.Contains("でエラー"))
+        Assert.Equal("支出予算 茶菓代", String.Join(" ", Query(mdb, "select 収支,節 from 会計管理 where SEQ=1").Rows(0).ItemArray))
     End Sub
 
     <Fact>
@@ -103,6 +116,10 @@ Public Class YosanTests
             Assert.Contains(Messages, Function(m) m.Contains("日付入力が範囲外です"))
             Enter(f, 5, "010001", "補正", "0")
             Assert.Contains(Messages, Function(m) m.Contains("予算額、摘要は入力してください"))
+            ' F12 while still in the code box, over an unknown code
+            ShusiTests.Type(f.txt予算額, 100, f.txtコード, "999999")
+            ShusiTests.F12(f)
+            ShusiTests.Type(f.txtコード, "010001")
         End Using
         Assert.Equal(0L, Scalar(mdb, "select count(*) from 会計管理"))
     End Sub
